@@ -1,0 +1,56 @@
+Partial Class FrmGoogleEarthKML
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxEnd As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxStart As System.Windows.Forms.CheckBox
+    Friend WithEvents GoogleEarthPathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabelProgress As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DataGridViewKML As System.Windows.Forms.DataGridView
+    Friend WithEvents ButtonLoadToGraph As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSelected As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButtonSelectAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonDeselectAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripComboBoxAttachTo As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripLabelAttach As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ChartAlt As ChartFX.WinForms.Chart
+    Friend WithEvents ChartMAG As ChartFX.WinForms.Chart
+    Public WithEvents ChartGPS As ChartFX.WinForms.Chart
+    Friend WithEvents ToolStripStatusLabelPoint As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButtonCorssHair As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripMenuItemReload As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripProgressBarGenerate As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAxisY1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAxisY2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAxisY3 As System.Windows.Forms.ComboBox
+    Friend WithEvents FlowLayoutPanelKML As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAxisYIMU1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ButtonDetailIMU1 As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxIMU1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBoxMarkNameIMU1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBoxAutoScaleIMU1 As System.Windows.Forms.CheckBox
+    Public WithEvents ValueIMU1 As System.Windows.Forms.ComboBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAxisYIMU2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ButtonDetailIMU2 As System.Windows.Forms.Button
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxIMU2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBoxMarkNameIMU2 As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBoxAutoScaleIMU2 As System.Windows.Forms.CheckBox
+    Public WithEvents ValueIMU2 As System.Windows.Forms.ComboBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAxisYIMU3 As System.Windows.Forms.ComboBox
+    Friend WithEvents ButtonDetailIMU3 As System.Windows.Forms.Button
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+End Class

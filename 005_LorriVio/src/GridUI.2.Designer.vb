@@ -1,0 +1,51 @@
+Partial Class GridUI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripButtonCheckAllPassed As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonUncheckAllPassed As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TextBoxWPFile As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStripMap As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents GroupBoxOperationMode As System.Windows.Forms.GroupBox
+    Friend WithEvents polygongridmode As System.Windows.Forms.RadioButton
+    Friend WithEvents WayPointsMode As System.Windows.Forms.RadioButton
+    Friend WithEvents ToolStripContainer1 As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents PanelGMap As System.Windows.Forms.Panel
+    Friend WithEvents TrackBar1 As System.Windows.Forms.TrackBar
+    Friend WithEvents map As GMap.NET.WindowsForms.GMapControl
+    Friend WithEvents ToolStripGMap As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabelAddress As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripTextBoxAddress As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripButtonFind As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabelLat As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripTextBoxLat As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripLabelLng As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripTextBoxLong As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripButtonLocate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonMark As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabelZoom As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripComboBoxZoom As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabelMapSource As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents comboBoxMapType As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripButtonMapTools As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents PrefetchToolStripMenuItemPrefetch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RotateMapToolStripMenuItemRotateMap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZoomToToolStripMenuItemZoomTo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents miniToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents PanelTrack As System.Windows.Forms.Panel
+    Friend WithEvents ToolStripWPGeneral As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabelWPRadius As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripTextBoxWPRadius As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripLabelDefaultAlt As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripTextBoxDefaultAlt As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripLabelAltType As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripComboBoxAltType As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripButtonWPWalking As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonAccept As System.Windows.Forms.Button
+    Friend WithEvents InsertWayPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteWayPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearAllWayPointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PolygonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,60 @@
+Partial Class GridUI
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents tabControlWayPointDesign As System.Windows.Forms.TabControl
+
+    Private WithEvents tabPolygon As System.Windows.Forms.TabPage
+    Private WithEvents groupBoxPolygonOptions As System.Windows.Forms.GroupBox
+    Private WithEvents label3 As System.Windows.Forms.Label
+    Private WithEvents NUM_spacing As System.Windows.Forms.NumericUpDown
+    Private WithEvents label7 As System.Windows.Forms.Label
+    Private WithEvents label4 As System.Windows.Forms.Label
+    Private WithEvents NUM_overshoot2 As System.Windows.Forms.NumericUpDown
+    Private WithEvents NUM_angle As System.Windows.Forms.NumericUpDown
+    Private WithEvents NUM_altitude As System.Windows.Forms.NumericUpDown
+    Private WithEvents label6 As System.Windows.Forms.Label
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Private WithEvents CMB_startfrom As System.Windows.Forms.ComboBox
+    Private WithEvents label2 As System.Windows.Forms.Label
+    Private WithEvents NUM_Distance As System.Windows.Forms.NumericUpDown
+    Private WithEvents NUM_overshoot As System.Windows.Forms.NumericUpDown
+    Private WithEvents label5 As System.Windows.Forms.Label
+    Private WithEvents groupBoxPolygonDisplay As System.Windows.Forms.GroupBox
+    Private WithEvents CHK_internals As System.Windows.Forms.CheckBox
+    Private WithEvents chk_grid As System.Windows.Forms.CheckBox
+    Private WithEvents chk_markers As System.Windows.Forms.CheckBox
+    Private WithEvents chk_boundary As System.Windows.Forms.CheckBox
+    Private WithEvents groupBox5 As System.Windows.Forms.GroupBox
+    Private WithEvents lbl_distbetweenlines As System.Windows.Forms.Label
+    Private WithEvents label25 As System.Windows.Forms.Label
+    Private WithEvents lbl_strips As System.Windows.Forms.Label
+    Private WithEvents label33 As System.Windows.Forms.Label
+    Private WithEvents lbl_distance As System.Windows.Forms.Label
+    Private WithEvents lbl_area As System.Windows.Forms.Label
+    Private WithEvents label23 As System.Windows.Forms.Label
+    Private WithEvents label22 As System.Windows.Forms.Label
+    Friend WithEvents PanelWayPorint As BSE.Windows.Forms.Panel
+    Friend WithEvents ToolStripContainerWayPoints As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents Commands As System.Windows.Forms.DataGridView
+    Friend WithEvents ToolStripWayPoints As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButtonClearAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonAddBelow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SplitterTop As BSE.Windows.Forms.Splitter
+    Friend WithEvents PanelRight As BSE.Windows.Forms.Panel
+    Friend WithEvents SplitterWayPointsDesign As BSE.Windows.Forms.Splitter
+    Friend WithEvents ToolStripWayPointsCmd As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButtonLoad As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GroupBoxPolygonCmd As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanelPolygonCmd As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents ButtonPolygonClear As System.Windows.Forms.Button
+    Friend WithEvents ButtonPolygonSave As System.Windows.Forms.Button
+    Friend WithEvents ButtonPolygonLoad As System.Windows.Forms.Button
+    Friend WithEvents GroupBoxGenerateWPFromPolygon As System.Windows.Forms.GroupBox
+    Friend WithEvents ButtonGenerateWP As System.Windows.Forms.Button
+    Friend WithEvents RadioButtonRegenerateWP As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonAppendWP As System.Windows.Forms.RadioButton
+    Friend WithEvents ToolStripButtonDelCurr As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonMoveDown As System.Windows.Forms.ToolStripButton
+End Class
