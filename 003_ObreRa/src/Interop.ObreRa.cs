@@ -15,7 +15,7 @@ namespace ObreRa
     [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces("ObreRa._DZalraLinEvents\0\0")]
     [Guid("9D6EFB87-5E95-11D2-BB0C-444553540000")]
-    public class ZalraLinClass : _DZalraLin, ZalraLin, _DZalraLinEvents_Event
+    public partial class ZalraLinClass : _DZalraLin, ZalraLin, _DZalraLinEvents_Event
     {
         
         /// <summary>
@@ -125,7 +125,7 @@ namespace ObreRa
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [Guid("B36A80F3-5D03-465A-BA01-BADD3E541750")]
     [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
-    public interface _DZalraLin
+    public partial interface _DZalraLin
     {
         [DispId(2015)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]

@@ -505,7 +505,6 @@ namespace ObreRa
         /// </summary>
         public void Dispose()
         {
-            this.Finalize();
             GC.SuppressFinalize(this);
         }
 

@@ -265,7 +265,6 @@ internal sealed partial class __Oscilloscope_EventProvider: __Oscilloscope_Event
 	//Dispose Method
 	public void Dispose()
 	{
-		Finalize();
 		GC.SuppressFinalize(this);
 	}
 }

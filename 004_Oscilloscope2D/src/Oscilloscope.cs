@@ -119,7 +119,7 @@ namespace Oscilloscope2D
     /// helper's methods match the control's dispatch events.
     /// </summary>
     [ComImport, Guid("A23322D3-6699-4A89-BFD0-30B3E3199E88"), ComSourceInterfaces("Oscilloscope2D.__Oscilloscope\0\0"), TypeLibType((short) 32), ClassInterface((short) 0)]
-    public class OscilloscopeClass : _Oscilloscope, Oscilloscope, __Oscilloscope_Event
+    public partial class OscilloscopeClass : _Oscilloscope, Oscilloscope, __Oscilloscope_Event
     {
         /// <summary>
         /// The DispId must match the one declared on _Oscilloscope.Clear, since calls are
@@ -152,6 +152,52 @@ namespace Oscilloscope2D
     [ComImport, Guid("9BDA4CDD-0D03-4DC5-8C47-9B79E0828A10"), TypeLibType((short) 4304)]
     public interface _Oscilloscope
     {
+        [DispId(0x68030016)]
+        uint Plotbackground { get; set; }
+        [DispId(0x68030015)]
+        BorderStyleEnum BorderStyle { get; set; }
+        [DispId(0x68030014)]
+        short NbOfHmajTick { get; set; }
+        [DispId(0x68030013)]
+        short NbOfHminTick { get; set; }
+        [DispId(0x68030012)]
+        short NbOfVmajTick { get; set; }
+        [DispId(0x68030011)]
+        short NbOfVminTick { get; set; }
+        [DispId(0x68030010)]
+        uint VMajTickColor { get; set; }
+        [DispId(0x6803000f)]
+        uint HMajTickColor { get; set; }
+        [DispId(0x6803000e)]
+        uint HminTickColor { get; set; }
+        [DispId(0x6803000d)]
+        uint VminTickColor { get; set; }
+        [DispId(0x6803000c)]
+        TickStyle HmajTickStyle { get; set; }
+        [DispId(0x6803000b)]
+        TickStyle HminTickStyle { get; set; }
+        [DispId(0x6803000a)]
+        TickStyle VminTickStyle { get; set; }
+        [DispId(0x68030009)]
+        TickStyle VmajTickStyle { get; set; }
+        [DispId(0x68030008)]
+        PlotStyleEnum PlotStyle { get; set; }
+        [DispId(0x68030007)]
+        BackStyleEnum BackStyle { get; set; }
+        [DispId(0x68030006)]
+        object CurrentPoint { get; set; }
+        [DispId(0x68030005)]
+        object PlotWidth { get; set; }
+        [DispId(0x68030004)]
+        double Ymin { get; set; }
+        [DispId(0x68030003)]
+        double Ymax { get; set; }
+        [DispId(0x68030002)]
+        string Registered { get; set; }
+        [DispId(0x68030001)]
+        object PlotColors { get; set; }
+        [DispId(0x68030000)]
+        object Value { set; }
         [DispId(0x60030025), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void Clear();
         [DispId(0x60030026), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]

@@ -13,15 +13,15 @@ Partial Public Class FrmGoogleEarthKML
         End If
 
         If CheckBoxMag1.Checked Then
-            ToolStripComboBoxAttachTo.Items.Add("Value1")
+            ToolStripComboBoxAttachTo.Items.Add("MAG1")
         End If
 
         If CheckBoxMag2.Checked Then
-            ToolStripComboBoxAttachTo.Items.Add("Value2")
+            ToolStripComboBoxAttachTo.Items.Add("MAG2")
         End If
 
         If CheckBoxMag3.Checked Then
-            ToolStripComboBoxAttachTo.Items.Add("Value3")
+            ToolStripComboBoxAttachTo.Items.Add("MAG3")
         End If
 
         If CheckBoxIMU1.Checked Then

@@ -6,8 +6,6 @@ Partial Public Class FrmGoogleEarthKML
 
 #Region "Variables"
 
-    Private bAltLoaded As Boolean
-    Private bMagLoaded As Boolean
 #End Region
 
     Private Sub ValueMag1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ValueMag1.SelectedIndexChanged
@@ -402,8 +400,8 @@ Partial Public Class FrmGoogleEarthKML
                 strAltitudeMode = GoogleEarthKMLStyleIMU1.AltitudeMode
                 If CheckBoxIMU1.Checked Then
                     ' The IMU cases share one pair of temporary variables. Each call to
-                    ' GerGeneralScale overwrites them before they are read.
-                    If (CheckBoxAutoScaleIMU1.Checked And GerGeneralScale(fTmpIMU1MAX, fTmpIMU1Min)) Then
+                    ' GerGeneralScaleIMU overwrites them before they are read.
+                    If (CheckBoxAutoScaleIMU1.Checked And GerGeneralScaleIMU(fTmpIMU1MAX, fTmpIMU1Min)) Then
                         fMax = fTmpIMU1MAX
                         fMin = fTmpIMU1Min
                     Else
@@ -416,7 +414,7 @@ Partial Public Class FrmGoogleEarthKML
             Case "IMU2"
                 strAltitudeMode = GoogleEarthKMLStyleIMU2.AltitudeMode
                 If CheckBoxIMU2.Checked Then
-                    If (CheckBoxAutoScaleIMU2.Checked And GerGeneralScale(fTmpIMU1MAX, fTmpIMU1Min)) Then
+                    If (CheckBoxAutoScaleIMU2.Checked And GerGeneralScaleIMU(fTmpIMU1MAX, fTmpIMU1Min)) Then
                         fMax = fTmpIMU1MAX
                         fMin = fTmpIMU1Min
                     Else
@@ -429,7 +427,7 @@ Partial Public Class FrmGoogleEarthKML
             Case "IMU3"
                 strAltitudeMode = GoogleEarthKMLStyleIMU3.AltitudeMode
                 If CheckBoxIMU3.Checked Then
-                    If (CheckBoxAutoScaleIMU3.Checked And GerGeneralScale(fTmpIMU1MAX, fTmpIMU1Min)) Then
+                    If (CheckBoxAutoScaleIMU3.Checked And GerGeneralScaleIMU(fTmpIMU1MAX, fTmpIMU1Min)) Then
                         fMax = fTmpIMU1MAX
                         fMin = fTmpIMU1Min
                     Else

@@ -5,8 +5,6 @@ Imports ChartFX.WinForms
 Partial Public Class FrmGoogleEarthKML
     Inherits System.Windows.Forms.Form
 
-    Dim iAltLastPoint As Integer
-    Dim iMAGLastPoint As Integer
 
 
     ''' <summary>

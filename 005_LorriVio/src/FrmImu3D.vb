@@ -45,6 +45,10 @@ Public Class FrmImu3D
 		Try
 
 			Delimiter_Load(gSEPARATOR)
+			' The colours chosen with the swatches are read back first.
+			Color_M1.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_Yaw", Color_M1.ForeColor.ToArgb))
+			Color_M2.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_Pitch", Color_M2.ForeColor.ToArgb))
+			Color_M3.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_Roll", Color_M3.ForeColor.ToArgb))
 
 			' A missing setting gives Val("") = 0, so that angle is not read. A stored value
 			' outside the control's range throws, which also skips the remaining positions.

@@ -595,7 +595,6 @@ Partial Class FrmPolyCover
         'DataGridViewPolyPoint
         '
         Me.DataGridViewPolyPoint.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DataGridViewPolyPoint.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
         Me.DataGridViewPolyPoint.Location = New System.Drawing.Point(0, 0)
         Me.DataGridViewPolyPoint.MultiSelect = False
         Me.DataGridViewPolyPoint.Name = "DataGridViewPolyPoint"

@@ -551,6 +551,7 @@ Public Class FrmPolyCover
                 ' off before DataSource, so only the columns from addColumnToDataGridView appear.
                 If gList.Count > 0 Then
                     DataGridViewFilter.AutoGenerateColumns = False
+                    CType(BindingContext(gList), CurrencyManager).Refresh() ' drops the row position left from a longer list
                     DataGridViewFilter.DataSource = gList
                     addColumnToDataGridView()
                 End If
@@ -860,7 +861,7 @@ Public Class FrmPolyCover
     Private Sub DataGridViewFilter_CellValueChanged(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewFilter.CellContentClick
         Try
             If DataGridViewFilter.Columns(e.ColumnIndex).DataPropertyName = "Selected" Then
-                If CBool(DataGridViewFilter.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+                If CBool(DataGridViewFilter.Rows(e.RowIndex).Cells(e.ColumnIndex).EditedFormattedValue) Then
                     DataSelected(e.RowIndex, True)
                 Else
                     DataSelected(e.RowIndex, False)
@@ -1577,6 +1578,7 @@ Public Class FrmPolyCover
             DataGridViewFilter.AutoGenerateColumns = False
             ' Assigning the same list again would not rebind, so the source is cleared first.
             DataGridViewFilter.DataSource = Nothing
+            CType(BindingContext(gList), CurrencyManager).Refresh() ' drops the row position left from a longer list
             DataGridViewFilter.DataSource = gList
             addColumnToDataGridView()
 
@@ -1688,7 +1690,7 @@ Public Class FrmPolyCover
     End Sub
 
     Private Sub DataGridViewPolyPoint_CellEndEdit(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewPolyPoint.CellEndEdit
-        If e.RowIndex > 0 Then
+        If e.RowIndex >= 0 Then
             ' An edited vertex is copied to the polygon series only when both of its cells have
             ' values.
             If Not DataGridViewPolyPoint.Rows(e.RowIndex).Cells(DataGridViewPolyPoint.Columns("Latitude").Index).Value Is Nothing And Not DataGridViewPolyPoint.Rows(e.RowIndex).Cells(DataGridViewPolyPoint.Columns("Longitude").Index).Value Is Nothing Then
@@ -1733,7 +1735,7 @@ Public Class FrmPolyCover
 
                 DataGPSitem = ArrayList.Item(iCounter)
                 If DataGPSitem.Selected Then
-                    DataSelected(DataGPSitem.Index, False)
+                    DataSelected(iCounter, False)
                     ArrayList.RemoveAt(iCounter)
                 Else
                     iCounter = iCounter + 1
@@ -1748,6 +1750,7 @@ Public Class FrmPolyCover
                     DataGridViewFilter.DataSource = Nothing
                     DataGridViewFilter.Rows.Clear()
                     addColumnToDataGridView()
+                    CType(BindingContext(ArrayList), CurrencyManager).Refresh() ' drops the row position left from a longer list
                     DataGridViewFilter.DataSource = ArrayList
                     DataGridViewFilter.Update()
                 End If

@@ -226,6 +226,11 @@ Partial Public Class FrmSignFlip
                     iSearchColumn2 = -1
                 End If
 
+                ' With both, the later result moves one place on for the column inserted before it.
+                If iSearchColumn1 <> -1 And iSearchColumn2 <> -1 Then
+                    If iSearchColumn2 > iSearchColumn1 Then iSearchColumn2 = iSearchColumn2 + 1 Else iSearchColumn1 = iSearchColumn1 + 1
+                End If
+
             Else
                 ' Otherwise InsertPosition is read as a 1-based column number and turned into a
                 ' 0-based index. The second result goes right after the first, or at the insert
@@ -380,9 +385,9 @@ Partial Public Class FrmSignFlip
             End If
             Dim temList() As String = strData.Trim.Split(strSplitter(0))
             Dim NewList() As String
-            ' NewList starts at the source field count and grows by one slot for each result
-            ' position in use.
-            Array.Resize(NewList, temList.Length)
+            ' NewList holds the source fields and one slot for each result position in use. It is
+            ' sized before either result is placed, as the first may go after the second.
+            Array.Resize(NewList, temList.Length + IIf(iResultIdx1 >= 0, 1, 0) + IIf(iResultIdx2 >= 0, 1, 0))
             ' Equal positions would put both results in one slot, so the second is moved one place
             ' right. Both negative has already returned above.
             If iResultIdx2 = iResultIdx1 Then
@@ -398,7 +403,6 @@ Partial Public Class FrmSignFlip
                 Else
                     strTemp = temList(iIndex1)
                 End If
-                Array.Resize(NewList, NewList.Length + 1)
                 NewList(iResultIdx1) = strTemp
             End If
 
@@ -412,7 +416,6 @@ Partial Public Class FrmSignFlip
                 Else
                     strTemp2 = temList(iIndex2)
                 End If
-                Array.Resize(NewList, NewList.Length + 1)
                 NewList(iResultIdx2) = strTemp2
             End If
 
@@ -427,11 +430,11 @@ Partial Public Class FrmSignFlip
                     Do Until (j <> iResultIdx1) And (j <> iResultIdx2)
                         j = j + 1
                     Loop
-                ElseIf iResultIdx1 > 0 Then
+                ElseIf iResultIdx1 >= 0 Then
                     Do Until j <> iResultIdx1
                         j = j + 1
                     Loop
-                ElseIf iResultIdx2 > 0 Then
+                ElseIf iResultIdx2 >= 0 Then
                     Do Until j <> iResultIdx2
                         j = j + 1
                     Loop

@@ -13,8 +13,9 @@ Module Functions1
     Public Property gSEPARATOR As Char 'usually ","
         Get
             ' The backing Char holds Chr(0) until first use. The registry Delimiter value, a space
-            ' by default, is then read once and cached, and setting the property writes it back.
-            If gSEPARATOR_value = Chr(0) Or gSEPARATOR_value = "" Then gSEPARATOR_value = GetSetting(DataFormat.RegProductName, "Setting", "Delimiter", " "c)(0)
+            ' by default (or when it reads back empty), is then read once and cached, and setting
+            ' the property writes it back.
+            If gSEPARATOR_value = Chr(0) Or gSEPARATOR_value = "" Then gSEPARATOR_value = (GetSetting(DataFormat.RegProductName, "Setting", "Delimiter", " "c) & " ")(0)
             Return gSEPARATOR_value
         End Get
         Set(value As Char)
@@ -30,6 +31,8 @@ Module Functions1
     Public gvPLOTPEN
     Public gintXSCROLL As Short
 
+    Public Const HWND_TOPMOST As Integer = -1
+    Public Const SWP_SHOWWINDOW As Integer = &H40
     Public Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
     Public Declare Function GetWindowsDirectory Lib "kernel32" Alias "GetWindowsDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     Public Declare Function MapVirtualKey Lib "user32" Alias "MapVirtualKeyA" (ByVal wCode As Integer, ByVal wMapType As Integer) As Integer

@@ -120,9 +120,9 @@ Partial Public Class GridUI
         ' Zone is taken from the first vertex only and CInt rounds rather than truncates, e.g.
         ' longitude 151 gives 337 / 6 ≈ 56.2, so zone 56. Latitude 0 or above selects the northern
         ' variant.
-        Dim utm As GeoAPI.CoordinateSystems.IProjectedCoordinateSystem = ProjNet.CoordinateSystems.ProjectedCoordinateSystem.WGS84_UTM(CInt(((polygon(0).Lng - -186) / 6)), If(polygon(0).Lat < 0, False, True))
+        Dim utm As ProjNet.CoordinateSystems.ProjectedCoordinateSystem = ProjNet.CoordinateSystems.ProjectedCoordinateSystem.WGS84_UTM(CInt(((polygon(0).Lng - -186) / 6)), If(polygon(0).Lat < 0, False, True))
 
-        Dim trans As GeoAPI.CoordinateSystems.Transformations.ICoordinateTransformation = ctfac.CreateFromCoordinateSystems(wgs84, utm)
+        Dim trans As ProjNet.CoordinateSystems.Transformations.ICoordinateTransformation = ctfac.CreateFromCoordinateSystems(wgs84, utm)
 
         Dim prjarea As Double = 0
         Dim prjareax1 As Double = 0

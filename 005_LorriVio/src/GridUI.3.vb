@@ -3,12 +3,6 @@ Imports GMap.NET
 Partial Public Class GridUI
     Inherits System.Windows.Forms.Form
 
-    Private Property CHK_internals As CheckBox
-
-    Private Property chk_grid As CheckBox
-
-    Private Property chk_markers As CheckBox
-
     Private Sub ButtonPolygonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPolygonSave.Click, SavePolygonToolStripMenuItem.Click
         If drawnpolygon.Points.Count > 0 Then
             Using sf As New SaveFileDialog

@@ -221,7 +221,7 @@ Partial Public Class RealTimeNavi
             Dim tempLocationUtm As New utmpos(tempLocationV3)
 
             Dim redraw As Boolean = False
-            Dim i As Integer = 0
+            Dim i As Integer = -1
             For Each temploc As Locationwp In grid
                 i = i + 1
                 ' Only waypoints not yet passed are tested, so each one is marked once and then
@@ -238,7 +238,7 @@ Partial Public Class RealTimeNavi
                         If CheckBoxReachedWP.Checked Then
 
                             Dim comCell As DataGridViewTextBoxCell = TryCast(Commands.Rows(i).Cells(Commands.Columns("Index").Index), DataGridViewTextBoxCell)
-                            Dim data As String = strComment + "WP-" + comCell.ToString
+                            Dim data As String = strComment + "WP-" + CStr(comCell.Value)
                             InsertMarkToData(data)
 
                         End If

@@ -291,19 +291,19 @@ Partial Public Class RealTimeNavi
         Close()
     End Sub
     ''' <summary>
-    ''' Reads the private charPos and charLen fields of StreamReader by reflection, so it depends on
-    ''' those field names existing in the runtime's StreamReader. The result is the offset of the
+    ''' Reads the private charPos and charLen fields of StreamReader by reflection (_charPos and
+    ''' _charLen on Mono). The result is the offset of the
     ''' next unread character: BaseStream.Position minus the decoded characters in the buffer plus
     ''' those already consumed. For example, Position 1024, charLen 1024 and charPos 10 give 10.
     ''' This matches a byte offset only while each character took one byte.
     ''' </summary>
     Private Function GetStreamReaderCharpos(ByVal s As StreamReader) As Long
         ' Retrieve the StreamReader's private charPos field value
-        Dim iCharPos As Integer = DirectCast(s.[GetType]().InvokeMember("charPos", BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.[Public] _
+        Dim iCharPos As Integer = DirectCast(s.[GetType]().InvokeMember(If(Type.GetType("Mono.Runtime") Is Nothing, "charPos", "_charPos"), BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.[Public] _
              Or BindingFlags.NonPublic Or BindingFlags.GetField, Nothing, s, Nothing), Integer)
 
         ' Retrieve the private charLen field
-        Dim iCharLen As Integer = DirectCast(s.[GetType]().InvokeMember("charLen", BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.[Public] Or _
+        Dim iCharLen As Integer = DirectCast(s.[GetType]().InvokeMember(If(Type.GetType("Mono.Runtime") Is Nothing, "charLen", "_charLen"), BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.[Public] Or _
                   BindingFlags.NonPublic Or BindingFlags.GetField, Nothing, s, Nothing), Integer)
         ' Return the true value
         Return (s.BaseStream.Position - iCharLen + iCharPos)

@@ -203,7 +203,8 @@ SAVEAS:
                         ' Scales the bytes read since the base point onto the bar range with
                         ' integer division. Example: Minimum 0, Maximum 100, base 200, end 1200,
                         ' position 700 gives 500 * 100 \ 1000 = 50.
-                        ToolStripProgressBarResult.Value = ToolStripProgressBarResult.Minimum + (SR.BaseStream.Position - FileBasePoint) * (ToolStripProgressBarResult.Maximum - ToolStripProgressBarResult.Minimum) \ (FileEndPoint - FileBasePoint)
+                        ' The reader runs ahead of the line, so the value is capped at Maximum.
+                        ToolStripProgressBarResult.Value = Math.Min(ToolStripProgressBarResult.Maximum, ToolStripProgressBarResult.Minimum + (SR.BaseStream.Position - FileBasePoint) * (ToolStripProgressBarResult.Maximum - ToolStripProgressBarResult.Minimum) \ (FileEndPoint - FileBasePoint))
                     End While
                     ToolStripStatusLabelResult.Text = "Convertion is finished."
                     bConvertSucc = True
@@ -334,6 +335,14 @@ SAVEAS:
         Me.Focus()
     End Sub
 
+    Private Sub DelimiterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelimiterToolStripMenuItem.Click
+        frmDelimiter.ShowDialog()
+        bFileLoaded = LoadMainMenuFile()
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
 
     Private Sub WordWrapToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WordWrapToolStripMenuItem.Click
         Me.RichTextReference.WordWrap = WordWrapToolStripMenuItem.Checked

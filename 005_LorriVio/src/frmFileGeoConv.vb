@@ -245,7 +245,7 @@ Friend Class frmFileGeoConv
                     ' No datum check is needed here: comConvert_Click already rejects UTM to UTM
                     ' when both datums are the same, so Molodensky always runs with different
                     ' ellipsoids.
-                    UTMXYToLatLon(Coord1, Coord2, zone, southhemi, sm_a, sm_b)
+                    UTMXYToLatLon(Coord1, Coord2, Val(txtZone.Text), southhemi, sm_a, sm_b)
                     Coord1 = RadToDeg(latlon(0))
                     Coord2 = RadToDeg(latlon(1))
                     NewLatLon = Molodensky(CDbl(Coord1), CDbl(Coord2), 1, sm_a, 1 / inv_f, sm_EccSquared, sm_aTO - sm_a, 1 / inv_fTO - 1 / inv_f, _

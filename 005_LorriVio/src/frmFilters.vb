@@ -141,7 +141,7 @@ Err_Renaming:   'can not rename file
                 myPOINT = 1
                 Do While Not EOF(MyFile) And (myPOINT < 5)
                     MyLineTEMP = LineInput(MyFile)
-                    If SplitLine(MyLineTEMP, gSEPARATOR, -1) <> "No Delimiter" Then
+                    If SplitLine(MyLineTEMP, gSEPARATOR, -1)(0) <> "No Delimiter" Then
                         ' Preset so a failed split leaves a non-numeric value and the line is
                         ' skipped.
                         DummyData(CInt(myPOINT)) = "XXX"
@@ -180,7 +180,7 @@ Err_Renaming:   'can not rename file
                 Do While Not EOF(MyFile)
                     MyLine = LineInput(MyFile)
                     ProgressBar1.Value = Seek(MyFile)
-                    If SplitLine(MyLine, gSEPARATOR, -1) <> "No Delimiter" Then
+                    If SplitLine(MyLine, gSEPARATOR, -1)(0) <> "No Delimiter" Then
                         DummyData(0) = "xxx"
                         DummyData(0) = SplitLine(MyLine, gSEPARATOR, -1)(ComboField.SelectedIndex)
                     Else
@@ -325,7 +325,7 @@ Err_Renaming:    'can not rename file
 Error_Line:
                 MyLineTEMP = LineInput(MyFile)
                 On Error Resume Next
-                If SplitLine(MyLineTEMP, gSEPARATOR, -1) <> "No Delimiter" Then
+                If SplitLine(MyLineTEMP, gSEPARATOR, -1)(0) <> "No Delimiter" Then
                     ' The slot is set to "xxx" first so that, if the split or column index fails
                     ' under Resume Next, it keeps a non-numeric value and the line is skipped as
                     ' text instead of reusing an old sample.
@@ -392,7 +392,7 @@ Middle:
                     MyLine = LineInput(MyFile)
                     ProgressBar1.Value = Seek(MyFile)
                     On Error Resume Next
-                    If SplitLine(MyLine, gSEPARATOR, -1) <> "No Delimiter" Then
+                    If SplitLine(MyLine, gSEPARATOR, -1)(0) <> "No Delimiter" Then
                         DummyData((WEIGHTS - 1) / 2) = "xxx"
                         DummyData((WEIGHTS - 1) / 2) = SplitLine(MyLine, gSEPARATOR, -1)(ComboField.SelectedIndex)
                     Else

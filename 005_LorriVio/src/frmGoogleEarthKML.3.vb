@@ -860,7 +860,7 @@ Partial Public Class FrmGoogleEarthKML
                         Exit While
                     End If
 
-                    SetGenerateProgressBar(fsFast.BaseStream.Position)
+                    SetGenerateProgressBar(Math.Min(fsFast.BaseStream.Position, FileEndPointer))
 
                     strReadLine = fsFast.ReadLine()
 
@@ -1165,6 +1165,7 @@ Partial Public Class FrmGoogleEarthKML
                     ' addColumnToDataGridView appear.
                     DataGridViewKML.AutoGenerateColumns = False
 
+                    CType(BindingContext(gList), CurrencyManager).Refresh() ' drops the row position left from a longer list
                     DataGridViewKML.DataSource = gList
                     addColumnToDataGridView()
 

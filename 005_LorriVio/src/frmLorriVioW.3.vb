@@ -11,7 +11,7 @@ Partial Public Class frmLorriVioW
     Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "
-	Public WithEvents SerialPort1 As System.IO.Ports.SerialPort
+	Public WithEvents SerialPort1 As MonoPorts.SerialPort
 #End Region
 
     ''' <summary>

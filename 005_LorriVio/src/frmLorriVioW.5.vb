@@ -58,7 +58,7 @@ Partial Public Class frmLorriVioW
 			'''''' Select Folders to ZIP
 TRY_AGAIN: 
 			CommonDialog1Save.FileName = ZalraLin1.BrowseForFolder(Me.Handle.ToInt32(), "Select folder(s) to zip")
-			If CommonDialog1Open.FileName = "" Then
+			If CommonDialog1Save.FileName = "" Then
 				' 32755 is raised so the handler exits without a message.
 				Err.Raise(32755)
 			End If
@@ -77,7 +77,7 @@ TRY_AGAIN:
 			
 		End If
 		
-		GetFileAndFolder(CommonDialog1Open.FileName)
+		GetFileAndFolder(CommonDialog1Save.FileName)
 		ZalraLin1.Action = ObreRa.saxAction.zalraLin_ADD
 		System.Windows.Forms.Application.DoEvents()
 		frmZipProgress.Show()

@@ -87,7 +87,7 @@ Partial Public Class frmLorriVioW
         frmMagGraph.BringToFront()
         frmMagGraph.Activate()
         If (frmMagGraph.WindowState = FormWindowState.Minimized) Then
-            frmPlot.WindowState = FormWindowState.Normal
+            frmMagGraph.WindowState = FormWindowState.Normal
         End If
     End Sub
 
@@ -459,10 +459,9 @@ Partial Public Class frmLorriVioW
                 Call HandleHighSpeedTransfer("", False)
             End If
             Try
-                ' With a raised threshold and no events during the interval, fewer bytes than the
-                ' threshold can sit unread, because DataReceived will not fire for them. They are
-                ' read here, but not while a read is already running.
-                If SerialPort1.IsOpen AndAlso (gHealthyCount = 0 And Not SerialPort1.ReceivedBytesThreshold = 1 And SerialPort1.BytesToRead > 0 And Not PortListening) Then
+                ' With no events during the interval (a raised threshold, or a runtime that never raises
+                ' DataReceived), waiting bytes are read here, but not while a read is already running.
+                If SerialPort1.IsOpen AndAlso (gHealthyCount = 0 And SerialPort1.BytesToRead > 0 And Not PortListening) Then
                     Try
                         ClosingPort = True
                         HandleSerialData()
@@ -610,7 +609,6 @@ Partial Public Class frmLorriVioW
         Call SetStatusBarValue("Rcvd: " & FormatNumber(RCVD, 0), 0)
     End Sub
 
-    Private Delegate Sub SetStatusBarStatusCallback(ByVal [text] As String, ByVal [panel] As Integer)
     Public Sub SetStatusBarValue(ByVal text As String, ByVal panel As Integer)
         Try
 

@@ -10,11 +10,6 @@ Partial Public Class frmLorriVioW
     Inherits System.Windows.Forms.Form
 
     ' USB notification events 
-    Public Structure DEV_BROADCAST_PORT
-        Public lSize As Integer
-        Public lDevicetype As Integer
-        Public lReserved As Integer
-    End Structure
     ''' <summary>
     ''' The three 32-bit fields, in this order, match the size, device type and reserved fields of
     ''' the Windows device broadcast header. Keep the layout if it is read from a message pointer.

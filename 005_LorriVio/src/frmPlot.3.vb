@@ -357,7 +357,7 @@ Missing:
         End If
     End Function
 
-    Private Sub Frame1_MouseMove(ByRef Button As Short, ByRef Shift As Short, ByRef x As Single, ByRef y As Single)
+    Private Sub Frame1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Frame1.MouseMove
 
         If frmArrows.Visible = True Then
             frmArrows.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(CDbl(Me.Top)) + VB6.PixelsToTwipsY(CDbl(Me.Height)) - VB6.PixelsToTwipsY(CDbl(frmArrows.Height)) - 100)

@@ -5,7 +5,6 @@ Partial Friend Class frmPlot
     Inherits System.Windows.Forms.Form
 
 #Region "Constants"
-	Const Black As Integer = 1
 #End Region
 
 #Region "Class Variables"

@@ -83,7 +83,10 @@ Friend Class frmProgrammableBase
                     ' stays empty after 2 seconds and the code falls through to the "no
                     ' confirmation" message at L0.
                     If frmLorriVioW.SerialPort1.BytesToRead = 4 Then
-                        RECIVED = frmLorriVioW.SerialPort1.ReadExisting()
+                        ' Read as bytes: the port's ASCII encoding would turn a byte above 127 into "?".
+                        Dim R(3) As Byte
+                        frmLorriVioW.SerialPort1.Read(R, 0, 4)
+                        RECIVED = System.Text.Encoding.GetEncoding(28591).GetString(R)
                         Exit Do
                     End If
                 Loop
@@ -92,13 +95,13 @@ Friend Class frmProgrammableBase
                 If RECIVED.Length > 0 Then
                     ' The four reply bytes are weighted 2^24, 65536, 256 and 1, so reply character
                     ' 0 is the most significant and character 3 the least.
-                    If Sum <> Hex(RECIVED.Chars(3)) + (Hex(RECIVED.Chars(2)) * 256) + (Hex(RECIVED.Chars(1)) * 65536) + (Hex(RECIVED.Chars(0)) * 2 ^ 24) Then
+                    If Sum <> AscW(RECIVED.Chars(3)) + (AscW(RECIVED.Chars(2)) * 256) + (AscW(RECIVED.Chars(1)) * 65536) + (AscW(RECIVED.Chars(0)) * 2 ^ 24) Then
                         MsgBox("Error transmitting the Base Schedule file." & Chr(13) & Chr(10) & "Checksum miss-match." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Please verify the data or transmit the file again.")
                         Text1.Text = "Error transmitting the Base Schedule file." & Chr(13) & Chr(10) & "Checksum miss-match." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Please verify the data or transmit the file again."
                         Command1.Text = "&Exit"
                         Exit Sub
                     End If
-                    If Sum = Hex(RECIVED.Chars(3)) + (Hex(RECIVED.Chars(2)) * 256) + (Hex(RECIVED.Chars(1)) * 65536) + (Hex(RECIVED.Chars(0)) * 2 ^ 24) Then
+                    If Sum = AscW(RECIVED.Chars(3)) + (AscW(RECIVED.Chars(2)) * 256) + (AscW(RECIVED.Chars(1)) * 65536) + (AscW(RECIVED.Chars(0)) * 2 ^ 24) Then
                         Text1.Text = "Checksum " & Hex(Sum) & " verified." & Chr(13) & Chr(10) & "Data succesfully transferred."
                         Command1.Text = "&Exit"
                         Exit Sub

@@ -44,6 +44,11 @@ Public Class frmRealTime
             Try
 
                 Delimiter_Load(gSEPARATOR)
+                ' The colours chosen with the swatches are read back first.
+                Color_M1.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_M1", Color_M1.ForeColor.ToArgb))
+                Color_M2.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_M2", Color_M2.ForeColor.ToArgb))
+                Color_M3.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_M3", Color_M3.ForeColor.ToArgb))
+                Color_M4.ForeColor = Color.FromArgb(GetSetting(Me.ProductName, "Defaults", "Color_M4", Color_M4.ForeColor.ToArgb))
 
                 ' Val of a missing setting gives 0, which turns that reading off. A stored value
                 ' outside the control's range throws, and the positions after it stay unset.

@@ -37,7 +37,7 @@ Partial Class frmReceiveDGPS
         Me.mnuHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuHTMLHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuReadme = New System.Windows.Forms.ToolStripMenuItem
-        Me.MSCommDGPS1 = New System.IO.Ports.SerialPort(Me.components)
+        Me.MSCommDGPS1 = New MonoPorts.SerialPort(Me.components)
         Me.MainMenu1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -128,6 +128,6 @@ Partial Class frmReceiveDGPS
         Me.PerformLayout()
 
     End Sub
-	Friend WithEvents MSCommDGPS1 As System.IO.Ports.SerialPort
+	Friend WithEvents MSCommDGPS1 As MonoPorts.SerialPort
 #End Region 
 End Class

@@ -30,7 +30,7 @@ Partial Class frmUTM
         Me.CommonDialog1Open = New System.Windows.Forms.OpenFileDialog
         Me.MainMenu1 = New System.Windows.Forms.MenuStrip
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.MSCommUpgrade1 = New System.IO.Ports.SerialPort(Me.components)
+        Me.MSCommUpgrade1 = New MonoPorts.SerialPort(Me.components)
         Me.Check1 = New System.Windows.Forms.CheckBox
         Me.Text1 = New System.Windows.Forms.TextBox
         Me.lblCommand = New System.Windows.Forms.Label
@@ -148,7 +148,7 @@ Partial Class frmUTM
         Me.PerformLayout()
 
     End Sub
-	Friend WithEvents MSCommUpgrade1 As System.IO.Ports.SerialPort
+	Friend WithEvents MSCommUpgrade1 As MonoPorts.SerialPort
 	Public WithEvents Check1 As System.Windows.Forms.CheckBox
 	Public WithEvents Text1 As System.Windows.Forms.TextBox
 	Public WithEvents Command1 As System.Windows.Forms.Button
