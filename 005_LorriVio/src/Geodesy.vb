@@ -4,7 +4,9 @@ Imports System.Math
 ' Geodesy for frmGeoConv, frmFileGeoConv and frmDefineDatum: UTM (transverse Mercator series) and the
 ' standard Molodensky datum shift. Datum shifts are local to WGS84 in metres.
 Public Module Geodesy
-    Public x, y, zone, Lat, Lon, Alt As Double
+    Public x, y, Lat, Lon, Alt As Double
+    ' frmFileGeoConv also stores the zone box's text here, which may be empty.
+    Public zone As Object
     Public southhemi As Boolean
     Public latlon(1), xy(1) As Double
     Public sm_a, sm_b, inv_f, sm_EccSquared, dx, dy, dz As Double
