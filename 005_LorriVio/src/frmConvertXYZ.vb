@@ -154,11 +154,11 @@ SAVEAS:
                 strTemp = SR.ReadLine
                 lngCount = strTemp.Length
                 While Not strTemp Is Nothing And lngCount < FileBasePoint
-                    lngCount = lngCount + strTemp.Length
                     If strTemp.ToLower.Contains(TextBoxLineMarker.Text.ToLower) Then
                         swResult.WriteLine(strTemp.Replace("/", ""))
                     End If
                     strTemp = SR.ReadLine
+                    lngCount = lngCount + Len(strTemp)
                 End While
                 ' The reader has already buffered text past this point, so that buffer must be
                 ' dropped before moving the base stream, or the next ReadLine would return stale
@@ -171,7 +171,7 @@ SAVEAS:
 
 
                     While Not strTemp Is Nothing
-                        lngCount = lngCount + strTemp.Length
+                        lngCount = lngCount + strTemp.Length + 2
                         ' Rows before the first data line are not written. The first data line
                         ' itself sets the flag and is written in the same pass. The last data line
                         ' is written before the loop exits.
@@ -184,7 +184,7 @@ SAVEAS:
                                 ' With a known end offset, a row only counts as the last data line
                                 ' once the running character count reaches that offset, so an
                                 ' identical row earlier in the file does not stop output. The
-                                ' count excludes line terminators.
+                                ' count adds a two-character CR LF per line.
                                 If FileEndPoint <> 0 Then
                                     If lngCount >= FileEndPoint Then
                                         If Trim(strTemp) = Trim(ENDDataline) Then bBottomSkiped = True
