@@ -153,8 +153,8 @@ Public Class FileTools2Tests
     End Sub
 
     <Fact>
-    Public Sub SignFlipYawConditionsCombineWithAndOrAndToggleOff()
-        Dim f = SignFlip()
+    Public Sub SignFlipYawAndOrThenBothChannelsAtColumnOne()
+        Dim f = SignFlip(ip2:=4)
         f.ComboBoxOperator1.SelectedIndex = 4
         f.TextBoxYawValue1.Text = "100"
         f.ComboBoxOperator2.SelectedIndex = 5
@@ -169,7 +169,12 @@ Public Class FileTools2Tests
         Assert.False(f.RadioButtonAnd.Checked OrElse f.RadioButtonOr.Checked)
         f.ButtonYawDeselect.PerformClick()
         Assert.Equal({0, 3}, Picked(f))
-        f.Close()
+        f.InsertPosition.SelectedIndex = 0
+        Assert.Equal({"/GSM-19 airborne", "/line 10",
+                      "-50000.10,-0012.50,45.10,-75.20,010.0,50000.10,0012.50",
+                      "50001.20,0013.50,45.11,-75.21,190.0,50001.20,0013.50",
+                      "50002.30,0014.50,45.12,-75.22,185.0,50002.30,0014.50",
+                      "-50003.40,-0015.50,45.13,-75.23,015.0,50003.40,0015.50", ""}, Apply(f))
     End Sub
 
     Private Shared Sub ClickPoint(c As Chart, p As Integer)
