@@ -117,10 +117,9 @@ Partial Public Class GridUI
 
         Dim wgs84 As ProjNet.CoordinateSystems.GeographicCoordinateSystem = ProjNet.CoordinateSystems.GeographicCoordinateSystem.WGS84
 
-        ' Zone is taken from the first vertex only and CInt rounds rather than truncates, e.g.
-        ' longitude 151 gives 337 / 6 ≈ 56.2, so zone 56. Latitude 0 or above selects the northern
-        ' variant.
-        Dim utm As ProjNet.CoordinateSystems.ProjectedCoordinateSystem = ProjNet.CoordinateSystems.ProjectedCoordinateSystem.WGS84_UTM(CInt(((polygon(0).Lng - -186) / 6)), If(polygon(0).Lat < 0, False, True))
+        ' Zone is taken from the first vertex only, e.g. longitude 151 gives 337 / 6 ≈ 56.2, so
+        ' zone 56. Latitude 0 or above selects the northern variant.
+        Dim utm As ProjNet.CoordinateSystems.ProjectedCoordinateSystem = ProjNet.CoordinateSystems.ProjectedCoordinateSystem.WGS84_UTM(Int(((polygon(0).Lng - -186) / 6)), If(polygon(0).Lat < 0, False, True))
 
         Dim trans As ProjNet.CoordinateSystems.Transformations.ICoordinateTransformation = ctfac.CreateFromCoordinateSystems(wgs84, utm)
 

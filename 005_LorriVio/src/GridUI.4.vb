@@ -405,7 +405,8 @@ Partial Public Class GridUI
         currentrow = Integer.Parse(inputvalue)
         ' The new waypoint goes at MouseDownStart, the point where the mouse was pressed before
         ' the menu opened.
-        AddWPToMapFromMap(MouseDownStart.Lat, MouseDownStart.Lng, sDefaultAlt, Commands)
+        ChangeCellValue(currentrow, "", MouseDownStart.Lat, MouseDownStart.Lng, sDefaultAlt, False, Commands)
+        RedrawKml()
     End Sub
 
     Private Sub DeleteWayPointToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteWayPointToolStripMenuItem.Click

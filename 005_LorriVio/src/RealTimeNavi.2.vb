@@ -32,8 +32,7 @@ Partial Public Class RealTimeNavi
 
     Private gRealGraphInterval As Long = 1000  '用于实时画波形的更新时间间隔ms
     ''' <summary>
-    ''' Derived from the interval: 1000 / 1000 ms gives 1 update per second, and any interval above
-    ''' 1000 ms floors to 0.
+    ''' Derived from the interval: 1000 / 1000 ms gives 1 update per second.
     ''' </summary>
     Private UPDATE_RATE As Integer = Math.Floor(1000 / gRealGraphInterval)
 

@@ -28,8 +28,8 @@ Partial Public Class RealTimeNavi
                 gRealGraphInterval = CInt(sTemp)
                 PicTimer1.Interval = CInt(gRealGraphInterval)
                 ' This gives updates per second, floored: 200 ms gives 5, 300 ms gives 3, and
-                ' anything over 1000 ms gives 0.
-                UPDATE_RATE = Math.Floor(1000 / gRealGraphInterval)
+                ' anything over 1000 ms gives 1.
+                UPDATE_RATE = Math.Max(1, Math.Floor(1000 / gRealGraphInterval))
                 ' Only a running timer is restarted. A stopped one stays stopped with the new
                 ' interval.
                 If PicTimer1.Enabled = True Then
