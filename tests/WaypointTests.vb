@@ -21,7 +21,10 @@ Public Class WaypointTests
         End Sub
         Private Sub Tick_Tick(ByVal s As Object, ByVal e As EventArgs) Handles tick.Tick
             For Each f In Application.OpenForms.Cast(Of Form)().ToArray()
-                If f.Visible AndAlso f.Modal AndAlso (all OrElse Not {"MessageBoxForm", "DialogForm"}.Contains(f.GetType().Name)) Then act(f)
+                Try
+                    If f.Visible AndAlso f.Modal AndAlso (all OrElse Not {"MessageBoxForm", "DialogForm"}.Contains(f.GetType().Name)) Then act(f)
+                Catch ' not ready yet: the next tick tries again
+                End Try
             Next
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
