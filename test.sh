@@ -4,13 +4,14 @@ set -e
 cd "$(dirname "$0")"
 dotnet build tests/LorriVio.Tests.vbproj -nologo -v q
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+xml=$(mktemp --suffix=.xml)
 set +e
-MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml /tmp/lorrivio-tests.xml
+MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
 rc=$?
 set -e
-python3 - <<'PY'
-import xml.etree.ElementTree as E
-a = E.parse('/tmp/lorrivio-tests.xml').getroot().find('assembly')
+python3 - "$xml" <<'PY'
+import sys, xml.etree.ElementTree as E
+a = E.parse(sys.argv[1]).getroot().find('assembly')
 print(f"{int(a.get('passed'))} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed, {a.get('skipped')} skipped")
 PY
 exit $rc

@@ -250,6 +250,9 @@ L4:
         FileClose()
         ' This makes a reopened form start again at validation.
         NEXTstep = 0
+        CommOPEN.Enabled = True
+        mnuOpen.Enabled = True
+        mnuDelimiter.Enabled = True
     End Sub
 	
     Sub mnuDelimiter_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuDelimiter.Click
