@@ -54,7 +54,7 @@ Partial Public Class frmLorriVioW
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         If RichTextBox1.SelectedText <> "" Then
             checkPrint = RichTextBox1.Print(checkPrint, RichTextBox1.SelectionStart + RichTextBox1.SelectedText.Length, e)
-            Length = RichTextBox1.SelectedText.Length
+            Length = RichTextBox1.SelectionStart + RichTextBox1.SelectedText.Length
         Else
             checkPrint = RichTextBox1.Print(checkPrint, RichTextBox1.TextLength, e)
             Length = RichTextBox1.TextLength

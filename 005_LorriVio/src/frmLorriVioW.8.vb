@@ -74,7 +74,7 @@ Partial Public Class frmLorriVioW
                 Dim st As New Text.StringBuilder
                 Dim sTr As IO.StreamReader = System.IO.File.OpenText(strFileName)
                 Try
-                    Dim LineText As String
+                    Dim LineText As String = sTr.ReadLine
                     Dim lpreviousloc As Long = 0
                     Dim loc As Long = 0
                     Dim lLineLength As Long = 0
@@ -82,7 +82,6 @@ Partial Public Class frmLorriVioW
                     ' Loading normally stops at end of file or when the user declines. This guard
                     ' compares the character count with the file's byte length.
                     Do While loc < pFileInfo.Length
-                        LineText = sTr.ReadLine
                         lLineLength = 0
                         lpreviousloc = loc
                         st.Length = 0
