@@ -1,5 +1,5 @@
-' Answers the modal windows a handler opens while a test drives it: message boxes (the answer given, OK
-' otherwise) and Mono's file dialogs (the next path given). Every text shown is kept in Shown.
+' Answers the modal windows a handler opens while a test drives it: message boxes (the button of the answer
+' given, OK otherwise) and Mono's file dialogs (the next path given). Every text shown is kept in Shown.
 Imports System.Reflection
 
 Public Class ModalDriver
@@ -24,8 +24,8 @@ Public Class ModalDriver
             Select Case f.GetType().Name
                 Case "MessageBoxForm"
                     Shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f)))
-                    Dim wanted = If(HasButton(f, answer), answer, DialogResult.OK)
-                    f.DialogResult = wanted
+                    Dim button = FindAll(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answer.ToString())
+                    If button IsNot Nothing Then button.PerformClick() Else f.DialogResult = DialogResult.OK
                 Case "DialogForm"
                     Dim box = FindAll(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.Name = "" AndAlso c.Parent Is f)
                     If paths.Count = 0 Then
@@ -39,10 +39,6 @@ Public Class ModalDriver
             End Select
         Next
     End Sub
-
-    Private Shared Function HasButton(ByVal f As Form, ByVal result As DialogResult) As Boolean
-        Return FindAll(f).OfType(Of Button)().Any(Function(b) b.DialogResult = result)
-    End Function
 
     Private Shared Function FindAll(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(FindAll(x)))
