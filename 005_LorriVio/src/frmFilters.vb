@@ -319,7 +319,7 @@ Err_Renaming:    'can not rename file
             Seek(MyFile, MARK)
             ' Cancel or Stop sets Comm1 to "GET OUT". The DoEvents at the end of each pass lets
             ' that click run, and the loop ends at the next test.
-            Do While Not EOF(MyFile) And (Comm1.Text = "&Stop")
+            Do While Comm1.Text = "&Stop"
                 myPOINT = 1
                 GoTo Middle
 Error_Line:
@@ -400,13 +400,14 @@ Middle:
                     End If
                     ' Text lines between data lines are copied unchanged, so the output keeps the
                     ' input's layout.
-                    If Not IsNumeric(DummyData((WEIGHTS - 1) / 2)) And Not EOF(MyFile) Then 'this is text
+                    If Not IsNumeric(DummyData((WEIGHTS - 1) / 2)) Then 'this is text
                         PrintLine(DummyFile, MyLine)
-                    ElseIf Not EOF(MyFile) Then 'it is numeric
+                    Else 'it is numeric
                         DummyData((WEIGHTS - 1) / 2) = Val(DummyData((WEIGHTS - 1) / 2))
                         Exit Do
                     End If
                 Loop
+                If Not IsNumeric(DummyData((WEIGHTS - 1) / 2)) Then Exit Do
                 MARK = Seek(MyFile)
                 ProgressBar1.Value = Seek(MyFile)
                 System.Windows.Forms.Application.DoEvents()
@@ -469,6 +470,7 @@ Middle:
         ' A result of "NADA" means no data: the file is closed and the button stays on Open File.
         If MyLine = "NADA" Then FileSystem.FileClose(MyFile) : Exit Sub
         GetEntry(MyLine)
+        Seek(MyFile, 1)
         Comm1.Text = "&Start"
 Err_Handler:
     End Sub

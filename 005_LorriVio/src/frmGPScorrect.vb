@@ -188,8 +188,9 @@ OpenBad:
                     lineInp = LineInput(fileNum)
                     If Not lineInp.StartsWith("/") And lineInp <> "" Then Exit Do
                 Loop
-                ' This line is used only as the starting reference position for the first heading.
-                lineInp = LineInput(fileNum)
+                ' The first data line has no heading yet, so it is written as read and is the
+                ' starting reference position.
+                PrintLine(fileNumS, lineInp)
                 ' The split index equals the combo index because GetEntry inserts fields in split
                 ' order. An unselected combo gives -1, and the resulting exception ends
                 ' processing.

@@ -569,7 +569,7 @@ ExitSaveAs:
                     w1 = Val(Dataline(samples).Split(gSEPARATOR)(loc(3)))
                 End If
                 'Do interpolate and write to the file
-                For i = 0 To samples - 1
+                For i = 0 To If(EOF(fileNum), samples, samples - 1)
                     newstr = Dataline(i)
                     If loc(0) <> -1 Then
                         ' Example: samples = 5, x = 10, x1 = 20 gives 10, 12, 14, 16, 18 for rows

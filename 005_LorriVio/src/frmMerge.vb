@@ -771,7 +771,7 @@ ErrorHandler:
 
     Private Sub MergeAndContinue()
 
-        MAGDataline = MergeLines(MAGDataline, GPSDataline, IndexMAGCoord1, IndexGPSCoord1, IndexMAGCoord2, IndexGPSCoord2, Overwrite, gSEPARATOR)
+        MAGDataline = MergeLines(MAGDataline, GPSCoord1 & gSEPARATOR & GPSCoord2, IndexMAGCoord1, 0, IndexMAGCoord2, 1, Overwrite, gSEPARATOR)
         ' When interpolation is on, directly merged lines get an "i---" field. This way every
         ' merged line carries the same extra field as the interpolated ones.
         If CheckInterpolate.CheckState Then
