@@ -59,12 +59,19 @@ Public Class FileTools7Tests
         s.CommOK.PerformClick()
     End Sub
 
-    Private Shared Function Merge(ByVal mag As String, ByVal gps As String, ByVal dst As String, ByRef shown As List(Of String)) As frmMerge
+    Private Shared Sub Merge(ByVal mag As String, ByVal gps As String, ByVal dst As String, ByRef shown As List(Of String), Optional ByVal user As Boolean = False)
         Dim m = MyProject.Forms.frmMerge
         m.Show()
         m.optionCopy.Checked = True
-        m.OptOverwrite.Checked = True
+        m.OptOverwrite.Checked = Not user
+        m.OptAppend.Checked = user
         m.CheckInterpolate.Checked = True
+        If user Then
+            m.ComboDigits.Text = "3"
+            m.ComboDecimal.Text = "1"
+            m.CheckPadded.Checked = True
+            m.optionUser.Checked = True
+        End If
         OpenForMerge(m, m.CommMopen, mag, 0, 1, 2)
         OpenForMerge(m, m.CommGopen, gps, 0, 1, 2)
         Using d As New ModalDriver(DialogResult.Yes, dst)
@@ -72,23 +79,36 @@ Public Class FileTools7Tests
             m.Close()
             shown = d.Shown
         End Using
-        Return m
-    End Function
+    End Sub
 
     <Fact>
     Public Sub MergeGivesDirectInterpolatedAndRawLinesAndSaves()
         Functions1.gSEPARATOR = ","c
-        Dim mag = FileToolsTests.LogFile("/mag", "115959.0,00.0000,00.0000,48250.10", "120000.0,00.0000,00.0000,48250.20",
-                                         "120001.0,00.0000,00.0000,48250.30", "120002.0,00.0000,00.0000,48250.40", "120004.0,00.0000,00.0000,48250.50", "/end")
-        Dim gps = FileToolsTests.LogFile("/gps", "120000.0,45.1000,75.2000", "120002.0,45.1020,75.2040", "120004.0,45.1060,75.2060", "120006.0,45.1080,75.2080")
+        Dim mag = FileToolsTests.LogFile("/mag", "115959.0,00.0000,00.0000,48250.10", "120000.0,00.0000,00.0000,48250.20", "120001.0,00.0000,00.0000,48250.30",
+                                         "120002.0,00.0000,00.0000,48250.40", "120004.0,00.0000,00.0000,48250.50", "126000.0,00.0000,00.0000,48250.55", "120005.0,00.0000,00.0000,48250.60")
+        Dim gps = FileToolsTests.LogFile("/gps", "120000.0,45.1000,75.2000", "120002.0,45.1020,75.2040", "120004.0,45.1060,75.2060")
         Dim dst = Out(), shown As List(Of String) = Nothing
         Merge(mag, gps, dst, shown)
+        ' 120001.0 lies halfway between the fixes 2 s apart (tag i002); 115959.0 and 120005.0 lie outside them.
         Assert.Equal({"/mag", "115959.0,00.0000,00.0000,48250.10,-RAW", "120000.0,45.1000,75.2000,48250.20,,i---",
                       "120001.0,45.1010,75.2020,48250.30,,i002", "120002.0,45.1020,75.2040,48250.40,,i---",
-                      "120004.0,45.1060,75.2060,48250.50,,i---", "/end",
+                      "120004.0,45.1060,75.2060,48250.50,,i---", "126000.0,00.0000,00.0000,48250.55,****", "120005.0,00.0000,00.0000,48250.60,-RAW",
                       "/3  readings merged directly", "/1  readings merged with interpolation",
-                      "/1  readings could not be merged (interpolation active)."}, IO.File.ReadAllLines(dst))
+                      "/2  readings could not be merged (interpolation active).", "/1 Time stamps with invalid HH, MM or SS"}, IO.File.ReadAllLines(dst))
         Assert.Contains(shown, Function(s) s IsNot Nothing AndAlso s.StartsWith("3  readings merged directly"))
+    End Sub
+
+    <Fact>
+    Public Sub MergeAppendsCoordinatesInTheUserFormat()
+        Functions1.gSEPARATOR = ","c
+        Dim mag = FileToolsTests.LogFile("120000.0,0,0,1", "120001.0,0,0,2", "120002.0,0,0,3")
+        Dim gps = FileToolsTests.LogFile("120000.0,45.1000,75.2000", "120002.0,45.1020,75.2040", "120004.0,45.1060,75.2060")
+        Dim dst = Out(), shown As List(Of String) = Nothing
+        Merge(mag, gps, dst, shown, True)
+        ' 3 digits and 1 decimal, padded: "000.0".
+        Assert.Equal({"120000.0,0,0,1,045.1,075.2,i---", "120001.0,0,0,2,045.1,075.2,i002", "120002.0,0,0,3,045.1,075.2,i---",
+                      "/2  readings merged directly", "/1  readings merged with interpolation",
+                      "/0  readings could not be merged (interpolation active)."}, IO.File.ReadAllLines(dst))
     End Sub
 
     <Fact>
@@ -142,6 +162,10 @@ Public Class FileTools7Tests
         Assert.Equal({"/rover", "115959.0,48000.0", "120004.0, 48096.0", "126000.0,48150.0", "120015.0, 48180.0", "120025.0,48300.0"}, IO.File.ReadAllLines(dst))
         Assert.Contains(shown, Function(s) s IsNot Nothing AndAlso s.StartsWith("2  readings corrected" & vbCrLf & "3  readings outside"))
         Assert.Equal(dst, MyProject.Forms.frmLorriVioW.BYPASS)
+        Using d As New ModalDriver(DialogResult.No)
+            MyProject.Forms.frmLorriVioW.mnuOpen_Click(Nothing, EventArgs.Empty)
+        End Using
+        Assert.Contains("120015.0, 48180.0", MyProject.Forms.frmLorriVioW.RichTextBox1.Text)
     End Sub
 
     <Fact>

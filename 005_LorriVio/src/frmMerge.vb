@@ -29,6 +29,7 @@ Friend Class frmMerge
 	Public IndexGPSCoord2 As Short
 	Dim Overwrite As Boolean 'Overwrite the original coordinates?
 	Dim StopMerging As Boolean 'Follows the progress of the mergig function
+	Dim Pending As Boolean 'a valid MAG reading is read but not yet merged
 	Dim DONE As Boolean 'DONE=TRUE after a succesful save
 	Dim InterpolationActive As Boolean 'if TRUE will attempt to insert the missing GPS coordinates if interpolation is possible.
 	Dim PrevGPS As String 'when it loops back for interpolation, it will restore PrevGPS to the latest GPSDataline
@@ -218,6 +219,7 @@ errhand:
 		ProgressBar2.Value = 0
 		
 		StopMerging = False
+		Pending = True
 		MD = 0 'number of records merged directly
 		MI = 0 'number of records merged interpolating the MIDDLE coordinates
 		NM = 0 'number of records NOT merged
@@ -264,7 +266,7 @@ errhand:
 		' Each magnetometer reading is compared with a window of two consecutive valid GPS fixes:
 		' GPStime/GPSCoord1/GPSCoord2 hold the earlier fix and the *AFTER fields hold the later
 		' one. Times are compared with Val, so they are compared as numbers, not as text.
-		While StopMerging = False And EOF(MAGfileNum) = 0
+		While StopMerging = False
 			
 			If Val(MAGtime) < Val(GPStime) Then
 				
@@ -744,6 +746,7 @@ ErrorHandler:
     ''' with the input.
     ''' </summary>
     Private Sub NextMAGline()
+        Pending = False
         Do While EOF(MAGfileNum) = 0 And StopMerging = False
             MAGDataline = LineInput(MAGfileNum)
             If MAGDataline = "" Then Exit Do
@@ -760,6 +763,7 @@ ErrorHandler:
                     MAGCoord2 = GetValue(MAGDataline, IndexMAGCoord2, "Mag File")
                 End If
                 If (MAGCoord1 <> "NoValue" And MAGCoord2 <> "NoValue") Then
+                    Pending = True
                     Exit Do
                 Else
                     PrintLine(DummyFile, MAGDataline & gSEPARATOR & "Error")
@@ -830,7 +834,7 @@ ErrorHandler:
     ''' </summary>
     Private Function ReachedEnd() As Boolean
         ReachedEnd = False
-        If EOF(MAGfileNum) Then
+        If EOF(MAGfileNum) And Not Pending Then
             ProgressBar1.Value = ProgressBar1.Max
             SummaryText = "/" & MD & "  readings merged directly" & vbCrLf & "/" & MI & "  readings merged with interpolation" & vbCrLf
             If InterpolationActive = True Then
@@ -844,8 +848,10 @@ ErrorHandler:
             End If
             MsgBox(SummaryText.Replace("/", ""), MsgBoxStyle.OkOnly, "Merge completed")
             ReachedEnd = True
-        ElseIf EOF(GPSfileNum) Then
+        ElseIf EOF(GPSfileNum) And Val(MAGtime) > Val(GPStimeAFTER) Then
             ProgressBar2.Value = ProgressBar2.Max
+            Raw(Overwrite, DummyFile, MAGDataline, MAGCoord1, MAGCoord2)
+            NM += 1
             While EOF(MAGfileNum) = 0
                 MAGDataline = LineInput(MAGfileNum)
                 Raw(Overwrite, DummyFile, MAGDataline, MAGCoord1, MAGCoord2)
