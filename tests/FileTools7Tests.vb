@@ -123,17 +123,19 @@ Public Class FileTools7Tests
     End Sub
 
     ' Opens the rover or base file on frmDiurnal, picking time column 0, field column 1 and the datum.
-    Private Shared Sub OpenForDiurnal(ByVal btn As Button, ByVal file As String, ByVal datum As String)
+    Private Shared Function OpenForDiurnal(ByVal btn As Button, ByVal file As String, ByVal datum As String) As List(Of String)
         Using a As New Answer(Of frmDiurnalSetup)(Sub(s)
                                                        s.ComboTime.SelectedIndex = 0
                                                        s.Combo1.SelectedIndex = 1
                                                        s.TextDatum.Text = datum
                                                        s.CommOK.PerformClick()
+                                                       If Not s.OK Then s.Close()
                                                    End Sub),
               d As New ModalDriver(DialogResult.OK, file)
             btn.PerformClick()
+            Return d.Shown
         End Using
-    End Sub
+    End Function
 
     Private Shared Function Diurnal(ByVal include As Boolean, ByVal rover As String, ByVal base As String, ByVal dst As String) As List(Of String)
         Dim f = MyProject.Forms.frmDiurnal
@@ -261,5 +263,29 @@ Public Class FileTools7Tests
         ' Heading (3,4) moves 2 back by (3,4); 3 has not moved and keeps it; heading (0,10) moves 4 back by (0,5).
         Assert.Equal({"/hdr", "1,1000.00,2000.00", "2,1003.00,2004.00, 1000.00, 2000.00", "3,1003.00,2004.00, 1000.00, 2000.00",
                       "4,1003.00,2014.00, 1003.00, 2009.00"}, IO.File.ReadAllLines(dst).SkipWhile(Function(l) l = ""))
+    End Sub
+
+    <Fact>
+    Public Sub SetupWindowsRejectABadTimeColumnOrDatum()
+        Functions1.gSEPARATOR = ","c
+        Dim m = MyProject.Forms.frmMerge
+        m.Show()
+        Using d As New ModalDriver(DialogResult.OK, FileToolsTests.LogFile("120000.0,45.1,75.2,1", "120001.0,45.1,75.2,2", "120002.0,45.1,75.2,3"))
+            m.CommMopen.PerformClick()
+            Dim s = Application.OpenForms.OfType(Of frmMergeSetup)().Last()
+            s.ComboTime.SelectedIndex = 1
+            s.Combo1.SelectedIndex = 2
+            s.Combo2.SelectedIndex = 3
+            s.CommOK.PerformClick()
+            s.Close()
+            Assert.Contains(d.Shown, Function(x) x.StartsWith("The entry selected as TIME does not have the correct format."))
+        End Using
+        Assert.Equal("", m.txtMAGfile.Text)
+        m.Close()
+        Dim f = MyProject.Forms.frmDiurnal
+        f.Show()
+        Assert.Contains("DATUM must be +/- 100000.", OpenForDiurnal(f.CommMOBILEopen, FileToolsTests.LogFile(Rover), "100001"))
+        Assert.Equal("", f.txtMOBfile.Text)
+        f.Close()
     End Sub
 End Class
