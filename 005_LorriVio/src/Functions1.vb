@@ -797,7 +797,7 @@ Done:
     End Function
     ''' <summary>
     ''' Scans from byte FileBasePointer with its own reader, so the caller's file number is not
-    ''' moved. The BASEDataline line is included and the ENDDataline line excluded, and with no end
+    ''' moved. The BASEDataline and ENDDataline lines are both included, and with no end
     ''' match the scan runs to EOF. Returns True once a value was read, and fMax and fMin are
     ''' untouched otherwise.
     ''' </summary>
@@ -836,7 +836,7 @@ Done:
                             End If
                         End If
 
-                        If bIsStartData = True And bIsEndData = False Then
+                        If bIsStartData = True Then
                             dataLine = Common.RemoveContinueSpace(dataLine)
                             ' Field iIdx is counted on String.Split, which keeps empty fields,
                             ' unlike SplitLine.

@@ -649,7 +649,7 @@ Partial Public Class FrmGoogleEarthKML
             KML_StyleId = KML_StyleId & vbCrLf & "<width>" & iWidth.ToString & "</width>"
             KML_StyleId = KML_StyleId & vbCrLf & "</LineStyle>"
             KML_StyleId = KML_StyleId & vbCrLf & "<PolyStyle>"
-            KML_StyleId = KML_StyleId & vbCrLf & " <color>" & strColor & "</color>"
+            KML_StyleId = KML_StyleId & vbCrLf & " <color>" & iOpacity & RGB2BGR(strColor) & "</color>"
             KML_StyleId = KML_StyleId & vbCrLf & " </PolyStyle>"
             KML_StyleId = KML_StyleId & vbCrLf & "</Style>"
 
