@@ -5,8 +5,11 @@ cd "$(dirname "$0")"
 dotnet build tests/LorriVio.Tests.vbproj -nologo -v q
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 xml=$(mktemp --suffix=.xml)
+# A fresh home (Mono's registry and file-dialog settings) and temp folder for each run.
+export TMPDIR=$(mktemp -d)
+runhome=$(mktemp -d)
 set +e
-MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
+HOME=$runhome MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
 rc=$?
 set -e
 python3 - "$xml" <<'PY'
