@@ -235,14 +235,7 @@ Public Class WaypointTests
         End Using
         Main().RichTextBox1.Text = ""
         ' Saves to dst, then answers Yes to opening it.
-        Using a As New Answer(Sub(f)
-                                  If f.GetType().Name = "MessageBoxForm" Then
-                                      f.DialogResult = DialogResult.Yes
-                                  Else
-                                      Kids(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.Parent Is f).Text = dst
-                                      Kids(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                                  End If
-                              End Sub, True)
+        Using a As New ModalDriver(DialogResult.Yes, dst)
             g.ToolStripButtonWPWalking.PerformClick()
         End Using
         Done(g)
