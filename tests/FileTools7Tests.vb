@@ -205,7 +205,7 @@ Public Class FileTools7Tests
     End Sub
 
     ' Runs frmFilters on a flat field with one 4 nT spike; weight index 0 is 3 weights.
-    Private Shared Function Filter(ByVal opt As Func(Of frmFilters, RadioButton), ByVal noise As Boolean) As String()
+    Private Shared Function Filter(ByVal opt As Func(Of frmFilters, RadioButton), ByVal noise As Boolean, Optional ByRef progress As Single() = Nothing) As String()
         Functions1.gSEPARATOR = ","c
         Dim src = FileToolsTests.LogFile("/hdr", "0,48000.0", "1,48000.0", "2,48000.0", "3,48004.0", "4,48000.0", "5,48000.0", "6,48000.0")
         Dim dst = Out()
@@ -222,16 +222,20 @@ Public Class FileTools7Tests
         Using d As New ModalDriver(DialogResult.OK, dst)
             f.Comm1.PerformClick()
         End Using
+        progress = {f.ProgressBar1.Value, f.ProgressBar1.Max}
         f.Close()
         Return IO.File.ReadAllLines(dst)
     End Function
 
     <Fact>
     Public Sub LowPassFilterSmoothsTheFieldAndGivesTheNoise()
+        Dim progress As Single() = Nothing
         ' [1,2,1]/4 around each reading; noise is the reading minus the filtered value.
         Assert.Equal({"/hdr", "0,48000.0, 48000.00, 000.00", "1,48000.0, 48000.00, 000.00", "2,48000.0, 48001.00,-001.00",
                       "3,48004.0, 48002.00, 002.00", "4,48000.0, 48001.00,-001.00", "5,48000.0, 48000.00, 000.00",
-                      "6,48000.0, 48000.00, 000.00"}, Filter(Function(f) f.OptionLowPass, True))
+                      "6,48000.0, 48000.00, 000.00"}, Filter(Function(f) f.OptionLowPass, True, progress))
+        ' The progress bar runs over the file's 83 bytes and stands at the last line read (byte 73).
+        Assert.Equal({73.0F, 83.0F}, progress)
     End Sub
 
     <Fact>
