@@ -7,26 +7,6 @@ Public Class FileTools7Tests
         Return IO.Path.GetTempFileName() & ".txt"
     End Function
 
-    ' Runs act on the first visible form of type T once it shows (e.g. a modal setup dialog).
-    Private Class Answer(Of T As Form)
-        Implements IDisposable
-        Private WithEvents tick As New Timer With {.Interval = 60}
-        Private ReadOnly act As Action(Of T)
-        Sub New(ByVal act As Action(Of T))
-            Me.act = act
-            tick.Start()
-        End Sub
-        Private Sub Tick_Tick(ByVal s As Object, ByVal e As EventArgs) Handles tick.Tick
-            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-            If f Is Nothing Then Return
-            tick.Stop()
-            act(f)
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
     <Fact>
     Public Sub DelimiterSetsTheSeparatorAndKeepsItInTheRegistry()
         Functions1.gSEPARATOR = ","c

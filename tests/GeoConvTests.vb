@@ -80,35 +80,14 @@ Public Class GeoConvTests
         f.Close()
     End Sub
 
-    ' Answers the modal custom-datum dialog with the given a, 1/f, dx, dy, dz.
-    Private Class DatumAnswer
-        Implements IDisposable
-        Private WithEvents tick As New Timer With {.Interval = 50}
-        Private ReadOnly values As String()
-
-        Public Sub New(ParamArray values As String())
-            Me.values = values
-            tick.Start()
-        End Sub
-
-        Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
-            For Each d In Application.OpenForms.OfType(Of frmDefineDatum)().ToArray()
-                If Not d.Visible OrElse Not d.Modal Then Continue For
-                d.txtSemiMajor.Text = values(0) : d.txtInvFlat.Text = values(1)
-                d.txt_dx.Text = values(2) : d.txt_dy.Text = values(3) : d.txt_dz.Text = values(4)
-                d.CommOK.PerformClick()
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
     <Fact>
     Public Sub CustomDatumIsDefinedThenUsedByTheCalculator()
         Dim f = Calc()
-        Using a As New DatumAnswer("6378206.4", "294.9786982", "-8", "160", "176")
+        Using a As New Answer(Of frmDefineDatum)(Sub(d)
+                                                     d.txtSemiMajor.Text = "6378206.4" : d.txtInvFlat.Text = "294.9786982"
+                                                     d.txt_dx.Text = "-8" : d.txt_dy.Text = "160" : d.txt_dz.Text = "176"
+                                                     d.CommOK.PerformClick()
+                                                 End Sub)
             f.comboFROM.Text = "Custom 2"
         End Using
         Assert.Equal("Custom 2", f.comboFROM.Text)
@@ -133,11 +112,9 @@ Public Class GeoConvTests
         Assert.False(gDatumChanged_OK)
         d.Close()
         Dim f = Calc()
-        Dim closer As New Timer With {.Interval = 50}
-        AddHandler closer.Tick, Sub() Application.OpenForms.OfType(Of frmDefineDatum)().FirstOrDefault(Function(x) x.Modal)?.Close()
-        closer.Start()
-        f.ComboTO.Text = "Custom 1"
-        closer.Dispose()
+        Using a As New Answer(Of frmDefineDatum)(Sub(x) x.Close())
+            f.ComboTO.Text = "Custom 1"
+        End Using
         Assert.Equal("WGS84", f.ComboTO.Text)
         f.Close()
     End Sub

@@ -6,37 +6,6 @@ Imports LorriVio
 Public Class GoogleEarthPolyTests
     Private Const NoGE As String = "/nonexistent/googleearth"
 
-    ' Runs act once on each showing of a modal form of type T while it lives; Count tells how many.
-    Private Class Answer(Of T As Form)
-        Implements IDisposable
-        Public Count As Integer
-        Private acted As Boolean
-        Private ReadOnly act As Action(Of T)
-        Private WithEvents tick As New Timer With {.Interval = 50}
-
-        Public Sub New(ByVal act As Action(Of T))
-            Me.act = act
-            tick.Start()
-        End Sub
-
-        Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
-            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
-            If f Is Nothing Then
-                acted = False
-            ElseIf Not acted Then
-                acted = True
-                Count += 1
-                act(f)
-            Else
-                f.Close() ' Mono keeps a dialog open once a NumericUpDown on it was set
-            End If
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
     Private Shared Function Open(ParamArray lines As String()) As String
         Functions1.gSEPARATOR = ","c
         Dim path = FileToolsTests.LogFile(lines)

@@ -50,42 +50,13 @@ Public Class MainWindowTests
         Raise(Win, "HandleHighSpeedTransfer", s, False)
     End Sub
 
-    ' Answers the modal forms ModalDriver does not know: types the reply into an InputBox, closes others.
-    Private Class Reply
-        Implements IDisposable
-        Public ReadOnly Seen As New List(Of String)
-        Public Box As DialogResult
-        Private ReadOnly answers As Queue(Of String)
-        Private ReadOnly done As New List(Of Form)
-        Private WithEvents tick As New Timer With {.Interval = 50}
-
-        Public Sub New(ByVal ParamArray replies As String())
-            answers = New Queue(Of String)(replies)
-            tick.Start()
-        End Sub
-
-        Private Sub Tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                If Not f.Visible OrElse Not f.Modal OrElse (f.GetType().Name = "MessageBoxForm" And Box = 0) Then Continue For
-                Dim first = Not done.Contains(f)
-                If first Then done.Add(f) : Seen.Add(f.GetType().Name)
-                If Not first AndAlso (f.GetType().Name = "MessageBoxForm" OrElse f.Controls.OfType(Of TextBox)().Any()) Then
-                ElseIf f.GetType().Name = "MessageBoxForm" Then
-                    Seen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    f.DialogResult = Box
-                ElseIf f.Controls.OfType(Of TextBox)().Any() Then
-                    f.Controls.OfType(Of TextBox)().First().Text = answers.Dequeue()
-                    f.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text = "OK").PerformClick()
-                Else
-                    f.Close()
-                End If
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
+    ' Closes the modal forms ModalDriver does not know, keeping their type names.
+    Private Shared Function Closing(ByVal seen As List(Of String)) As Answer(Of Form)
+        Return New Answer(Of Form)(Sub(f)
+                                       seen.Add(f.GetType().Name)
+                                       f.Close()
+                                   End Sub)
+    End Function
 
     Private Shared Function Lines(ByVal n As Integer) As String
         Return String.Join(vbLf, Enumerable.Range(0, n).Select(Function(i) (120000 + i).ToString() & ".0,48250.31"))
@@ -111,7 +82,7 @@ Public Class MainWindowTests
         Raise(w.FlowControl, "OnSelectionChangeCommitted", EventArgs.Empty)
         Dim handshakes = {IO.Ports.Handshake.None, IO.Ports.Handshake.XOnXOff, IO.Ports.Handshake.RequestToSend}
         Assert.Equal(handshakes(flow), w.SerialPort1.Handshake)
-        Using r As New Reply("e,7,2")
+        Using r = Typed("e,7,2")
             Raise(w.Text1, "OnClick", EventArgs.Empty)
         End Using
         Assert.Equal("e,7,2", w.Text1.Text)
@@ -172,7 +143,7 @@ Public Class MainWindowTests
     Public Sub ReceivingBufferSizeTrimsTheOldestTextPastIt()
         Dim w = Main()
         Try
-            Using r As New Reply("0.002", "500")
+            Using r = Typed("0.002", "500")
                 w.ReceivingBufferToolStripMenuItem.PerformClick()
                 Using d As New ModalDriver(DialogResult.OK)
                     w.ReceivingBufferToolStripMenuItem.PerformClick()
@@ -256,11 +227,11 @@ Public Class MainWindowTests
                 w.mnuNew.PerformClick()
             End Using
             w.BYPASS = path
-            Using r As New Reply() With {.Box = DialogResult.Yes}
+            Using d As New ModalDriver(DialogResult.Yes)
                 w.mnuOpen.PerformClick()
-                Assert.StartsWith("File will be loaded in fragments", r.Seen(1))
-                Assert.Equal(2, r.Seen.Where(Function(s) s.StartsWith("File is loaded from position")).Count())
-                Assert.StartsWith("Read to the end of file", r.Seen.Last())
+                Assert.StartsWith("File will be loaded in fragments", d.Shown(0))
+                Assert.Equal(2, d.Shown.Where(Function(s) s.StartsWith("File is loaded from position")).Count())
+                Assert.StartsWith("Read to the end of file", d.Shown.Last())
             End Using
             Assert.StartsWith("120242.0,48250.31", w.RichTextBox1.Text)
             Assert.EndsWith("120299.0,48250.31" & vbLf, w.RichTextBox1.Text)
@@ -291,11 +262,13 @@ Public Class MainWindowTests
         Assert.InRange(all, 5, 99)
         w.RichTextBox1.Select(w.RichTextBox1.Text.IndexOf("120200.0"), 18 * 60)
         Assert.InRange(PrintedPages(), Math.Max(2, all \ 5 - 1), all \ 5 + 1)
-        Using r As New Reply(), d As New ModalDriver(DialogResult.Cancel)
+        Dim seen As New List(Of String)
+        Using r = Closing(seen), d As New ModalDriver(DialogResult.Cancel)
             w.PageSetupToolStripMenuItem.PerformClick()
             w.PagePreviewToolStripMenuItem.PerformClick()
             w.PrintToolStripMenuItem.PerformClick()
-            Assert.Equal({"PrintPreviewDialog", "DialogForm"}, r.Seen.Distinct())
+            Assert.Equal({"PrintPreviewDialog"}, seen)
+            Assert.Contains("Print", d.Shown)
         End Using
     End Sub
 
@@ -331,9 +304,10 @@ Public Class MainWindowTests
     <Fact>
     Public Sub HelpAboutShowsTheVersion()
         Dim w = Main()
-        Using r As New Reply()
+        Dim seen As New List(Of String)
+        Using r = Closing(seen)
             w.mnuAbout.PerformClick()
-            Assert.Equal({"frmAbout"}, r.Seen)
+            Assert.Equal({"frmAbout"}, seen)
         End Using
         Assert.Equal("Version V5.4", LorriVio.My.MyProject.Forms.frmAbout.lblVersion.Text)
     End Sub

@@ -7,43 +7,6 @@ Imports LorriVio.SimpleGrid
 Public Class WaypointTests
     Private Shared ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 
-    ' Answers modal windows with act: all of them, or those that are neither a message box nor a file dialog
-    ' (InputBox). ModalDriver can't answer Yes: Mono's Yes button has no DialogResult.
-    Private Class Answer
-        Implements IDisposable
-        Private WithEvents tick As New Timer With {.Interval = 50}
-        Private ReadOnly act As Action(Of Form)
-        Private ReadOnly all As Boolean
-        Sub New(ByVal act As Action(Of Form), Optional ByVal all As Boolean = False)
-            Me.act = act
-            Me.all = all
-            tick.Start()
-        End Sub
-        Private Sub Tick_Tick(ByVal s As Object, ByVal e As EventArgs) Handles tick.Tick
-            For Each f In Application.OpenForms.Cast(Of Form)().ToArray()
-                Try
-                    If f.Visible AndAlso f.Modal AndAlso (all OrElse Not {"MessageBoxForm", "DialogForm"}.Contains(f.GetType().Name)) Then act(f)
-                Catch ' not ready yet: the next tick tries again
-                End Try
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
-    Private Shared Function Kids(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Kids(x)))
-    End Function
-
-    ' Types text into an InputBox and presses OK.
-    Private Shared Function Typed(ByVal text As String) As Answer
-        Return New Answer(Sub(f)
-                              Kids(f).OfType(Of TextBox)().First().Text = text
-                              Kids(f).OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text = "OK").PerformClick()
-                          End Sub)
-    End Function
-
     Private Shared Function Main() As frmLorriVioW
         Return LorriVio.My.MyProject.Forms.frmLorriVioW
     End Function
@@ -355,14 +318,13 @@ Public Class WaypointTests
     <Fact>
     Public Sub ScaleDialogSetsTheChartAxisAndWrapsValues()
         Dim n = Navi("0")
-        Using a As New Answer(Sub(f)
-                                  Dim s = CType(f, frmScaleSet)
-                                  s.OptionMod.Checked = True
-                                  s.TextMod.Text = "360"
-                                  s.NumericPoints.Value = 50
-                                  s.TextLegend.Text = "Heading"
-                                  s.CommOK.PerformClick()
-                              End Sub)
+        Using a As New Answer(Of frmScaleSet)(Sub(s)
+                                                  s.OptionMod.Checked = True
+                                                  s.TextMod.Text = "360"
+                                                  s.NumericPoints.Value = 50
+                                                  s.TextLegend.Text = "Heading"
+                                                  s.CommOK.PerformClick()
+                                              End Sub)
             n.ButtonMainScale.PerformClick()
         End Using
         Feed(n, "0,0,0,0,725")
