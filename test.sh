@@ -8,8 +8,11 @@ xml=$(mktemp --suffix=.xml)
 # A fresh home (Mono's registry and file-dialog settings) and temp folder for each run.
 export TMPDIR=$(mktemp -d)
 runhome=$(mktemp -d)
+# The ioctl wrapper that lets mono open the pty of the instrument stand-in (SerialTests starts the device).
+so=stubs/device/bin/ptyioctl.so
+[ -f $so ] || { mkdir -p stubs/device/bin; gcc -shared -fPIC -O2 -o $so stubs/device/ptyioctl.c -ldl; }
 set +e
-HOME=$runhome MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
+HOME=$runhome MONO_IOMAP=all timeout 2400 xvfb-run -a env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
 rc=$?
 set -e
 python3 - "$xml" <<'PY'

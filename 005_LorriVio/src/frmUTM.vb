@@ -99,6 +99,7 @@ Friend Class frmUTM
                         Me.Cursor = System.Windows.Forms.Cursors.Arrow
                         Text1.Cursor = System.Windows.Forms.Cursors.Arrow
                         Command1.Enabled = True
+                        If CheckDateAndSN() = False Then Command1.Text = "&Exit" : Exit Sub
                         'INITIALIZE MSCOMM
                         MSCommUpgrade1.DiscardInBuffer()
                         MSCommUpgrade1.DiscardOutBuffer()

@@ -157,7 +157,7 @@ try:
             last_in = now
             continue
         idle = now - last_in
-        if state == 'idle' and buf and idle >= (0.03 if len(buf) <= 2 else 0.3):
+        if state == 'idle' and buf and idle >= (0.03 if len(buf) <= 2 else 2 if 300 < len(buf) < 8000 else 0.3):
             b, buf = bytes(buf), bytearray()
             classify(b)
         elif state == 'dgps0' and idle >= 0.1:
