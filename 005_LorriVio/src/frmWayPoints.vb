@@ -264,7 +264,7 @@ CancelPressed:
 				End If
 			Else
 				If EOF(FileNUM) Then
-					stringBUFFER = stringBUFFER & "00000000000000"
+					stringBUFFER = stringBUFFER & "0000000000000000"
 				End If
 			End If
 SkipThis: 
