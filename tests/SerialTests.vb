@@ -226,4 +226,92 @@ Public Class SerialTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub BaseScheduleIsSentAndItsSumConfirmed()
+        Dim w = Main()
+        Functions1.gSEPARATOR = " "c
+        Using z As New Wizard("CommOPEN", DialogResult.Yes, FileToolsTests.LogFile("2412010800 2412010830", "901011200 901011300"))
+            w.mnuProgBasePC2C.PerformClick()
+            Assert.StartsWith("Checksum A7 verified.", z.Text)
+        End Using
+        Dim b = Got("base.bin")
+        Assert.Equal(New Byte() {24, 12, 1, 8, 0, 24, 12, 1, 8, 30, 9, 1, 1, 12, 0, 9, 1, 1, 13, 0}, b.Take(20))
+        Assert.Equal(300, b.Length)
+        Assert.All(b.Skip(20), Sub(x) Assert.Equal(0, x))
+    End Sub
+
+    <Fact>
+    Public Sub SendRepeatsAStringLinesOfAFileAndAWholeFile()
+        Dim w = Main()
+        IO.File.Delete(IO.Path.Combine(Out, "received.bin"))
+        w.SendPeriodlyToolStripMenuItem.PerformClick()
+        Dim f = LorriVio.My.MyProject.Forms.frmSend
+        Dim sent = Function() Text.Encoding.ASCII.GetString(Got("received.bin"))
+        f.TextBoxContent.Text = "HELLO"
+        f.NumericUpDownPeriodInSec.Value = 0.3D
+        f.ComboBoxEndLine.Text = "0x0D"
+        f.ButtonStartStop.PerformClick()
+        Assert.True(Until(Function() sent().Length >= 18))
+        f.ButtonStartStop.PerformClick()
+        Until(Function() False, 0.8)
+        Assert.Matches("^(HELLO\r){3,}$", sent())
+        Dim before = sent().Length
+        f.TextBoxFile.Text = FileToolsTests.LogFile("line one", "line two", "line three")
+        f.NumericUpDownSendLineNum.Value = 2
+        f.NumericUpDown2.Value = 2
+        f.NumericUpDownPeriodInSec1.Value = 0.2D
+        f.ComboBoxEndLine1.Text = "0x0A"
+        f.TabControlSend.SelectedTab = f.TabPageSendFileByLine
+        f.ButtonSendFile.PerformClick()
+        Assert.True(Until(Function() sent().Length - before >= 58))
+        Assert.Equal(String.Concat(Enumerable.Repeat("line one" & vbLf & "line two" & vbLf & "line three" & vbLf, 2)), sent().Substring(before))
+        Assert.Equal("Start", f.ButtonSendFile.Text)
+        Assert.Equal("2", f.LabelRepeatedTimes.Text)
+        Dim whole = Enumerable.Range(0, 12000).Select(Function(i) CByte(i Mod 251)).ToArray()
+        before = Got("received.bin").Length
+        f.TextBoxWholeFileName.Text = Save(whole, ".bin")
+        f.TabControlSend.SelectedTab = f.TabPageSendFileWhole
+        f.ButtonStartWhole.PerformClick()
+        Assert.True(Until(Function() Got("received.bin").Length - before >= whole.Length))
+        Assert.Equal(whole, Got("received.bin").Skip(before))
+        f.ButtonExitWhole.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub TypedKeysGoToTheInstrumentAndItsReplyReachesTheTextBox()
+        Dim w = Main()
+        IO.File.Delete(IO.Path.Combine(Out, "received.bin"))
+        w.RichTextBox1.Clear()
+        For Each c In "ok" & vbCr
+            MainWindowTests.Raise(w.RichTextBox1, "OnKeyPress", New KeyPressEventArgs(c))
+        Next
+        Assert.True(Until(Function() Got("received.bin").Length >= 4))
+        Assert.Equal("ok" & vbCrLf, Text.Encoding.ASCII.GetString(Got("received.bin")))
+        MainWindowTests.Raise(w.RichTextBox1, "OnKeyPress", New KeyPressEventArgs("V"c))
+        Assert.True(Until(Function() w.RichTextBox1.Text.Contains("GSM-19 4061234 14 III 2002")), w.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryCaptureKeepsTheBytesAndShowsTheirChecksums()
+        Dim w = Main()
+        Dim path = IO.Path.GetTempFileName() & ".bin"
+        Dim reply = Text.Encoding.ASCII.GetBytes("GSM-19 4061234 14 III 2002" & vbCrLf)
+        Using d As New ModalDriver(DialogResult.No)
+            w.mnuNew.PerformClick()
+        End Using
+        Using d As New ModalDriver(DialogResult.Yes, path)
+            w.mnuCapHEX.PerformClick()
+        End Using
+        Assert.Equal("Capture mode: Binary", w.ToolStripStatusLabelCaptureMode.Text)
+        MainWindowTests.Raise(w.RichTextBox1, "OnKeyPress", New KeyPressEventArgs("V"c))
+        Assert.True(Until(Function() New IO.FileInfo(path).Length >= reply.Length))
+        Using d As New ModalDriver(DialogResult.No)
+            w.mnuCapTXT.PerformClick()
+        End Using
+        Assert.Equal(reply, IO.File.ReadAllBytes(path))
+        Dim words = Enumerable.Range(0, reply.Length \ 2).Sum(Function(i) reply(2 * i) * 256L + reply(2 * i + 1))
+        Assert.EndsWith(" 8 bit checksum = " & Hex(Sum(reply)) & "H" & vbLf & "16 bit checksum = " & Hex(words) & "H" & vbLf, w.RichTextBox1.Text.Replace(vbCr, ""))
+        Assert.Equal("Capture mode: OFF", w.ToolStripStatusLabelCaptureMode.Text)
+    End Sub
+
 End Class
