@@ -65,4 +65,16 @@ Public Class ZipOptionsTests
         Assert.Equal("*"c, f.Text1.PasswordChar)
         f.Dispose()
     End Sub
+    <Fact>
+    Public Sub ProgressWindowShowsTheShareAndItsCancelAbortsTheZip()
+        Dim w = MainWindowTests.Win
+        Dim p = LorriVio.My.MyProject.Forms.frmZipProgress
+        p.Show()
+        MainWindowTests.Raise(w, "ZalraLin1_Statistics", Nothing, New AxObreRa._DZalraLinEvents_StatisticsEvent(42.0, 10, 100, 7))
+        Assert.Equal(42.0F, p.ProgressBar1.Value)
+        p.Command1.PerformClick()
+        Dim e As New AxObreRa._DZalraLinEvents_ProcessMessagesEvent(False)
+        MainWindowTests.Raise(w, "ZalraLin1_ProcessMessages", Nothing, e)
+        Assert.True(e.pAbort)
+    End Sub
 End Class

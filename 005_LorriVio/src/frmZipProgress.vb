@@ -2,7 +2,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
 Friend Class frmZipProgress
 	Inherits System.Windows.Forms.Form
-    Public AbortZIP As Boolean
+    Public Shared AbortZIP As Boolean ' Shared: Cancel closes (disposes) the form, and the ZIP control still reads it
 	Public Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 		AbortZIP = True
 		Me.Close()
