@@ -30,6 +30,7 @@ Public Class SerialTests
             End Using
             device.Kill()
             device.WaitForExit()
+            IO.File.Delete(Port)
         End Sub
     End Class
 
