@@ -126,6 +126,22 @@ EndProvision:
         End If
     End Function
     ''' <summary>
+    ''' Opens a log by name and returns its first data line, or "NADA" when there is none or the
+    ''' file can't be read (with a message either way).
+    ''' </summary>
+    Public Function FirstDataLineOf(ByVal FileName As String) As String
+        Dim FileNum As Short = FreeFile()
+        FirstDataLineOf = "NADA"
+        Try
+            FileOpen(FileNum, FileName, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+            FirstDataLineOf = FirstDataLine(FileNum, 0, False)
+        Catch ex As Exception
+            MsgBox("Error while opening the file: " & ex.Message)
+        Finally
+            FileClose(FileNum)
+        End Try
+    End Function
+    ''' <summary>
     ''' Index is zero-based over SplitLine fields, so empty fields between repeated separators are
     ''' not counted. An index out of range gives "NoValue".
     ''' </summary>

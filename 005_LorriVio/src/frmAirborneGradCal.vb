@@ -6,7 +6,7 @@
 Public Class frmAirborneGradCal
 
     Private Sub frmAirborneGradCal_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
-        Dim FileNum As Short, DataLine As String = "NADA"
+        Dim DataLine As String
         ' The main window may have opened another log since the last visit. The name is kept
         ' first, so a message box below does not bring this back on reactivation.
         If txtFile.Text = frmLorriVioW.CommonDialog1Open.FileName Then Exit Sub
@@ -14,15 +14,7 @@ Public Class frmAirborneGradCal
         ComboMagA.Items.Clear()
         ComboMagB.Items.Clear()
         If Not IO.File.Exists(txtFile.Text) Then Exit Sub
-        FileNum = FreeFile()
-        Try
-            FileOpen(FileNum, txtFile.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-            DataLine = FirstDataLine(FileNum, 0, False)
-        Catch ex As Exception
-            MsgBox("Error while opening the file: " & ex.Message)
-        Finally
-            FileClose(FileNum)
-        End Try
+        DataLine = FirstDataLineOf(txtFile.Text)
         If DataLine = "NADA" Then Exit Sub
         ComboMagA.Items.AddRange(SplitLine(DataLine, gSEPARATOR))
         ComboMagB.Items.AddRange(SplitLine(DataLine, gSEPARATOR))

@@ -7,20 +7,12 @@ Friend Class frmDatumAdjust
     Inherits System.Windows.Forms.Form
 
     Private Sub CommOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CommOpen.Click
-        Dim FileNum As Short, DataLine As String = "NADA", Fields() As Object
+        Dim DataLine As String, Fields() As Object
         CommonDialogOpen.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
         If CommonDialogOpen.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         txtFile.Text = ""
         ComboField.Items.Clear()
-        FileNum = FreeFile()
-        Try
-            FileOpen(FileNum, CommonDialogOpen.FileName, OpenMode.Input, OpenAccess.Read)
-            DataLine = FirstDataLine(FileNum, 0, False)
-        Catch ex As Exception
-            MsgBox("Error while opening the file: " & ex.Message)
-        Finally
-            FileClose(FileNum)
-        End Try
+        DataLine = FirstDataLineOf(CommonDialogOpen.FileName)
         If DataLine = "NADA" Then Exit Sub
         Fields = SplitLine(DataLine, gSEPARATOR)
         ComboField.Items.AddRange(Fields)

@@ -8,7 +8,7 @@ Public Class frmStack
     Private LogName As String
 
     Private Sub frmStack_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, Me.Activated
-        Dim FileNum As Short, DataLine As String = "NADA", Fields As Array
+        Dim DataLine As String, Fields As Array
         ' The main window may have opened another log since the last visit. The name is kept
         ' first, so a message box below does not bring this back on reactivation.
         If LogName = frmLorriVioW.CommonDialog1Open.FileName Then Exit Sub
@@ -16,15 +16,7 @@ Public Class frmStack
         Text = "Stack Graph - " & LogName
         ListColumns.Items.Clear()
         If Not IO.File.Exists(LogName) Then Exit Sub
-        FileNum = FreeFile()
-        Try
-            FileOpen(FileNum, LogName, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
-            DataLine = FirstDataLine(FileNum, 0, False)
-        Catch ex As Exception
-            MsgBox("Error while opening the file: " & ex.Message)
-        Finally
-            FileClose(FileNum)
-        End Try
+        DataLine = FirstDataLineOf(LogName)
         If DataLine = "NADA" Then Exit Sub
         Fields = SplitLine(DataLine, gSEPARATOR)
         For I As Integer = 0 To UBound(Fields)
