@@ -11,10 +11,19 @@ runhome=$(mktemp -d)
 # The ioctl wrapper that lets mono open the pty of the instrument stand-in (SerialTests starts the device).
 so=stubs/device/bin/ptyioctl.so
 [ -f $so ] || { mkdir -p stubs/device/bin; gcc -shared -fPIC -O2 -o $so stubs/device/ptyioctl.c -ldl; }
-set +e
-HOME=$runhome MONO_IOMAP=all timeout 2400 xvfb-run -a env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
-rc=$?
-set -e
+# Mono's native font code (libgdiplus) can, rarely, abort the process from the finalizer thread, and its crash
+# reporter then hangs. Each attempt is killed after 600 s (the tests take about a minute); a run that ends without
+# its results (a crash or a hang, not a failed test) is made once more.
+for attempt in 1 2; do
+  : > "$xml"
+  set +e
+  HOME=$runhome MONO_IOMAP=all xvfb-run -a timeout -k 10 600 env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
+  rc=$?
+  set -e
+  [ -s "$xml" ] && break
+  pkill -f stubs/device/device.py || true
+  echo "The test run ended without results (exit code $rc)." >&2
+done
 python3 - "$xml" <<'PY'
 import sys, xml.etree.ElementTree as E
 a = E.parse(sys.argv[1]).getroot().find('assembly')
