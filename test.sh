@@ -5,9 +5,8 @@ cd "$(dirname "$0")"
 dotnet build tests/LorriVio.Tests.vbproj -nologo -v q
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 xml=$(mktemp --suffix=.xml)
-# A fresh home (Mono's registry and file-dialog settings) and temp folder for each run.
-export TMPDIR=$(mktemp -d)
-runhome=$(mktemp -d)
+tmp= runhome=
+trap 'rm -rf "$xml" "$tmp" "$runhome"' EXIT
 # The ioctl wrapper that lets mono open the pty of the instrument stand-in (SerialTests starts the device).
 so=stubs/device/bin/ptyioctl.so
 [ -f $so ] || { mkdir -p stubs/device/bin; gcc -shared -fPIC -O2 -o $so stubs/device/ptyioctl.c -ldl; }
@@ -16,8 +15,11 @@ so=stubs/device/bin/ptyioctl.so
 # its results (a crash or a hang, not a failed test) is made once more.
 for attempt in 1 2; do
   : > "$xml"
+  # A fresh home (Mono's registry and file-dialog settings) and temp folder for each run.
+  rm -rf "$tmp" "$runhome"
+  tmp=$(mktemp -d) runhome=$(mktemp -d)
   set +e
-  HOME=$runhome MONO_IOMAP=all xvfb-run -a timeout -k 10 600 env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
+  HOME=$runhome TMPDIR=$tmp MONO_IOMAP=all xvfb-run -a timeout -k 10 600 env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
   rc=$?
   set -e
   [ -s "$xml" ] && break

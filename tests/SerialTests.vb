@@ -249,7 +249,7 @@ Public Class SerialTests
         Dim f = LorriVio.My.MyProject.Forms.frmSend
         Dim sent = Function() Text.Encoding.ASCII.GetString(Got("received.bin"))
         f.TextBoxContent.Text = "HELLO"
-        f.NumericUpDownPeriodInSec.Value = 0.3D
+        f.NumericUpDownPeriodInSec.Value = 0.5D ' longer than the 0.3 s pause that ends a message at the instrument
         f.ComboBoxEndLine.Text = "0x0D"
         f.ButtonStartStop.PerformClick()
         Assert.True(Until(Function() sent().Length >= 18))
