@@ -4,9 +4,9 @@ set -e
 cd "$(dirname "$0")"
 dotnet build tests/LorriVio.Tests.vbproj -nologo -v q
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-xml=$(mktemp --suffix=.xml)
+xml=$(mktemp --suffix=.xml) log=$(mktemp)
 tmp= runhome=
-trap 'rm -rf "$xml" "$tmp" "$runhome"' EXIT
+trap 'rm -rf "$xml" "$log" "$tmp" "$runhome"' EXIT
 # The ioctl wrapper that lets mono open the pty of the instrument stand-in (SerialTests starts the device).
 so=stubs/device/bin/ptyioctl.so
 [ -f $so ] || { mkdir -p stubs/device/bin; gcc -shared -fPIC -O2 -o $so stubs/device/ptyioctl.c -ldl; }
@@ -19,12 +19,13 @@ for attempt in 1 2; do
   rm -rf "$tmp" "$runhome"
   tmp=$(mktemp -d) runhome=$(mktemp -d)
   set +e
-  HOME=$runhome TMPDIR=$tmp MONO_IOMAP=all xvfb-run -a timeout -k 10 600 env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml"
+  HOME=$runhome TMPDIR=$tmp MONO_IOMAP=all xvfb-run -a timeout -k 10 600 env LD_PRELOAD=$PWD/$so mono "$runner" tests/bin/Debug/net48/LorriVio.Tests.dll -parallel none -noshadow -xml "$xml" -verbose >"$log" 2>&1
   rc=$?
   set -e
+  grep -v '\[STARTING\]\|\[FINISHED\]' "$log" || true
   [ -s "$xml" ] && break
   pkill -f stubs/device/device.py || true
-  echo "The test run ended without results (exit code $rc)." >&2
+  echo "The test run ended without results (exit code $rc); the last test started: $(grep '\[STARTING\]' "$log" | tail -1)" >&2
 done
 python3 - "$xml" <<'PY'
 import sys, xml.etree.ElementTree as E
