@@ -11,8 +11,9 @@ trap 'rm -rf "$xml" "$log" "$tmp" "$runhome"' EXIT
 so=stubs/device/bin/ptyioctl.so
 [ -f $so ] || { mkdir -p stubs/device/bin; gcc -shared -fPIC -O2 -o $so stubs/device/ptyioctl.c -ldl; }
 # Mono's native font code (libgdiplus) can, rarely, abort the process from the finalizer thread, and its crash
-# reporter then hangs. Each attempt is killed after 600 s (the tests take about a minute); a run that ends without
-# its results (a crash or a hang, not a failed test) is made once more.
+# reporter then hangs; rarely too, Mono can't open Xvfb's display. Each attempt is killed after 600 s (the tests take
+# about a minute); a run that ends without its results (a crash or a hang, not a failed test) or without a display
+# is made once more.
 for attempt in 1 2; do
   : > "$xml"
   # A fresh home (Mono's registry and file-dialog settings) and temp folder for each run.
@@ -23,9 +24,9 @@ for attempt in 1 2; do
   rc=$?
   set -e
   grep -v '\[STARTING\]\|\[FINISHED\]' "$log" || true
-  [ -s "$xml" ] && break
+  [ -s "$xml" ] && ! grep -q 'Could not open display' "$log" && break
   pkill -f stubs/device/device.py || true
-  echo "The test run ended without results (exit code $rc); the last test started: $(grep '\[STARTING\]' "$log" | tail -1)" >&2
+  echo "The test run ended without results or a display (exit code $rc); the last test started: $(grep '\[STARTING\]' "$log" | tail -1)" >&2
 done
 python3 - "$xml" <<'PY'
 import sys, xml.etree.ElementTree as E
