@@ -83,17 +83,17 @@ Public Class SerialTests
         Return p
     End Function
 
-    ' An upgrade image for a serial number, dated 5 VI 2005 (newer than the instrument's 14 III 2002), whose bytes
-    ' 524284..524287 hold the sum of those before them plus extra.
-    Private Shared Function Image(ByVal size As Integer, ByVal serial As String, ByVal extra As Integer) As Byte()
+    ' An upgrade image for a serial number, dated 5 VI 2005 (newer than the instrument's 14 III 2002) unless another
+    ' date is given, whose bytes 524284..524287 hold the sum of those before them plus extra.
+    Private Shared Function Image(ByVal size As Integer, ByVal serial As String, ByVal extra As Integer, Optional ByVal dated As String = "5 VI 2005") As Byte()
         Dim b(size - 1) As Byte
         Dim r As New Random(size)
         r.NextBytes(b)
         b(516080) = serial.Length
         Text.Encoding.ASCII.GetBytes(serial).CopyTo(b, 516081)
         b(516096) = 0 : b(524280) = 1 : b(524281) = &H20
-        b(516384) = 9
-        Text.Encoding.ASCII.GetBytes("5 VI 2005").CopyTo(b, 516385)
+        b(516384) = dated.Length
+        Text.Encoding.ASCII.GetBytes(dated).CopyTo(b, 516385)
         Dim s = BitConverter.GetBytes(Sum(b.Take(524284)) + CUInt(extra))
         Array.Reverse(s)
         s.CopyTo(b, 524284)
@@ -197,16 +197,21 @@ Public Class SerialTests
     End Sub
 
     <Fact>
-    Public Sub UtmTableIsUpgradedOnlyForTheInstrumentsSerialNumber()
+    Public Sub UtmTableIsUpgradedOnlyForTheInstrumentsSerialNumberAndNoOlderDateUnasked()
         Dim w = Main()
-        Dim table = Image(781289, "4061234", 0)
+        Dim table = Image(781288, "4061234", 0)
         Using z As New Wizard("Command1", DialogResult.Yes, Save(table, ".src"))
             w.UTMTableUpgradeToolStripMenuItem.PerformClick()
             Assert.Contains("UTM table is programmed.", z.Text)
         End Using
-        Assert.Equal(table.Take(781288), Got("utm.src"))
+        Assert.Equal(table, Got("utm.src"))
         IO.File.Delete(IO.Path.Combine(Out, "utm.src"))
-        Using z As New Wizard("Command1", DialogResult.Yes, Save(Image(781289, "4069999", 0), ".src"))
+        Using z As New Wizard("Command1", DialogResult.No, Save(Image(781288, "4061234", 0, "1 I 2001"), ".src"))
+            w.UTMTableUpgradeToolStripMenuItem.PerformClick()
+            Assert.Contains(z.Modal.Shown, Function(m) m.StartsWith("You are trying to upload an older software version."))
+            Assert.StartsWith("Upgrade terminated.", z.Text)
+        End Using
+        Using z As New Wizard("Command1", DialogResult.Yes, Save(Image(781288, "4069999", 0), ".src"))
             w.UTMTableUpgradeToolStripMenuItem.PerformClick()
             Assert.Contains("Serial number miss-match", z.Text)
         End Using

@@ -21,10 +21,10 @@ Friend Class frmUTM
     Dim FileTotalCSum As Object
     Dim CalculatedSoftwareCSum As Object
     ''' <summary>
-    ''' VB array bounds are inclusive, so this holds 781289 bytes. FileGet fills it all, and the
-    ''' send loops use indexes 0 to 781287.
+    ''' VB array bounds are inclusive, so this holds the 781288 bytes of FILE_SIZE. FileGet fills
+    ''' it all, and the send loops use indexes 0 to 781287.
     ''' </summary>
-    Dim FileBYTE(781288) As Byte
+    Dim FileBYTE(781287) As Byte
     Dim RECVD As String
     Dim cksumByte As String
     Dim TimeOut, I As Object
@@ -374,9 +374,8 @@ Command_Renamed:
                     If (FileBYTE(LenUTM) = &HFF) Then LenUTM = 479232
                     LenUTM = LenUTM + (FileBYTE(524280) * 256 + FileBYTE(524281))
                     'COMPARE DATES
+                    SerialNumber = ""
                     For I = 1 To FileBYTE(LenUTM) Step 1
-                        ' Appends to SerialNumber without clearing it. ConvertDates reads only the
-                        ' last tokens, so the serial text placed before them is not used.
                         SerialNumber = SerialNumber & Chr(FileBYTE(LenUTM + I))
                     Next
                     Dim TimeSRF As String = ConvertDates(SerialNumber)
