@@ -230,8 +230,8 @@ Public Class FileTools7Tests
 
     <Fact>
     Public Sub GpsCorrectionShiftsPositionsBackAlongTheHeading()
-        Functions1.gSEPARATOR = ","c
-        Dim src = FileToolsTests.LogFile("/hdr", "1,1000.00,2000.00", "2,1003.00,2004.00", "3,1003.00,2004.00", "4,1003.00,2014.00")
+        Functions1.gSEPARATOR = " "c
+        Dim src = FileToolsTests.LogFile("/hdr", "1  1000.00 2000.00", "2  1003.00 2004.00", "3  1003.00 2004.00", "4  1003.00 2014.00")
         Dim dst = Out()
         Dim f As New frmGPScorrect()
         f.Show()
@@ -245,8 +245,8 @@ Public Class FileTools7Tests
             f.Button1.PerformClick()
         End Using
         ' Heading (3,4) moves 2 back by (3,4); 3 has not moved and keeps it; heading (0,10) moves 4 back by (0,5).
-        Assert.Equal({"/hdr", "1,1000.00,2000.00", "2,1003.00,2004.00, 1000.00, 2000.00", "3,1003.00,2004.00, 1000.00, 2000.00",
-                      "4,1003.00,2014.00, 1003.00, 2009.00"}, IO.File.ReadAllLines(dst).SkipWhile(Function(l) l = ""))
+        Assert.Equal({"/hdr", "1  1000.00 2000.00", "2  1003.00 2004.00  1000.00  2000.00", "3  1003.00 2004.00  1000.00  2000.00",
+                      "4  1003.00 2014.00  1003.00  2009.00"}, IO.File.ReadAllLines(dst).SkipWhile(Function(l) l = ""))
     End Sub
 
     <Fact>

@@ -194,12 +194,12 @@ OpenBad:
                 ' The split index equals the combo index because GetEntry inserts fields in split
                 ' order. An unselected combo gives -1, and the resulting exception ends
                 ' processing.
-                Dim RefX As Double = Val(lineInp.Split(Functions1.gSEPARATOR)(ComboUTMX.SelectedIndex))
-                Dim RefY As Double = Val(lineInp.Split(Functions1.gSEPARATOR)(ComboUTMY.SelectedIndex))
+                Dim RefX As Double = Val(Functions1.SplitLine(lineInp, Functions1.gSEPARATOR).GetValue(ComboUTMX.SelectedIndex))
+                Dim RefY As Double = Val(Functions1.SplitLine(lineInp, Functions1.gSEPARATOR).GetValue(ComboUTMY.SelectedIndex))
                 Do While Not EOF(fileNum)
                     lineInp = LineInput(fileNum)
-                    TempX = Val(lineInp.Split(Functions1.gSEPARATOR)(ComboUTMX.SelectedIndex))
-                    TempY = Val(lineInp.Split(Functions1.gSEPARATOR)(ComboUTMY.SelectedIndex))
+                    TempX = Val(Functions1.SplitLine(lineInp, Functions1.gSEPARATOR).GetValue(ComboUTMX.SelectedIndex))
+                    TempY = Val(Functions1.SplitLine(lineInp, Functions1.gSEPARATOR).GetValue(ComboUTMY.SelectedIndex))
                     Dim u As Double = TempX - RefX
                     Dim v As Double = TempY - RefY
                     ' With no movement there is no heading and the division would be by zero, so
