@@ -154,14 +154,18 @@ Public Class WaypointTests
         CType(P(g, "NUM_Distance"), NumericUpDown).Value = 25
         CType(P(g, "NUM_angle"), NumericUpDown).Value = 0
         CType(P(g, "CMB_startfrom"), ComboBox).Text = "BottomLeft"
+        CType(P(g, "NUM_spacing"), NumericUpDown).Value = 30
+        CType(P(g, "CHK_internals"), CheckBox).Checked = True
         g.ButtonGenerateWP.PerformClick()
         Assert.Equal("4", CType(P(g, "lbl_strips"), Label).Text)
         Dim area = Double.Parse(CType(P(g, "lbl_area"), Label).Text.Replace(" m^2", ""))
         Assert.InRange(area, 9980, 10000)
         g.ButtonAccept.PerformClick()
         Assert.False(g.ButtonAccept.Enabled)
-        ' Lines run north at x 12.5, 37.5, 62.5, 87.5 m, alternating, from the south-west corner.
-        Dim got = Enumerable.Range(0, g.Commands.Rows.Count).Select(Function(r) Utm(New PointLatLngAlt(CDbl(Cell(g.Commands, "Lat", r)), CDbl(Cell(g.Commands, "Lng", r))))).ToList()
+        ' Lines run north at x 12.5, 37.5, 62.5, 87.5 m, alternating, from the south-west corner; three internal
+        ' points, tagged "M", every 30 m along each.
+        Assert.Equal(12, Enumerable.Range(0, g.Commands.Rows.Count).Count(Function(r) Cell(g.Commands, "Tag", r) = "M"))
+        Dim got = Enumerable.Range(0, g.Commands.Rows.Count).Where(Function(r) Cell(g.Commands, "Tag", r) <> "M").Select(Function(r) Utm(New PointLatLngAlt(CDbl(Cell(g.Commands, "Lat", r)), CDbl(Cell(g.Commands, "Lng", r))))).ToList()
         Done(g)
         Assert.Equal(8, got.Count)
         Dim ys = {0, 100, 100, 0, 0, 100, 100, 0}

@@ -73,7 +73,7 @@ Partial Public Class GridUI
         NewGeneratedWayPoints.Clear()
         Dim index1 As Integer = 0
         points.ForEach(Sub(x As PointLatLngAlt)
-                           NewGeneratedWayPoints.Add(New Locationwp() With {.Lat = (x.Lat), .Lng = (x.Lng), .Alt = (x.Alt)})
+                           NewGeneratedWayPoints.Add(New Locationwp() With {.Lat = (x.Lat), .Lng = (x.Lng), .Alt = (x.Alt), .ToolsTip = x.Tag})
                            index1 = index1 + 1
                        End Sub)
         Dim strips As Integer = WPFileOperation.writeKML(Commands.RowCount, NewGeneratedWayPoints, map, layerpolygons, WPRoute, chk_markers.Checked, chk_grid.Checked, CHK_internals.Checked, True, False, sDefaultRadius)
