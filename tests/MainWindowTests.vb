@@ -64,7 +64,15 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub StartsUntitledOnTheSavedPortWithItsSettings()
+        ' Once with no rate saved, as at the first start: 115200.
+        If Win.Visible Then
+            Using d As New ModalDriver(DialogResult.No)
+                Win.Close()
+            End Using
+        End If
+        If GetSetting(Win.ProductName, "Defaults", "BaudRate") <> "" Then DeleteSetting(Win.ProductName, "Defaults", "BaudRate")
         Dim w = Main()
+        Assert.Equal(115200, w.SerialPort1.BaudRate)
         Assert.Equal(frmLorriVioW.Version & "Untitled", w.Text)
         Assert.True(w.SerialPort1.IsOpen, "a port that opens is chosen at start")
         Assert.Equal(w.SerialPort1.PortName, w.ComboPort.Text)

@@ -96,7 +96,7 @@ Partial Public Class frmLorriVioW
                     If CInt(Val(GetSetting(Me.ProductName, "Defaults", "BaudRate", "115200"))) <= 0 Then
                         SerialPort1.BaudRate = 115200
                     Else
-                        SerialPort1.BaudRate = CInt(Val(GetSetting(Me.ProductName, "Defaults", "BaudRate", "")))
+                        SerialPort1.BaudRate = CInt(Val(GetSetting(Me.ProductName, "Defaults", "BaudRate", "115200")))
                     End If
 
                 Catch ex As Exception
