@@ -423,7 +423,7 @@ Error_Renamed:
                 frmZipProgress.Visible = False
                 Response = MsgBox("This zip file has been password protected." & vbCr & "Do you want to set up the pssword ?", MsgBoxStyle.YesNo)
                 If Not Response = MsgBoxResult.Yes Then Exit Do
-                Dim ZipOptions As New frmZipOptions With {.Visible = True}
+                Dim ZipOptions As New frmZipOptions
                 ZipOptions.Activate()
                 ZipOptions.TabStrip1.Tabs.Item(4).Selected = True
                 ZipOptions.ShowDialog()
