@@ -735,7 +735,7 @@ Namespace ChartFX.WinForms
         Public Function HitTest(x As Integer, y As Integer, b As Boolean) As HitTestEventArgs
             Compute()
             Dim ht As HitType = HitType.None, hs As Integer = -1, hp As Integer = -1
-            If plot.Contains(x, y) Then
+            If x >= plot.Left AndAlso x <= plot.Right AndAlso y >= plot.Top AndAlso y <= plot.Bottom Then
                 ht = HitType.Chart
                 If Not IsCells Then
                     Dim best As Double = Double.MaxValue, seg As Double = 4, ss As Integer = -1, sp As Integer = -1

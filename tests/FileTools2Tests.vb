@@ -177,36 +177,37 @@ Public Class FileTools2Tests
                       "-50003.40,-0015.50,45.13,-75.23,015.0,50003.40,0015.50", ""}, Apply(f))
     End Sub
 
+    ' Clicks point p of the first series on its own pixel, as a user clicks its marker.
     Private Shared Sub ClickPoint(c As Chart, p As Integer)
-        For x = 0 To c.Width - 1 Step 2
-            For y = 0 To c.Height - 1 Step 2
-                Dim h = c.HitTest(x, y, True)
-                If h.HitType = HitType.Point AndAlso h.Point = p Then
-                    GetType(Chart).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-                    Return
-                End If
-            Next
-        Next
-        Throw New Exception("point not shown")
+        Dim near = Function(ax As Axis, v As Double, n As Integer) Enumerable.Range(0, n).OrderBy(Function(i) Math.Abs(ax.PixelToValue(i) - v)).First()
+        Dim x = near(c.AxisX, p, c.Width), y = near(c.AxisY, c.Data(0, p), c.Height)
+        GetType(Chart).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
     <Fact>
     Public Sub SignFlipRangeBetweenPicksFlipsAfterEachSourceColumn()
         Dim f = SignFlip(ip2:=2)
         f.RadioButtonEnd.PerformClick()
-        ClickPoint(f.ChartYaw, 0)
+        ClickPoint(f.ChartYaw, 3)
         f.RadioButtonBegin.PerformClick()
         ClickPoint(f.ChartYaw, 1)
-        f.RadioButtonBegin.PerformClick()
+        Using d As New ModalDriver(DialogResult.OK)
+            f.ButtonPointRangeSelect.PerformClick()
+        End Using
+        Assert.Equal({1, 2, 3}, Picked(f))
+        ' An End before the Begin deselects the range between them.
+        f.RadioButtonEnd.PerformClick()
+        ClickPoint(f.ChartYaw, 0)
+        f.ButtonPointRangeDeselect.PerformClick()
+        f.RadioButtonEnd.PerformClick()
         Assert.False(f.RadioButtonBegin.Checked OrElse f.RadioButtonEnd.Checked)
-        ClickPoint(f.ChartYaw, 3)
-        f.ButtonPointRangeSelect.PerformClick()
-        Assert.Equal({0, 1, 3}, Picked(f))
+        ClickPoint(f.ChartYaw, 0)
+        Assert.Equal({0, 2, 3}, Picked(f))
         f.RadioButtonReplaceAt.Checked = True
         Assert.Equal({"/GSM-19 airborne", "/line 10",
                       "45.10,-75.20,010.0,-010.0,50000.10,-50000.10,0012.50",
-                      "45.11,-75.21,190.0,-190.0,50001.20,-50001.20,0013.50",
-                      "45.12,-75.22,185.0,185.0,50002.30,50002.30,0014.50",
+                      "45.11,-75.21,190.0,190.0,50001.20,50001.20,0013.50",
+                      "45.12,-75.22,185.0,-185.0,50002.30,-50002.30,0014.50",
                       "45.13,-75.23,015.0,-015.0,50003.40,-50003.40,0015.50", ""}, Apply(f))
     End Sub
 End Class
