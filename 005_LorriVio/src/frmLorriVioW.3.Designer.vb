@@ -461,6 +461,7 @@ Partial Class frmLorriVioW
         'mnuWpntConsole2PC
         '
         Me.mnuWpntConsole2PC.Name = "mnuWpntConsole2PC"
+        Me.mnuWpntConsole2PC.Enabled = False
         Me.mnuWpntConsole2PC.Text = "&Console to PC"
         '
         'mnuRcvDGPS
@@ -482,6 +483,7 @@ Partial Class frmLorriVioW
         'mnuProgBaseConsole2PC
         '
         Me.mnuProgBaseConsole2PC.Name = "mnuProgBaseConsole2PC"
+        Me.mnuProgBaseConsole2PC.Enabled = False
         Me.mnuProgBaseConsole2PC.Text = "&Console to PC"
         '
         'mnuSoftwareUpgrade
