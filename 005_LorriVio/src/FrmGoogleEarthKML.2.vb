@@ -41,9 +41,9 @@ Partial Public Class FrmGoogleEarthKML
 
     End Sub
     Public Function LoadMainMenuFile() As Boolean
+        Common.WaitCursor(Cursor)
         Try
             If IO.File.Exists(frmLorriVioW.CommonDialog1Open.FileName) Then
-                Common.WaitCursor(Cursor)
 
                 File2GraphNAME = frmLorriVioW.CommonDialog1Open.FileName
 
@@ -93,12 +93,18 @@ Partial Public Class FrmGoogleEarthKML
                 GetEntry(BASEDataline)
                 ClearGraph()
                 ToolStripStatusLabelProgress.Text = "Progress: File loaded."
-                Common.RestoreCursor(Cursor)
+            Else
+                LoadMainMenuFile = False
+                Exit Function
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
+            LoadMainMenuFile = False
+            Exit Function
+        Finally
+            Common.RestoreCursor(Cursor)
         End Try
-        ' True unless a NADA check exited early. A missing file or a caught exception still
-        ' returns True.
+        ' True unless a NADA check, a missing file or a caught exception exited early.
         LoadMainMenuFile = True
     End Function
     Private Sub GetEntry(ByVal DataLine As String)
