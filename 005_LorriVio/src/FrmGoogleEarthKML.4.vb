@@ -326,12 +326,12 @@ Partial Public Class FrmGoogleEarthKML
                     End If
 
                     If Trim(ComboBoxAxisY2.Text) = "Main" Then
-                        If ChartMAG.Series.Count > 1 Then
+                        If ChartMAG.Series.Count > 0 Then
                             ChartMAG.Series(ChartMAG.Data.Series - 1).AxisY = ChartMAG.AxisY
                             ChartMAG.AxisY.Visible = True
                         End If
                     Else
-                        If ChartMAG.Series.Count > 1 Then
+                        If ChartMAG.Series.Count > 0 Then
                             ChartMAG.Series(ChartMAG.Data.Series - 1).AxisY = ChartMAG.AxisY2
                             ChartMAG.AxisY2.Visible = True
                         End If
@@ -346,12 +346,12 @@ Partial Public Class FrmGoogleEarthKML
                         ChartMAG.Series(ChartMAG.Data.Series - 1).Text = CheckBoxMag3.Text
                     End If
                     If Trim(ComboBoxAxisY3.Text) = "Main" Then
-                        If ChartMAG.Series.Count > 2 Then
+                        If ChartMAG.Series.Count > 0 Then
                             ChartMAG.Series(ChartMAG.Data.Series - 1).AxisY = ChartMAG.AxisY
                             ChartMAG.AxisY.Visible = True
                         End If
                     Else
-                        If ChartMAG.Series.Count > 2 Then
+                        If ChartMAG.Series.Count > 0 Then
                             ChartMAG.Series(ChartMAG.Data.Series - 1).AxisY = ChartMAG.AxisY2
                             ChartMAG.AxisY2.Visible = True
                         End If
@@ -507,12 +507,12 @@ Partial Public Class FrmGoogleEarthKML
                     End If
 
                     If Trim(ComboBoxAxisY2.Text) = "Main" Then
-                        If ChartIMU.Series.Count > 1 Then
+                        If ChartIMU.Series.Count > 0 Then
                             ChartIMU.Series(ChartIMU.Data.Series - 1).AxisY = ChartIMU.AxisY
                             ChartIMU.AxisY.Visible = True
                         End If
                     Else
-                        If ChartIMU.Series.Count > 1 Then
+                        If ChartIMU.Series.Count > 0 Then
                             ChartIMU.Series(ChartIMU.Data.Series - 1).AxisY = ChartIMU.AxisY2
                             ChartIMU.AxisY2.Visible = True
                         End If
@@ -528,12 +528,12 @@ Partial Public Class FrmGoogleEarthKML
                         ChartIMU.Series(ChartIMU.Data.Series - 1).Text = CheckBoxIMU3.Text
                     End If
                     If Trim(ComboBoxAxisY3.Text) = "Main" Then
-                        If ChartIMU.Series.Count > 2 Then
+                        If ChartIMU.Series.Count > 0 Then
                             ChartIMU.Series(ChartIMU.Data.Series - 1).AxisY = ChartIMU.AxisY
                             ChartIMU.AxisY.Visible = True
                         End If
                     Else
-                        If ChartIMU.Series.Count > 2 Then
+                        If ChartIMU.Series.Count > 0 Then
                             ChartIMU.Series(ChartIMU.Data.Series - 1).AxisY = ChartIMU.AxisY2
                             ChartIMU.AxisY2.Visible = True
                         End If
