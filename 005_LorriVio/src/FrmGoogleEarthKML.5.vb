@@ -314,7 +314,11 @@ Partial Public Class FrmGoogleEarthKML
             ' The reading is scaled linearly onto 0..fMapToHeight. For example, with fMin 10, fMax
             ' 50, a value of 30 and fMapToHeight 100, the height is 100 * 20 / 40 = 50. The
             ' "Ground" settings (1, 0, 0) always give a height of 0.
-            fHeight = fMapToHeight * (fHeight - fMin) / (fMax - fMin)
+            If fMax <> fMin Then
+                fHeight = fMapToHeight * (fHeight - fMin) / (fMax - fMin)
+            Else
+                fHeight = 0
+            End If
 
             sbContent.AppendLine("<coordinates>" & CDbl(strStartLong).ToString & "," & CDbl(strStartLat).ToString & "," & fHeight.ToString & "</coordinates>")
             sbContent.AppendLine("</Point>")
