@@ -347,9 +347,9 @@ Public Class FrmImu3D
 		Dim sTempString As String
 		Try
 			sTempString = InputBox("Please input graph update interval in ms:", "Update interval in ms", FormatNumber(CInt(gRealGraphInterval), 0, , , TriState.False))
-			' And does not short-circuit, so CInt also runs on empty or non-numeric input. The
-			' resulting exception lands in the Catch and no message is shown.
-			If sTempString <> "" And IsNumeric(sTempString) And CInt(sTempString) <> 0 Then
+			' AndAlso short-circuits, so CInt runs only on numeric input. Empty, non-numeric,
+			' zero or negative input shows the message.
+			If sTempString <> "" AndAlso IsNumeric(sTempString) AndAlso CInt(sTempString) > 0 Then
 				PicTimer1.Interval = CInt(sTempString)
 
 				' Stop/Start restarts the count so the next tick uses the new interval.
@@ -408,7 +408,6 @@ Public Class FrmImu3D
 
 			For i = 0 To 7
 
-				Dim brush = New SolidBrush(Color.White)
 
 
 				t = m_vertices(i)
