@@ -27,6 +27,7 @@ Partial Public Class FrmSignFlip
                     MsgBox("Can not find first data line.")
                     BASEDataline = ""
                     LoadMainMenuFile = False
+                    RestoreCursor(Me.Cursor)
                     Exit Function
                 End If
                 FileBasePoint = Seek(File2GraphNUM)
@@ -39,6 +40,7 @@ Partial Public Class FrmSignFlip
                     MsgBox("Can not find last data line.")
                     ENDDataline = ""
                     LoadMainMenuFile = False
+                    RestoreCursor(Me.Cursor)
                     Exit Function
                 End If
                 FileEndPoint = Seek(File2GraphNUM)
@@ -50,13 +52,14 @@ Partial Public Class FrmSignFlip
                 InitPolyGridView()
                 ToolStripStatusLabelProgress.Text = "Progress: File loaded."
                 RestoreCursor(Me.Cursor)
+                LoadMainMenuFile = True
             End If
         Catch ex As Exception
-
+            RestoreCursor(Me.Cursor)
+            MsgBox(ex.Message)
+            LoadMainMenuFile = False
         End Try
-        ' This is reached whenever the method does not exit early, including when the file does
-        ' not exist or an exception was swallowed.
-        LoadMainMenuFile = True
+        ' The result stays False when the file does not exist or an exception was caught.
     End Function
 
     Private Sub GetEntry(ByVal DataLine As String)
@@ -139,8 +142,8 @@ Partial Public Class FrmSignFlip
 
             ' Save AdjustList To File
             If File.Exists(SaveFileName) And SaveFileName <> "" Then
-                ' Only a Yes answer deletes the file. A No answer keeps it, and the name is still
-                ' used below.
+                ' Only a Yes answer deletes the file. A No answer keeps it, and another name is
+                ' asked for below.
                 If MsgBox("Do you want to overwrite existed file ", MsgBoxStyle.YesNo, "File existed!") = MsgBoxResult.Yes Then
                     File.Delete(SaveFileName)
                     IsAllDifferent = False
@@ -151,9 +154,9 @@ Partial Public Class FrmSignFlip
                 IsAllDifferent = True
             End If
 
-            ' The dialog is shown only when no name was given. The chosen name is passed back
-            ' through the ByRef parameter.
-            If IsAllDifferent And SaveFileName = "" Then
+            ' The dialog is shown when no name was given or the existing file is kept. The chosen
+            ' name is passed back through the ByRef parameter.
+            If IsAllDifferent And (SaveFileName = "" OrElse File.Exists(SaveFileName)) Then
                 SaveFileDialogFilterFile.CreatePrompt = True
                 SaveFileDialogFilterFile.CheckPathExists = True
                 SaveFileDialogFilterFile.OverwritePrompt = True
@@ -169,8 +172,7 @@ Partial Public Class FrmSignFlip
             ToolStripStatusLabelProgress.Text = "Progress: Start to generate..."
             StatusStripProgress.Refresh()
             Try
-                ' AppendText creates the file if it does not exist. A file that was not deleted
-                ' above has the header and records added to its end.
+                ' AppendText creates the file, as any existing one was deleted above.
                 Using w As StreamWriter = File.AppendText(SaveFileName)
                     ' The original header goes first, so the records follow it as they did in the
                     ' source file.
@@ -311,8 +313,9 @@ Partial Public Class FrmSignFlip
         WaitCursor(Me.Cursor)
 
         LoadDataToTextBox = False
-        ' The method leaves early only when the file is missing and no file has been loaded.
-        If File.Exists(File2GraphNAME) = False And bFileLoaded = False Then
+        ' The method leaves early when the file is missing or no file has been loaded.
+        If File.Exists(File2GraphNAME) = False OrElse bFileLoaded = False Then
+            RestoreCursor(Me.Cursor)
             Exit Function
         Else
             StreamDataRecord = File.OpenText(File2GraphNAME)
@@ -370,6 +373,7 @@ Partial Public Class FrmSignFlip
                     End If
                 Catch ex As Exception
                 End Try
+                LoadDataToTextBox = True
             Catch ex As Exception
                 LoadDataToTextBox = False
             Finally
@@ -377,7 +381,6 @@ Partial Public Class FrmSignFlip
                 StreamDataRecord.Close()
             End Try
             RestoreCursor(Me.Cursor)
-            LoadDataToTextBox = True
             LoadDataToTextBox = LoadDataToTextBox
         End If
     End Function
