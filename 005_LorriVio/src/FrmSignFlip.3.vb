@@ -151,7 +151,7 @@ Partial Public Class FrmSignFlip
 
             ' clear old data
             Try
-                Me.ChartData.Data.Series = 0
+                Me.ChartYaw.Data.Series = 0
 
                 If Me.ValueYaw.SelectedIndex <> -1 Then
                     Me.ChartYaw.Data.Series = Me.ChartYaw.Data.Series + 1
@@ -276,13 +276,13 @@ Partial Public Class FrmSignFlip
                 Me.ChartData.Data.Series = 0
 
                 If Me.ValueIP1.SelectedIndex <> -1 Then
-                    Me.ChartData.Data.Series = Me.ChartData.Data.Series + 1
+                    Me.ChartData.Data.Series = 2
 
                     Me.ChartData.Series(1).Text = Me.LabelGraphData2.Text
                 End If
 
                 If Me.ValueIP2.SelectedIndex <> -1 Then
-                    Me.ChartData.Data.Series = Me.ChartData.Data.Series + 1
+                    Me.ChartData.Data.Series = 3
 
                     Me.ChartData.Series(2).Text = Me.LabelGraphData3.Text
                 End If
@@ -454,7 +454,7 @@ Partial Public Class FrmSignFlip
 
         If (ValueIP1.SelectedIndex = -1) And (ValueIP2.SelectedIndex = -1) Then
             MsgBox("Please select data that need flip sign.")
-            Me.Longitude.Focus()
+            Me.ValueIP1.Focus()
             Exit Function
         End If
 
@@ -465,7 +465,7 @@ Partial Public Class FrmSignFlip
     ''' Both cell events route here. Only the column bound to "Selected" changes chart markers.
     ''' </summary>
     Private Sub DataGridViewFilter_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewFilter.CellValueChanged, DataGridViewFilter.CellContentClick
-        If Me.DataGridViewFilter.Columns(e.ColumnIndex).DataPropertyName = "Selected" Then
+        If e.RowIndex >= 0 AndAlso Me.DataGridViewFilter.Columns(e.ColumnIndex).DataPropertyName = "Selected" Then
             If CBool(Me.DataGridViewFilter.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) = True Then
                 DataSelected(e.RowIndex, True)
             Else
@@ -569,7 +569,7 @@ Partial Public Class FrmSignFlip
             If Me.bGPSLoaded = False Then Exit Sub
 
             ' check if click in chart point
-            If e.HitType = CType(5, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
                 ' show label
                 CType(sender, Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
@@ -580,7 +580,7 @@ Partial Public Class FrmSignFlip
 
 
     ''' <summary>
-    ''' Same toggle as the GPS chart, but it tests a different hit type.
+    ''' Same toggle as the GPS chart, testing the same hit type.
     ''' </summary>
     Private Sub ChartData_MouseDoubleClick(ByVal sender As Object, ByVal e As ChartFX.WinForms.HitTestEventArgs) Handles ChartData.MouseDoubleClick
         Try
