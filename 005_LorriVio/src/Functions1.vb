@@ -677,7 +677,7 @@ Fail:
         If Mode = "HEXstring" Then
             'up to 4294967295# (32bits FFFF FFFF)
             If Checksum32BIT > 2147483647# Then Checksum32BIT = Checksum32BIT - 4294967296#
-            Checksum32BIT = Hex(Checksum32BIT)
+            Checksum32BIT = Hex(CInt(Checksum32BIT))
 
             'Fix if less than 32bits (8 characters)
             Do Until (Len(Checksum32BIT) = 8)
@@ -719,7 +719,7 @@ Next_Chunk:
         ' reads "B,2" while byte 5 is the LF.
         Seek(FILE_NUM, STARTING_POINTER - DUMMY_POINT)
         DUMMY_LINE = LineInput(FILE_NUM)
-        Seek(FILE_NUM, STARTING_POINTER - DUMMY_POINT - 1)
+        Seek(FILE_NUM, Math.Max(1L, STARTING_POINTER - DUMMY_POINT - 1))
         DUMMY_LINE2 = LineInput(FILE_NUM)
         Seek(FILE_NUM, STARTING_POINTER - DUMMY_POINT)
         If _
@@ -740,6 +740,7 @@ Next_Chunk:
 
             End If
         End If
+        If STARTING_POINTER - DUMMY_POINT <= 1 Then GoTo Done
         DUMMY_POINT = DUMMY_POINT + 1
         ' After 10000 bytes the user is asked once. Yes keeps RESPONSE so the scan goes on without
         ' asking again, and No ends with "NADA".
@@ -830,8 +831,9 @@ Done:
             Dim dataLine As String
             Using fileSrt As System.IO.StreamReader = File.OpenText(strFileName)
                 fileSrt.BaseStream.Position = FileBasePointer
+                Dim lngPos As Long = FileBasePointer
                 Try
-                    dataLine = fileSrt.ReadLine
+                    dataLine = ReadLineCounted(fileSrt, lngPos)
                     While (Not dataLine Is Nothing)
                         'Get the start line and end line
                         If bIsStartData = False Then
@@ -840,7 +842,7 @@ Done:
                             End If
                         ElseIf bIsEndData = False Then
                             If FileEndPointer <> 0 Then
-                                If (fileSrt.BaseStream.Position >= FileEndPointer) Then
+                                If (lngPos >= FileEndPointer) Then
                                     If Trim(dataLine) = Trim(ENDDataline) Then
                                         bIsEndData = True
                                     End If
@@ -873,7 +875,7 @@ Done:
                         End If
                         If bIsEndData = True Then Exit While
 
-                        dataLine = fileSrt.ReadLine()
+                        dataLine = ReadLineCounted(fileSrt, lngPos)
                     End While
                 Catch ex As Exception
 
@@ -900,13 +902,14 @@ Done:
             Try
                 Dim dataLine As String = ""
                 Dim tempLine As String = ""
-                dataLine = fileStr.ReadLine
+                Dim lngPos As Long = 0
+                dataLine = ReadLineCounted(fileStr, lngPos)
                 While (Not dataLine Is Nothing)
                     dataLine = Common.RemoveContinueSpace(dataLine)
 
                     Dim arrDataIn() As String = dataLine.Split(strSpliter)
                     'bat dau chi lay dong sau khi vuot qua dong co gia tri bang strBaseLine do nguoi dung chon
-                    If (fileStr.BaseStream.Position >= FileBasePoint) And (Trim(dataLine) = Trim(strBaseLine)) And (tempLine <> "") Then
+                    If (lngPos >= FileBasePoint) And (Trim(dataLine) = Trim(strBaseLine)) And (tempLine <> "") Then
                         tempLine = Common.RemoveContinueSpace(tempLine)
 
                         Dim arrDataHeader() As String = tempLine.Split(strSpliter)
@@ -921,12 +924,32 @@ Done:
                     If (arrDataIn.Length >= intColumn - 1) And (dataLine.Contains("/")) Then
                         tempLine = dataLine
                     End If
-                    dataLine = fileStr.ReadLine()
+                    dataLine = ReadLineCounted(fileStr, lngPos)
                 End While
             Catch ex As Exception
             Finally
                 fileStr.Close()
             End Try
         End Using
+    End Function
+
+    ' Reads one line like ReadLine and adds its bytes, line break included, to lngPos.
+    Public Function ReadLineCounted(ByVal reader As StreamReader, ByRef lngPos As Long) As String
+        Dim ch As Integer = reader.Read()
+        If ch = -1 Then Return Nothing
+        Dim sb As New System.Text.StringBuilder()
+        Do Until ch = -1
+            lngPos += reader.CurrentEncoding.GetByteCount(New Char() {ChrW(ch)})
+            If ch = 10 Then Exit Do
+            If ch = 13 Then
+                If reader.Peek() = 10 Then
+                    lngPos += reader.CurrentEncoding.GetByteCount(New Char() {ChrW(reader.Read())})
+                End If
+                Exit Do
+            End If
+            sb.Append(ChrW(ch))
+            ch = reader.Read()
+        Loop
+        Return sb.ToString()
     End Function
 End Module
