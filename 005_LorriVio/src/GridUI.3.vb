@@ -11,7 +11,7 @@ Partial Public Class GridUI
                 sf.ShowDialog()
                 If sf.FileName <> "" Then
                     Try
-                        Dim writer As New System.IO.StreamWriter(sf.OpenFile())
+                        Using writer As New System.IO.StreamWriter(sf.OpenFile())
                         ' The header starts with "#" because the loader skips such lines; any
                         ' extra metadata line must keep that prefix.
                         writer.WriteLine("#saved by airborne way points for polygon " & Application.ProductVersion)
@@ -32,6 +32,7 @@ Partial Public Class GridUI
                         End If
 
                         writer.Close()
+                        End Using
                     Catch ex As Exception
                         MessageBox.Show("Failed to write polygon file for " & ex.Message)
                     End Try
@@ -70,11 +71,10 @@ Partial Public Class GridUI
 
                             If nodes.Count > 0 Then
 
-                                ' Reads only the first Polygon. It takes the Polygon's last child,
-                                ' that child's last child must be LinearRing, and the ring's last
-                                ' child must be coordinates. If the last boundary is an inner one,
-                                ' that ring is what gets loaded.
-                                Dim ko = nodes(0).LastChild
+                                ' Reads only the first Polygon. It takes the Polygon's
+                                ' outerBoundaryIs (else its last child), that child's last child
+                                ' must be LinearRing, and the ring's last child must be coordinates.
+                                Dim ko = If(nodes(0)("outerBoundaryIs"), nodes(0).LastChild)
                                 If ko.LastChild.Name = "LinearRing" Then
                                     If ko.LastChild.LastChild.Name = "coordinates" Then
                                         Dim coordsplit = ko.InnerText.Split(New [Char]() {" "c, Chr(9), Chr(10)}, StringSplitOptions.RemoveEmptyEntries)
@@ -83,11 +83,11 @@ Partial Public Class GridUI
                                             ' KML tuples are "lon,lat[,alt]", so index 1 is
                                             ' latitude and index 0 longitude; any altitude is
                                             ' ignored.
-                                            drawnpolygon.Points.Add(New PointLatLng(Double.Parse(pointssplit(1)), Double.Parse(pointssplit(0))))
+                                            drawnpolygon.Points.Add(New PointLatLng(Double.Parse(pointssplit(1), Globalization.CultureInfo.InvariantCulture), Double.Parse(pointssplit(0), Globalization.CultureInfo.InvariantCulture)))
                                             ' Passes longitude before latitude, the same order as
                                             ' the .poly branch. The tag is the 1-based position of
                                             ' the point just added.
-                                            addpolygonmarkergrid(drawnpolygon.Points.Count.ToString, Double.Parse(pointssplit(0)), Double.Parse(pointssplit(1)), 0)
+                                            addpolygonmarkergrid(drawnpolygon.Points.Count.ToString, Double.Parse(pointssplit(0), Globalization.CultureInfo.InvariantCulture), Double.Parse(pointssplit(1), Globalization.CultureInfo.InvariantCulture), 0)
                                         Next
                                     Else
                                         MessageBox.Show("Can not find coordinates in kml file: " & ofd.FileName)
@@ -102,7 +102,7 @@ Partial Public Class GridUI
                             End If
 
                         Catch ex As Exception
-
+                            MessageBox.Show("Can not load polygon points from kml file: " & ex.Message)
                         Finally
                             reader.Close()
                         End Try
@@ -115,7 +115,7 @@ Partial Public Class GridUI
                             Dim linecount As Integer = 0
                             While (reader.EndOfStream = False)
                                 Dim line = reader.ReadLine()
-                                If line.StartsWith("#") = False Then
+                                If line.StartsWith("#") = False AndAlso line.Trim() <> "" Then
                                     Dim items As String() = line.Split(New [Char]() {" "c, Chr(9)}, StringSplitOptions.RemoveEmptyEntries)
                                     drawnpolygon.Points.Add(New PointLatLng(Double.Parse(items(0)), Double.Parse(items(1))))
                                     addpolygonmarkergrid(drawnpolygon.Points.Count.ToString, Double.Parse(items(1)), Double.Parse(items(0)), 0)
@@ -124,6 +124,7 @@ Partial Public Class GridUI
                             End While
 
                         Catch ex As Exception
+                            MessageBox.Show("Can not load polygon points from file: " & ex.Message)
                         Finally
                             reader.Close()
                         End Try
@@ -131,7 +132,11 @@ Partial Public Class GridUI
 
                     'remove last point if same as first
                     If drawnpolygon.Points.Count > 1 AndAlso drawnpolygon.Points(0) = drawnpolygon.Points(drawnpolygon.Points.Count - 1) Then
+                        Dim markersPerPoint As Integer = drawnpolygonsoverlay.Markers.Count \ drawnpolygon.Points.Count
                         drawnpolygon.Points.RemoveAt(drawnpolygon.Points.Count - 1)
+                        For m As Integer = 1 To markersPerPoint
+                            drawnpolygonsoverlay.Markers.RemoveAt(drawnpolygonsoverlay.Markers.Count - 1)
+                        Next
                     End If
 
                     ' Polygons were cleared above, so re-adding the same object does not create a
@@ -243,15 +248,15 @@ Partial Public Class GridUI
         Try
             zoom = Convert.ToInt32(ToolStripComboBoxZoom.Text)
         Catch e2 As FormatException
-            MessageBox.Show("Unable to convert '{0}' to a Double.", ToolStripTextBoxLong.Text)
+            MessageBox.Show(String.Format("Unable to convert '{0}' to an Integer.", ToolStripComboBoxZoom.Text))
             Exit Sub
         Catch e2 As OverflowException
-            MessageBox.Show("'{0}' is outside the range of a Double.", ToolStripTextBoxLong.Text)
+            MessageBox.Show(String.Format("'{0}' is outside the range of an Integer.", ToolStripComboBoxZoom.Text))
             Exit Sub
         End Try
         ' The warning does not stop the assignment below.
         If (zoom < 0 OrElse zoom > 20) Then
-            MessageBox.Show("'{0}' is outside the range of a 0-20.", ToolStripTextBoxLong.Text)
+            MessageBox.Show(String.Format("'{0}' is outside the range of 0-20.", ToolStripComboBoxZoom.Text))
         End If
         Try
             map.Zoom = CDbl(zoom)
@@ -313,12 +318,11 @@ Partial Public Class GridUI
         End If
 
         If Not area.IsEmpty Then
-            ' One answer covers every level from 1 to MaxZoom, each with its own prefetcher,
-            ' although the prompt shows only the current zoom.
-            Dim total As Integer = map.MaxZoom
+            ' The prefetch covers only the current zoom, the one the prompt shows.
+            Dim total As Integer = CInt(map.Zoom)
             Dim res = MessageBox.Show("Ready ripp at Zoom = " & CStr(map.Zoom) & " ?", "GMap.NET", MessageBoxButtons.YesNo)
 
-            For i As Integer = 1 To total
+            For i As Integer = total To total
                 If res = Windows.Forms.DialogResult.Yes Then
                     Dim pf As New GMap.NET.TilePrefetcher()
                     pf.ShowCompleteMessage = False
