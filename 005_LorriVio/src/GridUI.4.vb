@@ -254,7 +254,7 @@ Partial Public Class GridUI
         Try
 
             ' Stored as "lat,lng" and read back by GetDefaultPosForMap.
-            Dim setting = currentloc.Lat.ToString & "," & currentloc.Lng.ToString
+            Dim setting = currentloc.Lat.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & currentloc.Lng.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SaveSetting(Me.ProductName, "GMap", "LastPos", setting)
         Catch ex As Exception
         End Try
@@ -267,8 +267,8 @@ Partial Public Class GridUI
         ' If the stored text does not give two numbers, the built-in coordinates above are kept.
         Dim positions As String() = setting.Trim.Split(",")
         Try
-            lat = CDbl(positions(0))
-            lng = CDbl(positions(1))
+            lat = Double.Parse(positions(0), System.Globalization.CultureInfo.InvariantCulture)
+            lng = Double.Parse(positions(1), System.Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
         End Try
 
@@ -539,7 +539,7 @@ Partial Public Class GridUI
             Else
                 rowindex = Commands.CurrentRow.Index
             End If
-            If rowindex >= 0 Then
+            If rowindex >= 0 AndAlso rowindex < Commands.Rows.Count - 1 Then
                 rowindex = Commands.CurrentRow.Index
                 Dim copy As DataGridViewRow = Commands.CurrentRow
                 Commands.Rows.Remove(copy)
