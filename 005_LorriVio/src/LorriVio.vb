@@ -113,10 +113,8 @@ Public Class GoogleEarthKMLStyle
         Get
             Dim strResult As String = "00000000"
             Try
-                ' Drops the two alpha digits of the ARGB hex, so &H7FFF0000 gives "FF0000". If the
-                ' hex text is shorter than eight digits the substring throws and "00000000" is
-                ' returned.
-                strResult = Hex(iColor.ToArgb).Substring(2, 6)
+                ' Drops the two alpha digits of the eight-digit ARGB hex, so &H7FFF0000 gives "FF0000".
+                strResult = iColor.ToArgb.ToString("X8").Substring(2, 6)
             Catch ex As Exception
 
             End Try
@@ -140,7 +138,7 @@ Public Class GoogleEarthKMLStyle
             iColor = Color.FromArgb(Convert.ToInt32(value.Substring(0, 2) + strColor, 16))
         End Set
         Get
-            Return Hex(iColor.ToArgb).ToString.Substring(0, 2)
+            Return iColor.ToArgb.ToString("X8").Substring(0, 2)
         End Get
     End Property
 
@@ -231,10 +229,10 @@ Public Class GoogleEarthKMLStyle
                 AltitudeMode = .ComboBoxAltMode.Text
                 ' strColor must come before strOpacity: it reuses the old alpha, then strOpacity
                 ' replaces the alpha and keeps the new RGB.
-                strColor = Hex(.ColorStyle.ForeColor.ToArgb).Substring(2, 6)
+                strColor = .ColorStyle.ForeColor.ToArgb.ToString("X8").Substring(2, 6)
                 Width = .NumericUpDownWitdh.Value
                 ' Percent to a byte, for example 50 gives 127.5, which CByte rounds to 128 ("80").
-                strOpacity = Hex(CByte((.NumericUpDownOpacity.Value * 255 / 100)))
+                strOpacity = CByte((.NumericUpDownOpacity.Value * 255 / 100)).ToString("X2")
                 Extrude = .CheckBoxExtrude.Checked
             End With
         Catch ex As Exception
