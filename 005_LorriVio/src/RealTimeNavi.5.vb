@@ -22,9 +22,9 @@ Partial Public Class RealTimeNavi
             Dim sTemp As String = InputBox("Please input graph update interval in ms:", "Update interval in ms", _
                                            FormatNumber(CInt(gRealGraphInterval), 0, , , False))
 
-            ' And does not short-circuit, so CInt runs even for blank or non-numeric text. That
-            ' throws, and the Catch ends the handler without showing the message.
-            If (sTemp <> "" And IsNumeric(sTemp) And CInt(sTemp) <> 0) Then
+            ' AndAlso short-circuits, so CInt runs only for non-blank numeric text; zero, negative
+            ' and other input reach the message below.
+            If (sTemp <> "" AndAlso IsNumeric(sTemp) AndAlso CInt(sTemp) > 0) Then
                 gRealGraphInterval = CInt(sTemp)
                 PicTimer1.Interval = CInt(gRealGraphInterval)
                 ' This gives updates per second, floored: 200 ms gives 5, 300 ms gives 3, and
@@ -217,9 +217,11 @@ Partial Public Class RealTimeNavi
                 ' VB Mod keeps the sign of the dividend: 370 Mod 360 gives 10, but -10 Mod 360
                 ' gives -10. An FMod of 0 gives NaN.
                 fData1 = fData1 Mod PlotMainAxisMode.FMod
+                If fData1 < 0 Then fData1 += PlotMainAxisMode.FMod
             End If
             If bData2 And PlotSecondAxisMode.mode = 2 Then
                 fData2 = fData2 Mod PlotSecondAxisMode.FMod
+                If fData2 < 0 Then fData2 += PlotSecondAxisMode.FMod
             End If
 
             ' In the fill phase, points are written left to right until gCounter reaches Points.
@@ -232,7 +234,7 @@ Partial Public Class RealTimeNavi
                 ' uses up a slot in the fill phase.
                 gCounter += 1
             Else
-                For j As Integer = 0 To picGraph.Data.Points - 1
+                For j As Integer = 0 To picGraph.Data.Points - 2
                     ' Each series shifts only when it has a value on this line. A series missing
                     ' from a line keeps its points where they are.
                     If bData1 Then picGraph.Data(0, j) = picGraph.Data(0, j + 1)
@@ -359,8 +361,8 @@ Partial Public Class RealTimeNavi
         Dim strTemp As String = TextBoxMark.Text & NumericUpDownMark.Value
         InsertMarkToData(strTemp)
         If CheckBoxAutoInc.Checked Then
-            ' Past the control's Maximum this assignment throws, and nothing here catches it.
-            NumericUpDownMark.Value += NumericUpDownMark.Increment
+            ' The value stops at the control's Maximum.
+            NumericUpDownMark.Value = Math.Min(NumericUpDownMark.Value + NumericUpDownMark.Increment, NumericUpDownMark.Maximum)
         End If
     End Sub
 
@@ -411,7 +413,7 @@ Partial Public Class RealTimeNavi
         picGraph.Data.Points = PlotMainAxisMode.iXScalePointCount
         picGraph.Series.Clear()
         ' Both series are zero-filled so the chart starts from zeros.
-        For i As Integer = 0 To picGraph.Data.Points
+        For i As Integer = 0 To picGraph.Data.Points - 1
             picGraph.Data(0, i) = 0
             picGraph.Data(1, i) = 0
         Next
