@@ -226,7 +226,7 @@ Partial Public Class RealTimeNavi
         ' just shown.
         If iMiliSec2Wait > 0 Then
             ' adjust the real time interval due to sampling interval
-            iMiliSec2Wait -= (Date.Now - dtStarTime).Milliseconds
+            iMiliSec2Wait -= CInt((Date.Now - dtStarTime).TotalMilliseconds)
             ' waite 1 ms if sampling interval is too short
             If iMiliSec2Wait <= 0 Then iMiliSec2Wait = 1
             TimerTest.Interval = iMiliSec2Wait
