@@ -93,7 +93,7 @@ Public Class WPFileOperation
             ' Cancel leaves FileName empty, so nothing is written and False is returned.
             If (result = DialogResult.OK And file <> "") Then
                 Try
-                    Dim writer As New StreamWriter(file, False)
+                    Using writer As New StreamWriter(file, False)
                     'Write head
                     '000 Mark flag timestamp
                     'GEM WP 001
@@ -101,10 +101,10 @@ Public Class WPFileOperation
                     'Option=percent, default alt, relative, hor chk, ver chk
                     writer.WriteLine("GEM WP 001")
                     'NO UTM - only GPS
-                    writer.WriteLine("Option=" & WPFileOperation.GeneralRule.WPRadius.ToString() & "," &
-                                     WPFileOperation.GeneralRule.DefaultAlt.ToString() & "," &
+                    writer.WriteLine("Option=" & WPFileOperation.GeneralRule.WPRadius.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
+                                     WPFileOperation.GeneralRule.DefaultAlt.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," &
                                      CInt(WPFileOperation.GeneralRule.AltType).ToString & "," &
-                                     WPFileOperation.GeneralRule.WPCheckAlt.ToString)
+                                     WPFileOperation.GeneralRule.WPCheckAlt.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     'Write body
                     For index = 0 To commands.Rows.Count - 1
                         'Write index
@@ -122,6 +122,7 @@ Public Class WPFileOperation
                         writer.WriteLine("")
                     Next
                     writer.Close()
+                    End Using
                     ' The caller's file name is updated only after every row was written.
                     wpfilename = file
 
@@ -143,7 +144,7 @@ Public Class WPFileOperation
         Dim endoffile As Boolean = False
         Dim inputline As String
         Try
-            Dim sr As New StreamReader(file)
+            Using sr As New StreamReader(file)
 
             If sr.EndOfStream Then
                 MsgBox("Invalid Waypoint file")
@@ -174,12 +175,12 @@ Public Class WPFileOperation
                         Dim cmd() = inputline.Split(New String() {"="}, StringSplitOptions.RemoveEmptyEntries)
                         Dim options() = cmd(1).Split(New String() {vbTab, ","}, StringSplitOptions.RemoveEmptyEntries)
                         If options.Length > 0 Then
-                            ' Option values are written and parsed with the current culture,
-                            ' unlike the coordinates.
-                            WPFileOperation.GeneralRule.WPRadius = Double.Parse(options(0))
+                            ' Option values are written and parsed with the invariant culture,
+                            ' like the coordinates.
+                            WPFileOperation.GeneralRule.WPRadius = Double.Parse(options(0), System.Globalization.CultureInfo.InvariantCulture)
                         End If
                         If options.Length > 1 Then
-                            WPFileOperation.GeneralRule.DefaultAlt = CSng(Double.Parse(options(1)))
+                            WPFileOperation.GeneralRule.DefaultAlt = CSng(Double.Parse(options(1), System.Globalization.CultureInfo.InvariantCulture))
                         End If
                         If options.Length > 2 Then
                             ' The alt type is stored as its integer value: 0 is Relative and 1 is
@@ -187,7 +188,7 @@ Public Class WPFileOperation
                             WPFileOperation.GeneralRule.AltType = CType(Integer.Parse(options(2)), eAltType)
                         End If
                         If options.Length > 3 Then
-                            WPFileOperation.GeneralRule.WPCheckAlt = Integer.Parse(options(3))
+                            WPFileOperation.GeneralRule.WPCheckAlt = Single.Parse(options(3), System.Globalization.CultureInfo.InvariantCulture)
                         End If
                     Else
                         ' StringSplitOptions.None keeps empty fields, so an empty tag still leaves
@@ -222,6 +223,7 @@ Public Class WPFileOperation
             End While
 
             sr.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -355,6 +357,7 @@ Public Class WPFileOperation
                 For Each wp In wppolygon
                     wppoly.Points.Add(wp)
                 Next
+                If Not layerpolygons.Polygons.Contains(wppoly) Then layerpolygons.Polygons.Add(wppoly)
             End If
         End If
         cmds.Clear()
@@ -411,16 +414,16 @@ Public Class WPFileOperation
                 pointIndex += 1
             Next
 
+            route.Stroke = New System.Drawing.Pen(PointColor, 2)
+            route.Stroke.DashStyle = Drawing2D.DashStyle.Solid
+
             If route.Points.Count > 0 Then
                 If homeloc.GetDistance(lastpnt) < 5000 AndAlso homeloc.GetDistance(firstpnt) < 5000 Then
                     route.Stroke.DashStyle = Drawing2D.DashStyle.Dash
                 End If
             End If
 
-            route.Stroke = New System.Drawing.Pen(PointColor, 2)
-            route.Stroke.DashStyle = Drawing2D.DashStyle.Solid
-
-            layerpolygons.Routes.Add(route)
+            If Not layerpolygons.Routes.Contains(route) Then layerpolygons.Routes.Add(route)
         Catch ex As Exception
         End Try
     End Sub
@@ -478,7 +481,7 @@ Public Class WPFileOperation
 
             If (bShowMarker) Then
                 If bExperiment Then
-                    addpolygonmarker(layerpolygons, temp.Tag, temp.ToolsTip, temp.lng, temp.lat, temp.alt, colour, DefaultWPRadius, MarkerTooltipMode.Always)
+                    addpolygonmarker(layerpolygons, temp.ToolsTip, temp.Tag, temp.lng, temp.lat, temp.alt, colour, DefaultWPRadius, MarkerTooltipMode.Always)
                 Else
                     addpolygonmarker(layerpolygons, temp.ToolsTip, i, temp.lng, temp.lat, temp.alt, colour, DefaultWPRadius, MarkerTooltipMode.OnMouseOver)
                 End If
@@ -492,7 +495,7 @@ Public Class WPFileOperation
             ' The route is rebuilt from the same filtered points, and its colour is decided after
             ' the loop over all points.
             RegenerateWPPolygon(layerpolygons, route, wppolygon, IIf(prevwpwaspass, Drawing.Color.Green, Drawing.Color.Red), bAppend)
-        Else
+        ElseIf route IsNot Nothing Then
             route.Clear()
             route.Points.Clear()
         End If
@@ -572,7 +575,7 @@ Public Class WPFileOperation
                 Savewpfiledialog.Filter = "Way Points in UMT|*.utm"
                 Savewpfiledialog.DefaultExt = ".utm"
                 If System.IO.File.Exists(WPFilename) Then
-                    Savewpfiledialog.InitialDirectory = System.IO.Path.GetFullPath(WPFilename)
+                    Savewpfiledialog.InitialDirectory = System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(WPFilename))
                 Else
                     Savewpfiledialog.InitialDirectory = Application.LocalUserAppDataPath
                 End If
@@ -582,7 +585,7 @@ Public Class WPFileOperation
                 ' here with False.
                 If (file <> "") Then
                     Try
-                        Dim writer As New System.IO.StreamWriter(file, False)
+                        Using writer As New System.IO.StreamWriter(file, False)
 
                         For index = 0 To commands.Rows.Count - 1
                             Dim temppos As New PointLatLngAlt(Double.Parse(commands.Rows(index).Cells(Lat.Index).Value),
@@ -601,6 +604,7 @@ Public Class WPFileOperation
                         Next
 
                         writer.Close()
+                        End Using
                     Catch ex As Exception
                         MsgBox(ex.Message)
                         Return False
