@@ -73,8 +73,12 @@ Friend Class frmAxisScale
 		AppliedOK = False
 		Dim dmin, dmax As Double
 		With frmPlot
-			' CDbl throws on non-numeric text such as an empty box. Rounding to 7 places turns
+			' Non-numeric text such as an empty box is refused. Rounding to 7 places turns
 			' 1.123456789 into 1.1234568.
+			If Not IsNumeric(Text1.Text) Or Not IsNumeric(Text2.Text) Then
+				MessageBox.Show(Me, "  Invalid Min and Max values   ", "LorriVioW", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.None)
+				Exit Function
+			End If
 			dmin = Math.Round(CDbl(Text1.Text), 7)
 			dmax = Math.Round(CDbl(Text2.Text), 7)
 
