@@ -29,7 +29,6 @@ Public Class frmDataFormatCleanup
                 Me.Cursor = wait
 
                 File2GraphNAME = CommonDialog1Open.FileName
-                FileClose(File2GraphNUM)
                 File2GraphNUM = FreeFile()
                 FileOpen(File2GraphNUM, File2GraphNAME, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
                 ' VB file positions are 1-based, so 1 is the start of the file.
@@ -45,6 +44,7 @@ Public Class frmDataFormatCleanup
                     RichTextReference.AppendText(STRLINE)
                     LineIdx = LineIdx + 1
                 Loop
+                FileClose(File2GraphNUM)
 
                 txtOrignalfile.Text = File2GraphNAME
                 ToolStripStatusLabelResult.Text = "File loaded."
@@ -55,9 +55,16 @@ Public Class frmDataFormatCleanup
                 Me.Cursor = wait
             End If
         Catch ex As Exception
+            FileClose(File2GraphNUM)
+            Dim waitErr As Cursor = Me.Cursor
+            Common.RestoreCursor(waitErr)
+            Me.Cursor = waitErr
+            ToolStripStatusLabelResult.Text = "File not loaded."
+            MsgBox(ex.Message)
+            Return False
         End Try
 
-        ' This always returns True, whether or not a file was found or read.
+        ' This returns True unless reading the file failed, even when no file was found.
         b = True
         Return b
     End Function
@@ -117,9 +124,6 @@ Public Class frmDataFormatCleanup
                 If DMYfile = Nothing Then
                     Exit Try
                 End If
-                ' The preview handle from LoadMainMenuFile must be closed before the original can
-                ' be deleted and replaced.
-                FileClose(File2GraphNUM)
                 If IO.File.Exists(txtOrignalfile.Text) Then
                     IO.File.Delete(txtOrignalfile.Text)
                 End If
@@ -201,6 +205,8 @@ Tryagain:
         Dim FileOutput As System.IO.StreamWriter = Nothing
         Dim countPosBeginn As Long = 0
         Dim countPosEnd As Long = 0
+        Dim FileInput As System.IO.StreamReader = Nothing
+        bAdjustSucc = False
 
         Try
 
@@ -216,9 +222,10 @@ Tryagain:
 
             ToolStripProgressBarResult.Value = 0
             Dim strOutput As String
-            Dim FileInput As System.IO.StreamReader = IO.File.OpenText(File2GraphNAME)
+            FileInput = IO.File.OpenText(File2GraphNAME)
             FileInput.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
             strOutput = FileInput.ReadLine()
+            If strOutput Is Nothing Then strOutput = ""
             FileInput.Close()
 
             FileInput = IO.File.OpenText(File2GraphNAME)
@@ -251,6 +258,7 @@ Tryagain:
 
                 Do
                     strOutput = FileInput.ReadLine()
+                    If strOutput Is Nothing Then Exit Do
 
                     'When the checkbox "Remove empty lines" is checked,
                     'Delete all " " and "" lines
@@ -312,6 +320,7 @@ Tryagain:
             ToolStripStatusLabelResult.Text = "Error happend."
         Finally
             FileOutput.Close()
+            If FileInput IsNot Nothing Then FileInput.Close()
         End Try
 
         ' Saving starts right after cleanup. The Save button appears only so a failed save can be
