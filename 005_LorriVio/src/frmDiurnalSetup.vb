@@ -50,8 +50,8 @@ Friend Class frmDiurnalSetup
         End If
 
         If TextDatum.Text <> "" Then
-            ' An empty datum skips this check. Val("") gives 0, so DATUM becomes 0.
-            If Not IsNumeric(TextDatum.Text) Or Val(TextDatum.Text) < -100000 Or Val(TextDatum.Text) > 100000 Then
+            ' An empty datum skips this check, and DATUM becomes 0.
+            If Not IsNumeric(TextDatum.Text) OrElse CDbl(TextDatum.Text) < -100000 OrElse CDbl(TextDatum.Text) > 100000 Then
                 MsgBox("DATUM must be +/- 100000.")
                 Exit Sub
             End If
@@ -64,7 +64,7 @@ Friend Class frmDiurnalSetup
             frmDiurnal.MOBField = Combo1.Text
             frmDiurnal.IndexMobileField = CShort(Combo1.SelectedIndex)
             frmDiurnal.IndexMOBtime = CShort(ComboTime.SelectedIndex)
-            frmDiurnal.DATUM = CSng(Val(TextDatum.Text))
+            frmDiurnal.DATUM = If(TextDatum.Text = "", 0, CSng(TextDatum.Text))
             frmDiurnal.Label3.Text = "Datum: " + CStr(frmDiurnal.DATUM) + " nT"
             frmDiurnal.MOBFileName = TextBoxFileName.Text
             frmDiurnal.MOBFileDate = TextBoxFileDate.Text
@@ -76,7 +76,7 @@ Friend Class frmDiurnalSetup
             frmDiurnal.BASEtimeAFTER = "0"
             frmDiurnal.IndexBaseField = CShort(Combo1.SelectedIndex)
             frmDiurnal.IndexBASEtime = CShort(ComboTime.SelectedIndex)
-            frmDiurnal.DATUM = CSng(Val(TextDatum.Text))
+            frmDiurnal.DATUM = If(TextDatum.Text = "", 0, CSng(TextDatum.Text))
             frmDiurnal.Label3.Text = "Datum: " + CStr(frmDiurnal.DATUM) + " nT"
             frmDiurnal.BASEFileName = TextBoxFileName.Text
             frmDiurnal.BASEFileDate = TextBoxFileDate.Text
