@@ -183,9 +183,9 @@ Friend Class frmGeoConv
     Private Sub MoreConversions()
         Dim LatLonAlt_to, in1, in2 As Object
         ' The source position is read back from the text boxes, so both buttons must fill latitude
-        ' and longitude before calling this. Val turns non-numeric altitude into 0 rather than
+        ' and longitude before calling this. A non-numeric altitude gives 0 rather than
         ' failing.
-        LatLonAlt_to = Molodensky(Val(txtLatitude.Text), Val(txtLongitude.Text), Val(txtAltitude.Text), sm_a, 1 / inv_f, sm_EccSquared, sm_aTO - sm_a, 1 / inv_fTO - 1 / inv_f, dx - dxTO, dy - dyTO, dz - dzTO)
+        LatLonAlt_to = Molodensky(CDbl(txtLatitude.Text), CDbl(txtLongitude.Text), If(IsNumeric(txtAltitude.Text), CDbl(txtAltitude.Text), 0), sm_a, 1 / inv_f, sm_EccSquared, sm_aTO - sm_a, 1 / inv_fTO - 1 / inv_f, dx - dxTO, dy - dyTO, dz - dzTO)
         TxtLAT1.Text = CStr(LatLonAlt_to(0))
         TxtLONG1.Text = CStr(LatLonAlt_to(1))
         txtAltitudeTO.Text = CStr(LatLonAlt_to(2))
@@ -211,6 +211,7 @@ Friend Class frmGeoConv
         TxtEAST1.Text = ""
         TxtNORTH1.Text = ""
         txtZone2.Text = ""
+        txtAltitudeTO.Text = ""
 	End Sub
 	
 End Class
