@@ -146,6 +146,8 @@ Public Class frmMagGraph
             GetEntry(BASEDataline)
             ProgressBar1.Value = 0
         Catch ex As Exception
+            MsgBox("Error when reading file")
+            Me.Close()
         End Try
     End Sub
     ''' <summary>
@@ -195,6 +197,28 @@ Public Class frmMagGraph
             Else
                 Dim BaseValue As Double
                 BaseValue = CDbl(TextBoxBaseValue.Text)
+                If Longitude.Text = "" Then
+                    MsgBox("Please select the Longitude field.")
+                    Exit Sub
+                ElseIf Latitude.Text = "" Then
+                    MsgBox("Please select the Lantitude field.")
+                    Exit Sub
+                ElseIf Magnetics.Text = "" Then
+                    MsgBox("Please select the Magnetic field.")
+                    Exit Sub
+                ElseIf Latitude.SelectedIndex = Longitude.SelectedIndex Then
+                    MsgBox("The entry selected as Longitude has been repeated as the Latitude. ")
+                    Exit Sub
+                ElseIf Not IsNumeric(Latitude.Text) Then
+                    MsgBox("The selection for the Latitude field is not a numeric expression." & vbCrLf & "Please re-enter.")
+                    Exit Sub
+                ElseIf Not IsNumeric(Longitude.Text) Then
+                    MsgBox("The selection for the Longitude field is not a numeric expression." & vbCrLf & "Please re-enter.")
+                    Exit Sub
+                ElseIf Not IsNumeric(Magnetics.Text) Then
+                    MsgBox("The selection for the Magnetics field is not a numeric expression." & vbCrLf & "Please re-enter.")
+                    Exit Sub
+                End If
                 Me.Cursor = Cursors.WaitCursor
                 If "Contour" = Trim(ComboBoxGalleryType.Text) Then
                     Chart1.Gallery = Gallery.Contour
@@ -226,28 +250,6 @@ Public Class frmMagGraph
 
                 Chart1.Data.Clear()
                 Chart1.Cursor = Cursors.WaitCursor
-                If Longitude.Text = "" Then
-                    MsgBox("Please select the Longitude field.")
-                    Exit Sub
-                ElseIf Latitude.Text = "" Then
-                    MsgBox("Please select the Lantitude field.")
-                    Exit Sub
-                ElseIf Magnetics.Text = "" Then
-                    MsgBox("Please select the Magnetic field.")
-                    Exit Sub
-                ElseIf Latitude.SelectedIndex = Longitude.SelectedIndex Then
-                    MsgBox("The entry selected as Longitude has been repeated as the Latitude. ")
-                    Exit Sub
-                ElseIf Not IsNumeric(Latitude.Text) Then
-                    MsgBox("The selection for the Latitude field is not a numeric expression." & vbCrLf & "Please re-enter.")
-                    Exit Sub
-                ElseIf Not IsNumeric(Longitude.Text) Then
-                    MsgBox("The selection for the Longitude field is not a numeric expression." & vbCrLf & "Please re-enter.")
-                    Exit Sub
-                ElseIf Not IsNumeric(Magnetics.Text) Then
-                    MsgBox("The selection for the Magnetics field is not a numeric expression." & vbCrLf & "Please re-enter.")
-                    Exit Sub
-                End If
                 IndexLongitude = CShort(Longitude.SelectedIndex)
                 IndexLatitude = CShort(Latitude.SelectedIndex)
                 IndexMagnetics = CShort(Magnetics.SelectedIndex)
@@ -331,11 +333,13 @@ Public Class frmMagGraph
 
                             ' Maps a coordinate onto a grid cell, with the result rounded by the
                             ' Integer conversion. Example: Range 200, min 0, max 10, x 2.5 gives
-                            ' column 50. A line whose cell index falls outside 0 to Range - 1
-                            ' throws on the array access and is skipped by the Catch.
+                            ' column 50. An index of Range, reached at or near the maximum, is
+                            ' kept in the last cell, Range - 1.
                             CurrCol = Range * (Math.Abs(Val(tmpArray(Longitude.SelectedIndex)) - MinLongitude)) / (MaxLongitude - MinLongitude)
+                            If CurrCol > Range - 1 Then CurrCol = Range - 1
 
                             CurrRow = Range * (Math.Abs(Val(tmpArray(Latitude.SelectedIndex)) - MinLatitude)) / (MaxLatitude - MinLatitude)
+                            If CurrRow > Range - 1 Then CurrRow = Range - 1
                             Point_Value = Val(tmpArray(Magnetics.SelectedIndex))
 
 
@@ -434,9 +438,10 @@ Public Class frmMagGraph
 
             End If
         Catch ex As Exception
-
+            MsgBox("Error when drawing graph." & vbCrLf & ex.Message)
         Finally
             Me.Cursor = Cursors.Default
+            Chart1.Cursor = Cursors.Default
             LabelProcess.Refresh()
         End Try
     End Sub
@@ -467,6 +472,10 @@ Public Class frmMagGraph
         frmDelimiter.ShowDialog()
         ' Re-reads the line with the newly chosen separator so the combo entries match the new
         ' split. Any failure closes the form.
+        Seek(File2GraphNUM, 1)
+        Longitude.Items.Clear()
+        Latitude.Items.Clear()
+        Magnetics.Items.Clear()
         BASEDataline = FirstDataLine(File2GraphNUM, 0, 0)
         GetEntry(BASEDataline)
         Exit Sub
@@ -493,6 +502,11 @@ DataError:
     ''' </summary>
     Private Sub TextBox_Range_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBox_Range.Validating, TextBoxBaseValue.Validating
         Dim Temp As Integer
+        If Not IsNumeric(TextBox_Range.Text) Then
+            MsgBox("Graph resolution should be numeric!")
+            e.Cancel = True
+            Exit Sub
+        End If
         Temp = CInt(TextBox_Range.Text)
         If Temp > Chart1.ChartAreaRectangle.Width - 65 Then
             MsgBox("Graph resolution is greater than the width of picture area." & vbCrLf & "Please fill less than " & Chart1.ChartAreaRectangle.Width - 65 & ".", MsgBoxStyle.MsgBoxSetForeground, "Graph resolution check")
@@ -510,6 +524,7 @@ DataError:
         ' name.
         frmLorriVioW.mnuOpen_Click(sender, e)
         Form1_Load(sender, e)
+        If Me.IsDisposed Then Exit Sub
         Me.Show()
         Me.Focus()
 
