@@ -457,7 +457,7 @@ Missing:
             .CommonDialog1Open.ShowReadOnly = False
             .CommonDialog1Open.Title = "Open"
             .CommonDialog1Open.Filter = "Text files  (*.txt)|*.txt|All files  (*.*)|*.*"
-            .CommonDialog1Open.ShowDialog()
+            If .CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             File2PlotNAME = .CommonDialog1Open.FileName
             .SetPath()
         End With
