@@ -42,8 +42,8 @@ Partial Friend Class frmPlot
 			.CommonDialog1Save.Filter = "Bitmap Files (*.bmp)|*.bmp"
 			.CommonDialog1Save.FileName = "Profile " & CStr(saveCount + 1)
 			.CommonDialog1Save.Title = "Save profile as bitmap"
-			.CommonDialog1Save.ShowDialog()
-			imaHiddenImage.Image.Save(.CommonDialog1Save.FileName)
+			If .CommonDialog1Save.ShowDialog() <> DialogResult.OK Then Exit Sub
+			imaHiddenImage.Image.Save(.CommonDialog1Save.FileName, ImageFormat.Bmp)
 			.SetPath()
 			saveCount += CShort(1)
 			Exit Sub
@@ -342,6 +342,7 @@ ErrorHandler:
 		Dim tempString As String
 		Dim OldStart As Double
 		Dim OldEnd As Double
+		Dim StartLine As String
 		On Error GoTo ErrorHandler
 
 		DeltaPoints = Abs(ZoomEndPoint - ZoomStartPoint)
@@ -379,7 +380,7 @@ ErrorHandler:
 
 		' The estimate is replaced by the file position that LastDataLine left.
 		mdPlotStart = Seek(File2PlotNUM)
-		WriteToGrid((tempString))
+		StartLine = tempString
 
 		mdPlotEnd = ZoomEndPoint * X_increment
 		mdPlotEnd = mdPlotEnd * (Len(msFirstLine) + 2)
@@ -394,6 +395,7 @@ ErrorHandler:
 		End If
 
 		mdPlotEnd = Seek(File2PlotNUM)
+		WriteToGrid((StartLine))
 		ScopeArray = MakeArray(File2PlotNUM, CurrentColumn, mdPlotStart, mdPlotEnd, True)
 
 		If gblAUTOSCALE Then
