@@ -105,8 +105,8 @@ Partial Friend Class frmPlot
                     .Ymax = Y_ArrayMax + 0.000001
                     .Ymin = Y_ArrayMin - 0.000001
                 Else
-                    .Ymax = Y_ArrayMax + (0.000001 * Y_ArrayMax)
-                    .Ymin = Y_ArrayMin - (0.000001 * Y_ArrayMin)
+                    .Ymax = Y_ArrayMax + (0.000001 * System.Math.Abs(Y_ArrayMax))
+                    .Ymin = Y_ArrayMin - (0.000001 * System.Math.Abs(Y_ArrayMin))
                 End If
             End If
         End With
