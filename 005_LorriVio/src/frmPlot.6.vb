@@ -79,7 +79,7 @@ Partial Friend Class frmPlot
         Dim lOriginalEnd As Double
 
         ' Any zero width here means there is nothing to zoom into, so the plot is left unchanged.
-        mlDiff = System.Math.Abs(System.Math.Ceiling(ZoomEndPoint / 2) - ZoomStartPoint)
+        mlDiff = System.Math.Abs(ZoomEndPoint - ZoomStartPoint)
         If mlDiff = 0 Then
             Exit Sub
         Else
