@@ -102,6 +102,7 @@ Public Class frmRealTime
     Private Sub Graph_Updating(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicTimer1.Tick
         Dim strElem(100) As String
         Dim sTemp As String
+        Dim bFieldsRead As Boolean = False
 
         ' The flag is cleared right after GraphData is copied, so each tick draws at most one data
         ' line.
@@ -115,7 +116,7 @@ Public Class frmRealTime
                 Try
                     ' Positions are 1-based and 0 turns a reading off, so position 3 reads
                     ' strElem(2). A position past the last field throws, the remaining labels keep
-                    ' their old text, and MagScale still plots them.
+                    ' their old text, and nothing is plotted for that line.
                     If Convert.ToInt32(Me.Mag1Position.Value) > 0 Then _
                   Me.mm1.Text = Format(Val(strElem(Me.Mag1Position.Value - 1)), "########.0000")
                     If Convert.ToInt32(Me.Mag2Position.Value) > 0 Then _
@@ -124,11 +125,12 @@ Public Class frmRealTime
                   Me.mm3.Text = Format(Val(strElem(Me.Mag3Position.Value - 1)), "########.0000")
                     If Convert.ToInt32(Me.Mag4Position.Value) > 0 Then _
                   Me.mm4.Text = Format(Val(strElem(Me.Mag4Position.Value - 1)), "########.0000")
+                    bFieldsRead = True
                 Catch ex As Exception
                 End Try
 
                 Try
-                    MagScale(mm1, mm2, mm3, mm4)
+                    If bFieldsRead Then MagScale(mm1, mm2, mm3, mm4)
                 Catch ex As Exception
 
                 End Try
@@ -153,19 +155,25 @@ Public Class frmRealTime
 
         ' Values are read back from the label text, so the plot receives the same four-decimal
         ' value the labels show.
-        m_Mag1 = Format(Val(mm1.Text), "000#####.0000")
-        m_Mag2 = Format(Val(mm2.Text), "000#####.0000")
-        m_Mag3 = Format(Val(mm3.Text), "000#####.0000")
-        m_Mag4 = Format(Val(mm4.Text), "000#####.0000")
+        m_Mag1 = Format(LabelValue(mm1.Text), "000#####.0000")
+        m_Mag2 = Format(LabelValue(mm2.Text), "000#####.0000")
+        m_Mag3 = Format(LabelValue(mm3.Text), "000#####.0000")
+        m_Mag4 = Format(LabelValue(mm4.Text), "000#####.0000")
 
 
-        temp1 = Val(m_Mag1)
-        temp2 = Val(m_Mag2)
-        temp3 = Val(m_Mag3)
-        temp4 = Val(m_Mag4)
+        temp1 = LabelValue(m_Mag1)
+        temp2 = LabelValue(m_Mag2)
+        temp3 = LabelValue(m_Mag3)
+        temp4 = LabelValue(m_Mag4)
 
         PlotMagValues(temp1, temp2, temp3, temp4)
     End Sub
+
+    Private Function LabelValue(ByVal s As String) As Double
+        Dim d As Double
+        If Double.TryParse(s, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, d) Then Return d
+        Return Val(s)
+    End Function
 
     Private Sub PlotMagValues(ByVal magnetics1 As Double, ByVal magnetics2 As Double, ByVal magnetics3 As Double, ByVal magnetics4 As Double)
         Try
@@ -322,9 +330,8 @@ Public Class frmRealTime
         Try
             Dim GraphTimerInterval As String
             GraphTimerInterval = InputBox("Please input graph update interval in ms:", "Update interval in ms", FormatNumber(CInt(gRealGraphInterval), 0, , , TriState.False))
-            ' Zero is rejected here. A negative value throws when assigned to Interval, and the
-            ' Catch below swallows it.
-            If GraphTimerInterval <> "" AndAlso IsNumeric(GraphTimerInterval) AndAlso CInt(GraphTimerInterval) <> 0 Then
+            ' Zero and negative values are rejected here.
+            If GraphTimerInterval <> "" AndAlso IsNumeric(GraphTimerInterval) AndAlso CInt(GraphTimerInterval) > 0 Then
                 PicTimer1.Interval = CInt(GraphTimerInterval)
                 If PicTimer1.Enabled Then
                     PicTimer1.Stop()
