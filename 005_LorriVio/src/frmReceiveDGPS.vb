@@ -61,6 +61,7 @@ Friend Class frmReceiveDGPS
 			End If
 			FileClose()
 			Command1.Text = "&Exit"
+			If CLOSED_Renamed = True Then Me.Close()
 		End If
 		Exit Sub
 		
@@ -85,7 +86,7 @@ PortError:
 			io.CommonDialog1Open.CheckPathExists = False
 			io.CommonDialog1Open.Title = "Save DGPS binary As"
 			io.CommonDialog1Open.FileName = ""
-			io.CommonDialog1Open.ShowDialog()
+			If io.CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Function
 			io.CommonDialog1Open.FileName = io.CommonDialog1Open.FileName
 			
 			FileNUM = FreeFile()
@@ -109,7 +110,7 @@ PortError:
 		Command1.TabIndex = 0
 		Command1.Focus()
 		OpenFile = True
-		io.CommonDialog1Open.InitialDirectory = Strings.Left(io.CommonDialog1Open.FileName, Len(io.CommonDialog1Open.FileName) - Len(io.CommonDialog1Open.FileName))
+		io.CommonDialog1Open.InitialDirectory = Strings.Left(io.CommonDialog1Open.FileName, Len(io.CommonDialog1Open.FileName) - Len(System.IO.Path.GetFileName(io.CommonDialog1Open.FileName)))
 		Exit Function
 		
 NoFile: 
@@ -142,6 +143,15 @@ NoFile:
 		' The buffer is 1024 bytes, the same as the block size read in PortPolling.
 		ReDim Preserve FileBYTE(1023)
 		ABORT = False
+	End Sub
+	
+	Private Sub frmReceiveDGPS_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+		' While the transfer runs, the polling loop is stopped first and the form closes after it ends.
+		If Command1.Text = "&Stop" Then
+			ABORT = True
+			CLOSED_Renamed = True
+			eventArgs.Cancel = True
+		End If
 	End Sub
 	
 	Private Sub frmReceiveDGPS_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -211,7 +221,7 @@ NoFile:
 					Exit Do
 				End If
 				System.Windows.Forms.Application.DoEvents()
-			Loop Until DateAndTime.Timer - TimeOut >= 0.2
+			Loop Until DateAndTime.Timer - TimeOut >= 0.2 Or DateAndTime.Timer < TimeOut
 			If OK = False Then
 				' Timeouts that follow a serial error do not count toward the limit of 10.
 				If LostData = False Then TimeoutCount = TimeoutCount + 1
