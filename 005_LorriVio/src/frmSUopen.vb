@@ -282,6 +282,7 @@ Repeat1B:       If VB.Timer - TimeOut > 1 Then
                         End If
                     End If
                     System.Windows.Forms.Application.DoEvents()
+                    If CLOSED_Renamed = True Then Exit Sub
                 End While
                 Text1.Text = "Total Checksum: " & FileTotalCSum & " = " & TotalCSum & vbCrLf & vbCrLf & "Data transfer completed." & vbCrLf & vbCrLf
                 If Check1.CheckState = 0 Then
@@ -327,6 +328,7 @@ OPENposERR:     'Communication Port Open failed
             ' Check if we hava a bin file
             If LOF(FileNUM) <> 524288 Then
                 Text1.Text = "Invalid file." & vbCrLf & "Please verify this is the correct source file."
+                FileClose(FileNUM)
                 Command1.Text = "&Start Again"
                 Exit Function
             End If
@@ -335,7 +337,7 @@ OPENposERR:     'Communication Port Open failed
             Command1.TabIndex = 0
             Command1.Focus()
             OpenFile = True
-            .CommonDialog1Open.InitialDirectory = VB.Left(.CommonDialog1Open.FileName, VB.Len(.CommonDialog1Open.FileName) - VB.Len(.CommonDialog1Open.FileName))
+            .CommonDialog1Open.InitialDirectory = Path.GetDirectoryName(.CommonDialog1Open.FileName)
         End With
         Exit Function
 
