@@ -175,12 +175,12 @@ Friend Class frmUTM
                                     End If
                                 Next
                                 RECVD = ""
-' Between the two stages any received text from the instrument lets sending go on. Until then this
-' keeps reading and pumping messages.
+' Between the two stages any received text from the instrument lets sending go on. Until then, or
+' until Stop or closing sets ABORT, this keeps reading and pumping messages.
 waitagain:
-                                RECVD = MSCommUpgrade1.ReadExisting()
+                                If MSCommUpgrade1.IsOpen Then RECVD = MSCommUpgrade1.ReadExisting()
                                 System.Windows.Forms.Application.DoEvents()
-                                Do While RECVD = ""
+                                Do While RECVD = "" AndAlso ABORT = False
                                     GoTo waitagain
                                 Loop
                                 For I = 0 To 256 Step 1
@@ -189,7 +189,7 @@ waitagain:
                                         ' blocks. I = 256 ends at byte 781287.
                                         DataARRAY(J) = FileBYTE(512 * 1024 + I * 1000 + J)
                                     Next
-                                    If MSCommUpgrade1.IsOpen Then
+                                    If MSCommUpgrade1.IsOpen AndAlso ABORT = False Then
                                         MSCommUpgrade1.Write(DataARRAY, 0, 1000)
                                     End If
                                     System.Windows.Forms.Application.DoEvents()
@@ -249,9 +249,9 @@ waitagain:
                                             If MSCommUpgrade1.BytesToRead = 1 Then Exit Do
                                             System.Windows.Forms.Application.DoEvents()
                                         Loop
-                                        ' ReadByte waits at most ReadTimeout (200 ms) and then
-                                        ' raises TimeoutException.
-                                        MSCommUpgrade1.ReadByte()
+                                        ' ReadByte is called only when a byte is buffered, so it
+                                        ' does not wait for the read timeout.
+                                        If MSCommUpgrade1.BytesToRead > 0 Then MSCommUpgrade1.ReadByte()
                                     Next
                                     MSCommUpgrade1.Write("U")
                                     Text1.Text = Text1.Text & vbCrLf & "UTM table is programmed."
@@ -283,7 +283,7 @@ MSCommConfiguration_MSCtrlError_Renamed:
             .CommonDialog1Open.ShowReadOnly = False
             .CommonDialog1Open.Title = "Locate source file"
             .CommonDialog1Open.FileName = ""
-            .CommonDialog1Open.ShowDialog()
+            If .CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Err.Raise(32755)
             FileNAME = .CommonDialog1Open.FileName
             ' The file stays open after this function. FileClose in Exit or FormClosed releases
             ' it.
@@ -294,7 +294,7 @@ MSCommConfiguration_MSCtrlError_Renamed:
         Command1.TabIndex = 0
         Command1.Focus()
         OpenFile = True
-        frmLorriVioW.CommonDialog1Open.InitialDirectory = VB.Left(frmLorriVioW.CommonDialog1Open.FileName, Len(frmLorriVioW.CommonDialog1Open.FileName) - Len(frmLorriVioW.CommonDialog1Open.FileName))
+        frmLorriVioW.CommonDialog1Open.InitialDirectory = VB.Left(frmLorriVioW.CommonDialog1Open.FileName, Len(frmLorriVioW.CommonDialog1Open.FileName) - Len(Path.GetFileName(frmLorriVioW.CommonDialog1Open.FileName)))
         Exit Function
 Command_Renamed:
         If Err.Number = 32755 Then
