@@ -103,6 +103,7 @@ Handler:
                     End If
                     System.Windows.Forms.Application.DoEvents()
                 Loop
+                GoTo UnknownACK
 
 ValidationACK:
                 step_Renamed = DateAndTime.Timer
@@ -165,7 +166,7 @@ ExitForm:
         frmLorriVioW.CommonDialog1Open.Title = "Open Way Points text file"
         frmLorriVioW.CommonDialog1Open.FileName = frmLorriVioW.CommonDialog1Open.FileName 'Will store current path
 
-        frmLorriVioW.CommonDialog1Open.ShowDialog()
+        If frmLorriVioW.CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         FileNAME = frmLorriVioW.CommonDialog1Open.FileName
 
         ' The file stays open across the Next steps. FileClose in the Exit path and in FormClosed
