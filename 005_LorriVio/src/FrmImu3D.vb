@@ -104,6 +104,7 @@ Public Class FrmImu3D
 
 		Dim itemStr() As String
 		ReDim itemStr(100)
+		Dim bFieldsRead As Boolean = False
 
 		' The tick redraws only when a new line has been flagged. The flag is cleared even when
 		' GraphData is empty.
@@ -117,7 +118,7 @@ Public Class FrmImu3D
 					If Convert.ToInt32(YawPosition.Value) > 0 Then
 						' Field positions are 1-based and 0 means "do not read"; the label then
 						' keeps its previous value. A position past the field count throws, and
-						' the shared Catch also skips any later angles in this tick.
+						' the shared Catch also skips any later angles and the redraw in this tick.
 						mm1.Text = Format(Val(itemStr(Convert.ToInt32(YawPosition.Value - 1))), "####.0000")
 
 					End If
@@ -131,11 +132,12 @@ Public Class FrmImu3D
 					If Convert.ToInt32(RollPosition.Value) > 0 Then
 						mm3.Text = Format(Val(itemStr(Convert.ToInt32(RollPosition.Value - 1))), "####.0000")
 					End If
+					bFieldsRead = True
 				Catch ex As Exception
 
 				End Try
 				Try
-					IMUScale(mm1, mm2, mm3)
+					If bFieldsRead Then IMUScale(mm1, mm2, mm3)
 				Catch ex As Exception
 				End Try
 
@@ -160,19 +162,19 @@ Public Class FrmImu3D
 		Dim masterHgt As String
 
 		' These values are read back from the label text, so the plot gets the 4-decimal rounded
-		' value. For example, 12.5 gives "00000012.5000", which Val turns back into 12.5.
-		mastetLater = Format(Val(mm1.Text), "000#####.0000")
-		mastetLong = Format(Val(mm2.Text), "000#####.0000")
-		masterHgt = Format(Val(mm3.Text), "000#####.0000")
+		' value. For example, 12.5 gives "00000012.5000", which LabelValue turns back into 12.5.
+		mastetLater = Format(LabelValue(mm1.Text), "000#####.0000")
+		mastetLong = Format(LabelValue(mm2.Text), "000#####.0000")
+		masterHgt = Format(LabelValue(mm3.Text), "000#####.0000")
 
 		Dim fYaw As Double
 		Dim fPitch As Double
 		Dim fRoll As Double
 
 		' Obtain the IMU attitude with aero coordinates
-		fYaw = Val(mastetLater)   'Yaw
-		fPitch = Val(mastetLong)                          'Pitch
-		fRoll = Val(masterHgt)                           'Roll
+		fYaw = LabelValue(mastetLater)   'Yaw
+		fPitch = LabelValue(mastetLong)                          'Pitch
+		fRoll = LabelValue(masterHgt)                           'Roll
 
 
 		PlotIMUValues(fYaw, fPitch, fRoll)
@@ -398,9 +400,9 @@ Public Class FrmImu3D
 		Dim dPitch As Double
 		Dim dRoll As Double
 
-		dYaw = Val(mm1.Text)
-		dPitch = Val(mm2.Text)
-		dRoll = Val(mm3.Text)
+		dYaw = LabelValue(mm1.Text)
+		dPitch = LabelValue(mm2.Text)
+		dRoll = LabelValue(mm3.Text)
 
 		Try
 

@@ -952,4 +952,11 @@ Done:
         Loop
         Return sb.ToString()
     End Function
+
+    ' Reads a number shown in a label in the current culture; text it can't read goes to Val.
+    Public Function LabelValue(ByVal s As String) As Double
+        Dim d As Double
+        If Double.TryParse(s, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, d) Then Return d
+        Return Val(s)
+    End Function
 End Module

@@ -169,12 +169,6 @@ Public Class frmRealTime
         PlotMagValues(temp1, temp2, temp3, temp4)
     End Sub
 
-    Private Function LabelValue(ByVal s As String) As Double
-        Dim d As Double
-        If Double.TryParse(s, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, d) Then Return d
-        Return Val(s)
-    End Function
-
     Private Sub PlotMagValues(ByVal magnetics1 As Double, ByVal magnetics2 As Double, ByVal magnetics3 As Double, ByVal magnetics4 As Double)
         Try
             ' Slots 0 through LEN_CHART2 are filled first, one per reading. With LEN_CHART2 = 600
