@@ -24,7 +24,7 @@ Partial Public Class RealTimeNavi
     Private Sub SaveDefaultPosForMag(ByVal currentloc As PointLatLng)
         Try
             ' Written in the "lat,lng" form that GetDefaultPosForMap splits on the comma.
-            Dim strCurrentLoc = currentloc.Lat.ToString() + "," + currentloc.Lng.ToString()
+            Dim strCurrentLoc = currentloc.Lat.ToString(System.Globalization.CultureInfo.InvariantCulture) + "," + currentloc.Lng.ToString(System.Globalization.CultureInfo.InvariantCulture)
             SaveSetting(Me.ProductName, "GMap", "LastPos", strCurrentLoc)
         Catch ex As Exception
         End Try
@@ -38,8 +38,8 @@ Partial Public Class RealTimeNavi
         ' exception is swallowed; a bad longitude still keeps an already parsed latitude.
         Dim arr() As String = strCurrentLoc.Trim().Split(","c)
         Try
-            cur_positionLat = CDbl(arr(0))
-            cur_positionLng = CDbl(arr(1))
+            cur_positionLat = Double.Parse(arr(0), System.Globalization.CultureInfo.InvariantCulture)
+            cur_positionLng = Double.Parse(arr(1), System.Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
         End Try
         Return New PointLatLng(cur_positionLat, cur_positionLng)
