@@ -215,19 +215,19 @@ Partial Public Class GridUI
         Try
             lat = Convert.ToDouble(ToolStripTextBoxLat.Text)
         Catch e As FormatException
-            MessageBox.Show("Unable to convert '{0}' to a Double.", ToolStripTextBoxLat.Text)
+            MessageBox.Show(String.Format("Unable to convert '{0}' to a Double.", ToolStripTextBoxLat.Text))
             Return False
         Catch e As OverflowException
-            MessageBox.Show("'{0}' is outside the range of a Double.", ToolStripTextBoxLat.Text)
+            MessageBox.Show(String.Format("'{0}' is outside the range of a Double.", ToolStripTextBoxLat.Text))
             Return False
         End Try
         Try
             lng = Convert.ToDouble(ToolStripTextBoxLong.Text)
         Catch e As FormatException
-            MessageBox.Show("Unable to convert '{0}' to a Double.", ToolStripTextBoxLong.Text)
+            MessageBox.Show(String.Format("Unable to convert '{0}' to a Double.", ToolStripTextBoxLong.Text))
             Return False
         Catch e As OverflowException
-            MessageBox.Show("'{0}' is outside the range of a Double.", ToolStripTextBoxLong.Text)
+            MessageBox.Show(String.Format("'{0}' is outside the range of a Double.", ToolStripTextBoxLong.Text))
             Return False
         End Try
 
