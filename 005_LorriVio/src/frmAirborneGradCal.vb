@@ -28,7 +28,7 @@ Public Class frmAirborneGradCal
             MsgBox("Please open a log in the main window and select two different magnetometer fields.")
             Exit Sub
         End If
-        If Not IsNumeric(TextSeparation.Text) OrElse Val(TextSeparation.Text) = 0 Then
+        If Not IsNumeric(TextSeparation.Text) OrElse CDbl(TextSeparation.Text) = 0 Then
             MsgBox("Please enter the sensor separation (m).")
             Exit Sub
         End If
@@ -48,7 +48,7 @@ Public Class frmAirborneGradCal
                 If Trim(Line) <> "" AndAlso Not Trim(Line).StartsWith("/") Then
                     Fields = SplitLine(Line, gSEPARATOR)
                     If A <= UBound(Fields) AndAlso B <= UBound(Fields) AndAlso IsNumeric(Fields(A)) AndAlso IsNumeric(Fields(B)) Then
-                        Line = Line & gSEPARATOR & Format((Val(Fields(A)) - Val(Fields(B))) / Val(TextSeparation.Text), "0.0000")
+                        Line = Line & gSEPARATOR & Format((Val(Fields(A)) - Val(Fields(B))) / CDbl(TextSeparation.Text), "0.0000")
                         Count += 1
                     End If
                 End If
