@@ -322,13 +322,14 @@ Partial Public Class FrmSignFlip
             ' The position is set before anything is read, so the reader's buffer starts at the
             ' first data line and the header is skipped.
             StreamDataRecord.BaseStream.Position = FileBasePoint
+            Dim lngPos As Long = FileBasePoint
             Try
                 Dim DataString As String
                 Dim BaseSplit() As String
                 Dim I As Int32
 
                 DataGridViewFilter.Rows.Clear()
-                DataString = StreamDataRecord.ReadLine
+                DataString = ReadLineCounted(StreamDataRecord, lngPos)
                 ' Record indexes shown in the grid start at 1 and count only rows that were read
                 ' without error.
                 I = 1
@@ -355,13 +356,10 @@ Partial Public Class FrmSignFlip
                         End If
                         gList.Add(New DataGridViewSignFlipList(False, I, Lati, Longi, Yaw, I1, I2, Trim(DataString)))
                         I = I + 1
-                        ' StreamReader reads ahead into a buffer, so BaseStream.Position runs
-                        ' ahead of the line just returned. The text must also match the last data
-                        ' line before reading stops, or it could stop early.
-                        If (StreamDataRecord.BaseStream.Position >= FileEndPoint) AndAlso (Trim(DataString) = Trim(ENDDataline)) Then Exit Do
+                        If (lngPos >= FileEndPoint) AndAlso (Trim(DataString) = Trim(ENDDataline)) Then Exit Do
                     Catch ex As Exception
                     End Try
-                    DataString = StreamDataRecord.ReadLine
+                    DataString = ReadLineCounted(StreamDataRecord, lngPos)
                 Loop
                 Try
                     If gList.Count > 0 Then
