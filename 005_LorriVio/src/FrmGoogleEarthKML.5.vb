@@ -526,7 +526,7 @@ Partial Public Class FrmGoogleEarthKML
             If Not bGPSLoaded Then Exit Sub
             ' Double-clicking a point toggles its label. An e.Point of -1 means no point was hit.
             ' Nothing happens until the GPS chart has loaded.
-            If e.HitType = CType(5, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
                 CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
         Catch ex As Exception
@@ -537,8 +537,7 @@ Partial Public Class FrmGoogleEarthKML
     Private Sub ChartMAG_MouseDoubleClick(ByVal sender As Object, ByVal e As ChartFX.WinForms.HitTestEventArgs) Handles ChartMAG.MouseDoubleClick
         Try
             If Not bMagLoaded Then Exit Sub
-            ' Toggles the label of the magnetometer point that was clicked. This chart checks a
-            ' different HitType value from the GPS chart.
+            ' Toggles the label of the magnetometer point that was clicked.
             If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
                 CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
