@@ -284,6 +284,7 @@ SAVEAS:
                     MsgBox("Can not find first data line.")
                     BASEDataline = ""
                     LoadMainMenuFile = False
+                    Common.RestoreCursor(Me.Cursor)
                     Exit Function
                 End If
                 FileBasePoint = Seek(File2GraphNUM)
@@ -296,6 +297,7 @@ SAVEAS:
                     MsgBox("Can not find last data line.")
                     ENDDataline = ""
                     LoadMainMenuFile = False
+                    Common.RestoreCursor(Me.Cursor)
                     Exit Function
                 End If
                 FileEndPoint = Seek(File2GraphNUM)
@@ -321,6 +323,8 @@ SAVEAS:
                 Common.RestoreCursor(Me.Cursor)
             End If
         Catch excep As Exception
+            Common.RestoreCursor(Me.Cursor)
+            MsgBox(excep.Message)
         End Try
         ' Returns True on every path except the two early exits, including when the file does not
         ' exist.
