@@ -80,6 +80,7 @@ Public Class FrmPolyCover
                     MsgBox("Can not find first data line.")
                     BASEDataline = ""
                     LoadMainMenuFile = False
+                    Common.RestoreCursor(Me.Cursor)
                     Exit Function
                 End If
 
@@ -96,6 +97,7 @@ Public Class FrmPolyCover
                     MsgBox("Can not find last data line.")
                     ENDDataline = ""
                     LoadMainMenuFile = False
+                    Common.RestoreCursor(Me.Cursor)
                     Exit Function
                 End If
                 FileEndPoint = FileSystem.Seek(File2GraphNUM)
@@ -111,11 +113,13 @@ Public Class FrmPolyCover
 
                 ToolStripStatusLabelProgress.Text = "Progress: File loaded."
                 Common.RestoreCursor(Me.Cursor)
+                LoadMainMenuFile = True
             End If
         Catch ex As Exception
+            Common.RestoreCursor(Me.Cursor)
+            MsgBox(ex.Message)
+            LoadMainMenuFile = False
         End Try
-
-        LoadMainMenuFile = True
     End Function
 
     Private Sub GetEntry(ByVal DataLine As String)
@@ -223,8 +227,8 @@ Public Class FrmPolyCover
                 bSaveAs = True
             End If
 
-            ' The dialog opens only when no name was given.
-            If bSaveAs And SaveFileName = "" Then
+            ' The dialog opens when no name was given or the existing file is kept.
+            If bSaveAs And (SaveFileName = "" OrElse File.Exists(SaveFileName)) Then
                 SaveFileDialogFilterFile.CreatePrompt = True
                 SaveFileDialogFilterFile.CheckPathExists = True
                 SaveFileDialogFilterFile.OverwritePrompt = True
@@ -397,8 +401,9 @@ Public Class FrmPolyCover
         bPreviousUnlockDetected = False
         numAdditionalLockedLines = 0
 
-        If (IO.File.Exists(File2GraphNAME) = False And bFileLoaded = False) Then
+        If (IO.File.Exists(File2GraphNAME) = False OrElse bFileLoaded = False) Then
             LoadDataToTextBox = False
+            Common.RestoreCursor(Me.Cursor)
             Exit Function
         End If
 
@@ -407,6 +412,7 @@ Public Class FrmPolyCover
         l_FileStream = System.IO.File.OpenText(File2GraphNAME)
         ' Reading starts at the first data line, so header lines never reach the list.
         l_FileStream.BaseStream.Position = FileBasePoint
+        Dim lngPos As Long = FileBasePoint
 
         Try
             Dim dLatitude As String = "", dLongitude As String = "", dDataValue1 As String = "", dBlocklocked1 As String = ""
@@ -418,7 +424,7 @@ Public Class FrmPolyCover
 
             'Add data to Grid view
             DataGridViewFilter.Rows.Clear()
-            Dim l_stringLine As String = l_FileStream.ReadLine
+            Dim l_stringLine As String = ReadLineCounted(l_FileStream, lngPos)
             Dim iDataListIndex As Integer = 1
             While Not l_stringLine Is Nothing
                 Try
@@ -468,7 +474,7 @@ Public Class FrmPolyCover
                         ' Each Continue While must read the next line itself, because it jumps
                         ' past the ReadLine at the bottom of the loop. Without it the same line
                         ' would be tested again and again.
-                        l_stringLine = l_FileStream.ReadLine
+                        l_stringLine = ReadLineCounted(l_FileStream, lngPos)
                         bPreviousUnlockDetected = True
                         ' The relock counter restarts on every unlocked line, so the skip count
                         ' runs from the last unlocked line of a block, not the first.
@@ -486,7 +492,7 @@ Public Class FrmPolyCover
                             If numAdditionalLockedLines < numericUpDn_RemoveLinesAfterLock.Value Then
                                 iLockedLinesRemoved = iLockedLinesRemoved + 1
                                 numAdditionalLockedLines = numAdditionalLockedLines + 1
-                                l_stringLine = l_FileStream.ReadLine
+                                l_stringLine = ReadLineCounted(l_FileStream, lngPos)
                                 Continue While
                             End If
                             bPreviousUnlockDetected = False 'back to detecting
@@ -530,7 +536,7 @@ Public Class FrmPolyCover
                     ' The stream position alone does not stop reading. The trimmed line must also
                     ' equal the last data line found at load; otherwise reading goes on to the end
                     ' of the file.
-                    If (l_FileStream.BaseStream.Position >= FileEndPoint) Then
+                    If (lngPos >= FileEndPoint) Then
                         If (Trim(l_stringLine) = Trim(ENDDataline)) Then
                             Exit While
                         End If
@@ -539,7 +545,7 @@ Public Class FrmPolyCover
                 Catch ex As Exception
 
                 End Try
-                l_stringLine = l_FileStream.ReadLine
+                l_stringLine = ReadLineCounted(l_FileStream, lngPos)
             End While
 
             Try
@@ -559,6 +565,7 @@ Public Class FrmPolyCover
             Catch ex As Exception
 
             End Try
+            LoadDataToTextBox = True
         Catch ex As Exception
             LoadDataToTextBox = False
         Finally
@@ -566,8 +573,6 @@ Public Class FrmPolyCover
         End Try
 
         Common.RestoreCursor(Me.Cursor)
-
-        LoadDataToTextBox = True
     End Function
 
     Public Function LoadDataToGPS() As Boolean
@@ -935,10 +940,9 @@ Public Class FrmPolyCover
             If Not bGPSLoaded Then
                 Exit Sub
             End If
-            If (e.HitType = HitType.Between) And (Not e.Point = -1) Then
+            If (e.HitType = HitType.Point) And (Not e.Point = -1) Then
                 Dim b As Chart = sender
-                ' A double-click toggles that point's label. The GPS chart reacts to
-                ' HitType.Between, the data chart to HitType.Point.
+                ' A double-click toggles that point's label.
                 b.Points(e.Series, e.Point).PointLabels.Visible = Not b.Points(e.Series, e.Point).PointLabels.Visible
             End If
         Catch ex As Exception
