@@ -770,6 +770,7 @@ Partial Public Class FrmGoogleEarthKML
             ' Set before the first ReadLine, while the reader holds no buffered data, so reading
             ' really begins at this offset.
             fsFast.BaseStream.Position = FileBasePointer
+            Dim lngPos As Long = FileBasePointer
 
 
             '-- line Input 1 by 1 line till it matched the line
@@ -779,7 +780,7 @@ Partial Public Class FrmGoogleEarthKML
 
 
             Try
-                strReadLine = fsFast.ReadLine()
+                strReadLine = ReadLineCounted(fsFast, lngPos)
 
                 While strReadLine IsNot Nothing
 
@@ -800,11 +801,7 @@ Partial Public Class FrmGoogleEarthKML
                         ' ENDDataline after the base line ends the path.
                         If FileEndPointer <> 0 Then
 
-                            ' BaseStream.Position belongs to the stream under the reader, which
-                            ' reads ahead in blocks, so it sits at or beyond the end of the line
-                            ' just read. This test only stops ENDDataline matches from counting
-                            ' while the buffer has not yet reached FileEndPointer.
-                            If fsFast.BaseStream.Position >= FileEndPointer Then
+                            If lngPos >= FileEndPointer Then
 
                                 If Trim(strReadLine) = Trim(ENDDataline) Then
                                     bEndFound = True
@@ -838,9 +835,12 @@ Partial Public Class FrmGoogleEarthKML
                             ' Maps the reading linearly onto 0..iScaleHeight metres. With fMin
                             ' 40000, fMax 60000 and iScaleHeight 500, a reading of 45000 gives 500
                             ' * 5000 / 20000 = 125. Readings outside fMin..fMax land below 0 or
-                            ' above iScaleHeight. When fMax equals fMin, the Double division
-                            ' yields Infinity or NaN instead of raising.
-                            fNormalValue = iScaleHeight * (fNormalValue - fMin) / (fMax - fMin)
+                            ' above iScaleHeight. When fMax equals fMin, the height is 0.
+                            If fMax <> fMin Then
+                                fNormalValue = iScaleHeight * (fNormalValue - fMin) / (fMax - fMin)
+                            Else
+                                fNormalValue = 0
+                            End If
 
                             ' Grouping is turned off in FormatNumber so that a height such as
                             ' 1234.5 is written without a thousands separator. A separator comma
@@ -862,7 +862,7 @@ Partial Public Class FrmGoogleEarthKML
 
                     SetGenerateProgressBar(Math.Min(fsFast.BaseStream.Position, FileEndPointer))
 
-                    strReadLine = fsFast.ReadLine()
+                    strReadLine = ReadLineCounted(fsFast, lngPos)
 
                 End While
 
@@ -1040,9 +1040,10 @@ Partial Public Class FrmGoogleEarthKML
         '---Mouse cursor waiting
         WaitCursor(Me.Cursor)
 
-        If Not File.Exists(File2GraphNAME) And bFileLoaded = False Then
+        If Not File.Exists(File2GraphNAME) OrElse bFileLoaded = False Then
 
             LoadDataToTextBox = LoadDataToTextBox
+            RestoreCursor(Me.Cursor)
             Exit Function
 
         End If
@@ -1051,6 +1052,7 @@ Partial Public Class FrmGoogleEarthKML
         ' Unlike GetCoordinateValue there is no search for BASEDataline: the first line read at
         ' FileBasePoint becomes row 1.
         fs.BaseStream.Position = FileBasePoint
+        Dim lngPos As Long = FileBasePoint
 
 
         Try
@@ -1078,7 +1080,7 @@ Partial Public Class FrmGoogleEarthKML
 
             DataGridViewKML.Rows.Clear()
 
-            Dim strBuffer As String = fs.ReadLine()
+            Dim strBuffer As String = ReadLineCounted(fs, lngPos)
             Dim DataArray As String()
 
             Dim iCount As Integer = 1
@@ -1149,13 +1151,13 @@ Partial Public Class FrmGoogleEarthKML
 
                 ' With FileEndPoint 0 this test is always true, so the first line matching
                 ' ENDDataline ends loading. The end line has already been added by then.
-                If fs.BaseStream.Position >= FileEndPoint Then
+                If lngPos >= FileEndPoint Then
                     If Trim(strBuffer) = Trim(ENDDataline) Then
                         Exit While
                     End If
                 End If
 
-                strBuffer = fs.ReadLine()
+                strBuffer = ReadLineCounted(fs, lngPos)
 
             End While
 
@@ -1174,6 +1176,7 @@ Partial Public Class FrmGoogleEarthKML
             End Try
 
             initComboBoxAttachTo()
+            LoadDataToTextBox = True
         Catch ex As Exception
 
             LoadDataToTextBox = False
@@ -1184,8 +1187,6 @@ Partial Public Class FrmGoogleEarthKML
         End Try
 
         RestoreCursor(Me.Cursor)
-
-        LoadDataToTextBox = True
 
         Exit Function
 
