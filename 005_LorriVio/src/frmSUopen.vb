@@ -141,7 +141,7 @@ Friend Class frmSUopen
                 MSCommUpgrade1.Write("U")
                 Text1.Text = "Connecting...."
                 TimeOut = VB.Timer
-                While VB.Timer - TimeOut <= 1
+                While VB.Timer - TimeOut <= 1 And VB.Timer >= TimeOut
                     System.Windows.Forms.Application.DoEvents()
                     If MSCommUpgrade1.BytesToRead = 1 Then
                         Exit While
@@ -218,7 +218,7 @@ Friend Class frmSUopen
                 TimeOut = VB.Timer
 ' Blocks for just over one second after the last block before the checksum is requested. There is
 ' no DoEvents here.
-Repeat1B:       If VB.Timer - TimeOut > 1 Then
+Repeat1B:       If VB.Timer - TimeOut > 1 Or VB.Timer < TimeOut Then
                     Command1.Text = "Waiting"
 
                 Else : GoTo Repeat1B
@@ -229,7 +229,7 @@ Repeat1B:       If VB.Timer - TimeOut > 1 Then
                     MSCommUpgrade1.DiscardInBuffer()
                     MSCommUpgrade1.Write("U")
                     TimeOut = VB.Timer
-                    While VB.Timer - TimeOut <= 2
+                    While VB.Timer - TimeOut <= 2 And VB.Timer >= TimeOut
                         System.Windows.Forms.Application.DoEvents()
                         If MSCommUpgrade1.BytesToRead = 1 Then
                             Exit While
@@ -273,7 +273,7 @@ Repeat1B:       If VB.Timer - TimeOut > 1 Then
                 MSCommUpgrade1.Write("U")
                 TimeOut = VB.Timer
                 ' Wait up to 30 seconds while the GSM90 reprograms the FLASH ROM.
-                While 30 - VB.Timer + TimeOut >= 1
+                While 30 - VB.Timer + TimeOut >= 1 And VB.Timer >= TimeOut
                     Text1.Text = "Total Checksum: " & FileTotalCSum & " = " & TotalCSum & vbCrLf & vbCrLf & "Data transfer completed." & vbCrLf & vbCrLf & "Wait until the flash is reprogrammed... " & CStr(30 - Int(VB.Timer - TimeOut))
                     If MSCommUpgrade1.BytesToRead Then
                         RECVD = MSCommUpgrade1.ReadExisting()
@@ -397,7 +397,7 @@ Open1Err:    'Canceled Open
         MSCommUpgrade1.Write("V")
         System.Windows.Forms.Application.DoEvents()
         TimeOut = VB.Timer
-        While VB.Timer - TimeOut <= 0.1
+        While VB.Timer - TimeOut <= 0.1 And VB.Timer >= TimeOut
             System.Windows.Forms.Application.DoEvents()
         End While
         Response = MSCommUpgrade1.ReadExisting()
@@ -579,7 +579,7 @@ ALERT1: 'An Error Ocured. ie: Connection cable not yet conncted
         TimeOut = VB.Timer
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop While VB.Timer - TimeOut < 0.1
+        Loop While VB.Timer - TimeOut < 0.1 And VB.Timer >= TimeOut
         MSCommUpgrade1.BaudRate = 115200
         MSCommUpgrade1.Parity = Parity.None
         MSCommUpgrade1.DataBits = 8
