@@ -105,12 +105,13 @@ Friend Class frmUTM
                         MSCommUpgrade1.DiscardOutBuffer()
                         MSCommUpgrade1.Write("T")
                         Text1.Text = "Connecting...."
-                        ' Timer counts seconds since midnight. A wait that spans midnight sees a
-                        ' negative difference and keeps looping.
+                        ' Timer counts seconds since midnight and restarts at 0 there, so the wait
+                        ' also ends when Timer drops below TimeOut.
                         TimeOut = Microsoft.VisualBasic.Timer
                         ' Polls every 100 ms for up to 10 s and stops at the first text received.
-                        Do While Microsoft.VisualBasic.Timer - TimeOut <= 10
+                        Do While Microsoft.VisualBasic.Timer - TimeOut <= 10 And Microsoft.VisualBasic.Timer >= TimeOut
                             System.Windows.Forms.Application.DoEvents()
+                            If CLOSED_Renamed = True Then Exit Sub
                             Threading.Thread.Sleep(100)
                             RECVD = MSCommUpgrade1.ReadExisting()
                             If RECVD <> "" Then Exit Do
@@ -227,7 +228,7 @@ waitagain:
                                     TimeOut = Microsoft.VisualBasic.Timer
                                     ' One-second pause with no message pumping, so the window does
                                     ' not respond during it.
-                                    Do While Microsoft.VisualBasic.Timer - TimeOut <= 1
+                                    Do While Microsoft.VisualBasic.Timer - TimeOut <= 1 And Microsoft.VisualBasic.Timer >= TimeOut
                                     Loop
                                     Command1.Text = "Waiting"
                                     ckSum = ""
@@ -237,17 +238,19 @@ waitagain:
                                     For I = 0 To 3 Step 1
                                         MSCommUpgrade1.Write("x")
                                         TimeOut = Microsoft.VisualBasic.Timer
-                                        Do While Microsoft.VisualBasic.Timer - TimeOut <= 2
+                                        Do While Microsoft.VisualBasic.Timer - TimeOut <= 2 And Microsoft.VisualBasic.Timer >= TimeOut
                                             If MSCommUpgrade1.BytesToRead = 1 Then Exit Do
                                             System.Windows.Forms.Application.DoEvents()
+                                            If CLOSED_Renamed = True Then Exit Sub
                                         Loop
                                     Next
                                     For I = 0 To 3 Step 1
                                         MSCommUpgrade1.Write("x")
                                         TimeOut = Microsoft.VisualBasic.Timer
-                                        Do While Microsoft.VisualBasic.Timer - TimeOut <= 2
+                                        Do While Microsoft.VisualBasic.Timer - TimeOut <= 2 And Microsoft.VisualBasic.Timer >= TimeOut
                                             If MSCommUpgrade1.BytesToRead = 1 Then Exit Do
                                             System.Windows.Forms.Application.DoEvents()
+                                            If CLOSED_Renamed = True Then Exit Sub
                                         Loop
                                         ' ReadByte is called only when a byte is buffered, so it
                                         ' does not wait for the read timeout.
@@ -349,7 +352,7 @@ Command_Renamed:
         MSCommUpgrade1.Write("V")
         System.Windows.Forms.Application.DoEvents()
         TimeOut = Microsoft.VisualBasic.Timer
-        Do While Microsoft.VisualBasic.Timer - TimeOut <= 0.1
+        Do While Microsoft.VisualBasic.Timer - TimeOut <= 0.1 And Microsoft.VisualBasic.Timer >= TimeOut
             System.Windows.Forms.Application.DoEvents()
         Loop
         Response = MSCommUpgrade1.ReadExisting()
