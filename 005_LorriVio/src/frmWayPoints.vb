@@ -96,7 +96,7 @@ Handler:
 
                 ' Polls for up to five seconds for exactly four reply bytes. Any other count keeps
                 ' waiting until the time runs out.
-                Do Until DateAndTime.Timer - step_Renamed > 5
+                Do Until DateAndTime.Timer - step_Renamed > 5 Or DateAndTime.Timer < step_Renamed
                     If frmLorriVioW.SerialPort1.BytesToRead = 4 Then
                         frmLorriVioW.SerialPort1.Read(RcvdCS, 0, 4)
                         GoTo ValidationACK
@@ -107,7 +107,7 @@ Handler:
 
 ValidationACK:
                 step_Renamed = DateAndTime.Timer
-                Do Until DateAndTime.Timer - step_Renamed > 1
+                Do Until DateAndTime.Timer - step_Renamed > 1 Or DateAndTime.Timer < step_Renamed
                     System.Windows.Forms.Application.DoEvents()
                 Loop
                 On Error GoTo UnknownACK
