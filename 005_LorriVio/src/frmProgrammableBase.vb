@@ -78,7 +78,7 @@ Friend Class frmProgrammableBase
                 frmLorriVioW.SerialPort1.Write(FileBYTE, 0, FileBYTE.Length)
                 System.Windows.Forms.Application.DoEvents()
                 Dim StartTime As Object = Microsoft.VisualBasic.Timer
-                Do Until (Microsoft.VisualBasic.Timer - StartTime > 2)
+                Do Until (Microsoft.VisualBasic.Timer - StartTime > 2 Or Microsoft.VisualBasic.Timer < StartTime)
                     ' The loop exits only when exactly four bytes are waiting. Otherwise RECIVED
                     ' stays empty after 2 seconds and the code falls through to the "no
                     ' confirmation" message at L0.
@@ -133,7 +133,7 @@ L2:
         frmLorriVioW.CommonDialog1Open.ShowReadOnly = False
         frmLorriVioW.CommonDialog1Open.Title = "Open Base Schedule text file"
         frmLorriVioW.CommonDialog1Open.FileName = frmLorriVioW.CommonDialog1Open.FileName
-        frmLorriVioW.CommonDialog1Open.ShowDialog()
+        If frmLorriVioW.CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Err.Raise(32755)
         FileNAME = frmLorriVioW.CommonDialog1Open.FileName
         FileNUM = FreeFile()
         ' The file stays open for TxtFile2BinaryArray. FileClose on Exit or FormClosed closes it.
