@@ -366,7 +366,7 @@ L2:
                 Application.DoEvents()
                 ' Each step takes at least 0.01 s.
                 Do
-                Loop While Microsoft.VisualBasic.DateAndTime.Timer - dummy < 0.01
+                Loop While Microsoft.VisualBasic.DateAndTime.Timer - dummy < 0.01 And Microsoft.VisualBasic.DateAndTime.Timer >= dummy
             Else
                 mdPlotEnd = mdEndOfData
                 MsgBox("   Reached the end of the file    ")
@@ -444,7 +444,7 @@ L0:
                 DrawPlot(True)
                 WriteToGrid(BACKstartData)
                 Application.DoEvents()
-                Do While Microsoft.VisualBasic.DateAndTime.Timer - dummy < 0.01
+                Do While Microsoft.VisualBasic.DateAndTime.Timer - dummy < 0.01 And Microsoft.VisualBasic.DateAndTime.Timer >= dummy
                     Application.DoEvents()
                 Loop
             Else
