@@ -319,7 +319,7 @@ Canceled:
         CommonDialogGeoOpen.ShowReadOnly = False
         CommonDialogGeoOpen.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
         CommonDialogGeoOpen.Title = "Open MAG file"
-        CommonDialogGeoOpen.ShowDialog()
+        If CommonDialogGeoOpen.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         FileNUM = FreeFile()
         FileOpen(FileNUM, CommonDialogGeoOpen.FileName, OpenMode.Input, OpenAccess.Read)

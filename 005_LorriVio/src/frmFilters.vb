@@ -460,7 +460,7 @@ Middle:
         CommonDialog1FOpen.ShowReadOnly = False
         CommonDialog1FOpen.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
         CommonDialog1FOpen.Title = "Open ROVER file"
-        CommonDialog1FOpen.ShowDialog()
+        If CommonDialog1FOpen.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         MyFile = CShort(FreeFile())
         FileOpen(CInt(MyFile), CommonDialog1FOpen.FileName, OpenMode.Input, OpenAccess.Read)
         CommonDialog1FOpen.InitialDirectory = Strings.Left(CommonDialog1FOpen.FileName, Len(CommonDialog1FOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1FOpen.FileName)))
