@@ -38,7 +38,7 @@ Public Class frmGPScorrect
             fileNum = FreeFile()
             fileName = OpenFileDialog1.FileName
             FileSystem.FileOpen(fileNum, OpenFileDialog1.FileName, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-            OpenFileDialog1.InitialDirectory = Strings.Left(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - Len(OpenFileDialog1.FileName))
+            OpenFileDialog1.InitialDirectory = Strings.Left(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - Len(System.IO.Path.GetFileName(OpenFileDialog1.FileName)))
             frmLorriVioW.CommonDialog1Open.InitialDirectory = OpenFileDialog1.InitialDirectory
             ' FirstDataLine returns "NADA" when no data line is found.
             Dataline = Functions1.FirstDataLine(fileNum, 0, False)
@@ -62,7 +62,7 @@ Public Class frmGPScorrect
             Dim posback As Short = OpenFileDialog1.FileName.LastIndexOf("\")
             txtMOBfile.Text = OpenFileDialog1.FileName.Substring(posback + 1)
             txtMOBfile.Name = OpenFileDialog1.FileName
-            OpenFileDialog1.InitialDirectory = Strings.Left(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - Len(OpenFileDialog1.FileName))
+            OpenFileDialog1.InitialDirectory = Strings.Left(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - Len(System.IO.Path.GetFileName(OpenFileDialog1.FileName)))
             FileClose(fileNum)
         End If
     End Sub

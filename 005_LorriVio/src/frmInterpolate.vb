@@ -84,7 +84,7 @@ Public Class frmInterpolate
         fileNum = FreeFile()
         FileSystem.FileOpen(fileNum, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Read)
 
-        CommonDialog1Open.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1Open.FileName, Len(CommonDialog1Open.FileName) - Len(CommonDialog1Open.FileName))
+        CommonDialog1Open.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1Open.FileName, Len(CommonDialog1Open.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1Open.FileName)))
 
         'save initial dir for Open file dialog from last imported file
         frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1Open.InitialDirectory
@@ -121,7 +121,7 @@ Public Class frmInterpolate
         txtMOBfile.Text = CommonDialog1Open.FileName.Substring(LastIndex + 1)
         ' Name holds the full path, while Text shows only the part after the last backslash.
         txtMOBfile.Name = CommonDialog1Open.FileName
-        CommonDialog1Open.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1Open.FileName, Len(CommonDialog1Open.FileName) - Len(CommonDialog1Open.FileName))
+        CommonDialog1Open.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1Open.FileName, Len(CommonDialog1Open.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1Open.FileName)))
         FileClose(fileNum)
         Exit Sub
 L0:

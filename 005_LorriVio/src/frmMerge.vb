@@ -119,7 +119,7 @@ Friend Class frmMerge
 		GPSfileNum = FreeFile
 		
 		FileOpen(GPSfileNum, (CommonDialog1MOpen.FileName), OpenMode.Input, OpenAccess.Read)
-		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(CommonDialog1MOpen.FileName))
+		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MOpen.FileName)))
 		CommonDialog1MOpen.FileName = (CommonDialog1MOpen.FileName)
 		frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1MOpen.InitialDirectory
 		
@@ -152,7 +152,7 @@ Friend Class frmMerge
 		
         mnuSeparator.Enabled = False
 
-		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(CommonDialog1MOpen.FileName))
+		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MOpen.FileName)))
 		' The file is only probed here for data and its size. It is closed again, and the merge
 		' reopens it.
 		FileClose(GPSfileNum)
@@ -402,7 +402,7 @@ cleanup:
 		MAGfileNum = FreeFile
 		
 		FileOpen(MAGfileNum, (CommonDialog1MOpen.FileName), OpenMode.Input, OpenAccess.Read)
-		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(CommonDialog1MOpen.FileName))
+		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MOpen.FileName)))
 		CommonDialog1MOpen.FileName = (CommonDialog1MOpen.FileName)
 		frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1MOpen.InitialDirectory
 		
@@ -430,7 +430,7 @@ cleanup:
         ProgressBar1.Max = 2 + LOF(MAGfileNum)
         ProgressBar1.Value = 0
         mnuSeparator.Enabled = False
-		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(CommonDialog1MOpen.FileName))
+		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MOpen.FileName)))
 		FileClose(MAGfileNum)
 		Exit Sub
 errhand: 
@@ -565,7 +565,7 @@ ErrorHandler:
                     Kill((CommonDialog1MSave.FileName))
                     Rename(DMYfile, (CommonDialog1MSave.FileName))
                     DONE = False
-                    CommonDialog1MSave.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MSave.FileName, Len(CommonDialog1MSave.FileName) - Len(CommonDialog1MOpen.FileName))
+                    CommonDialog1MSave.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MSave.FileName, Len(CommonDialog1MSave.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MSave.FileName)))
                 End If
             Else
                 MsgBox(" Error while renaming the file. Check path, name and file attributes.   " & Chr(13) & "Your data may still be found in:" & Chr(13) & DMYfile)
