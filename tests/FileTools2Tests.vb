@@ -145,6 +145,13 @@ Public Class FileTools2Tests
         f.TextBoxYawValue1.Text = "180"
         f.ButtonYawSelect.PerformClick()
         Assert.Equal({1, 2}, Picked(f))
+        ' A file the user keeps is not written to: another name is asked for, and Cancel writes nothing.
+        Dim kept = IO.Path.GetTempFileName()
+        f.TextBoxFilterFile.Text = kept
+        Using d As New ModalDriver(DialogResult.No)
+            f.ButtonApplyToGraph.PerformClick()
+        End Using
+        Assert.Equal(0L, New IO.FileInfo(kept).Length)
         Assert.Equal({"/GSM-19 airborne", "/line 10",
                       "45.10,-75.20,010.0,50000.10,0012.50,50000.10",
                       "45.11,-75.21,190.0,50001.20,0013.50,-50001.20",

@@ -166,8 +166,9 @@ Public Class GraphTests
         Dim c = f.Chart1
         Assert.Equal(4, c.Data.Series)
         Assert.Equal(4, c.Data.Points)
-        ' Stored minus the smallest reading; cells no reading reaches keep the base value (0).
-        Assert.Equal({0.0, 20, 50, 0}, {c.Data(0, 0), c.Data(0, 1), c.Data(3, 2), c.Data(1, 1)})
+        ' Stored minus the smallest reading; cells no reading reaches keep the base value (0), and a reading at
+        ' the maximum falls in the last cell.
+        Assert.Equal({0.0, 20, 50, 0, 80}, {c.Data(0, 0), c.Data(0, 1), c.Data(3, 2), c.Data(1, 1), c.Data(3, 3)})
         Assert.Equal("1.00", c.AxisX.Labels(1))
         Assert.Equal(Gallery.Contour, c.Gallery)
         Dim s = CType(c.GalleryAttributes, Galleries.Surface)

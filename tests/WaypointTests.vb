@@ -77,6 +77,12 @@ Public Class WaypointTests
         Click(m, 400, 200)
         Click(m, 500, 300)
         Assert.Equal(3, g.Commands.Rows.Count)
+        ' The last waypoint can't move down, and stays.
+        g.Commands.CurrentCell = g.Commands.Rows(2).Cells(0)
+        Using d As New ModalDriver(DialogResult.OK)
+            g.ToolStripButtonMoveDown.PerformClick()
+        End Using
+        Assert.Equal(3, g.Commands.Rows.Count)
         ' Drag waypoint 2 down by 60 pixels.
         Mouse(m, "Move", MouseButtons.None, 400, 200)
         Mouse(m, "Down", MouseButtons.Left, 400, 200)
@@ -273,6 +279,11 @@ Public Class WaypointTests
         Assert.Equal({48250.5, 48251.5, 48252.5}, {0, 1, 2}.Select(Function(i) n.picGraph.Data(0, i)).ToArray())
         n.ButtonInsertMark.PerformClick()
         Assert.EndsWith(n.TextBoxMark.Text & "1", Main().strMarkInsert)
+        ' Counting on stops at the highest mark number.
+        n.NumericUpDownMark.Value = n.NumericUpDownMark.Maximum
+        n.CheckBoxAutoInc.Checked = True
+        n.ButtonInsertMark.PerformClick()
+        Assert.Equal(n.NumericUpDownMark.Maximum, n.NumericUpDownMark.Value)
         Dim dst = IO.Path.GetTempFileName() & ".txt"
         Using d As New ModalDriver(DialogResult.OK, dst)
             n.ToolStripButtonSaveProgress.PerformClick()
