@@ -1,4 +1,4 @@
-' File tools I (issue 7), driven through each form's own handlers.
+' File tools I, driven through each form's own handlers.
 Imports LorriVio
 
 Public Class FileToolsTests

@@ -1,4 +1,4 @@
-' Coordinates (issue 9): the calculator, the whole-file conversion and the custom datum, through the forms.
+' Coordinates: the calculator, the whole-file conversion and the custom datum, through the forms.
 ' Reference values: Krueger series UTM and an exact geocentric 3-parameter shift, computed apart from Geodesy.
 Imports LorriVio
 

@@ -1,4 +1,4 @@
-' Google Earth KML and the polygon cut (issue 10), driven through each form's own handlers.
+' Google Earth KML and the polygon cut, driven through each form's own handlers.
 Imports System.Reflection
 Imports ChartFX.WinForms
 Imports LorriVio

@@ -1,4 +1,4 @@
-' Graphs (issue 11): the live strip charts fed line by line as the main window feeds them, and the file graphs
+' Graphs: the live strip charts fed line by line as the main window feeds them, and the file graphs
 ' (contour, gradient, stack, profiler grid) drawn from a small log through each form's own handlers.
 Imports System.Reflection
 Imports ChartFX.WinForms

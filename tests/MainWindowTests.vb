@@ -1,4 +1,4 @@
-' The main window (issue 6), driven through its own menus and handlers. Received data enters through
+' The main window, driven through its own menus and handlers. Received data enters through
 ' HandleHighSpeedTransfer (Mono's SerialPort cannot open a pty, so no live data); capture needs an open port.
 Imports System.Reflection
 Imports LorriVio

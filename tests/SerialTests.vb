@@ -1,4 +1,4 @@
-' The instrument jobs over the serial port (issues 13, 12, 6) from the main window's menus, against the instrument
+' The instrument jobs over the serial port from the main window's menus, against the instrument
 ' stand-in on /dev/ttyUSB9, started for this class: Dgps is the file it sends, Out holds what it receives.
 Imports LorriVio
 

@@ -1,4 +1,4 @@
-' Waypoints (issue 12): GridUI planning, RealTimeNavi navigation, through the forms' own handlers and menus.
+' Waypoints: GridUI planning, RealTimeNavi navigation, through the forms' own handlers and menus.
 Imports System.Reflection
 Imports GMap.NET
 Imports LorriVio

@@ -1,4 +1,4 @@
-' ZIP options (issue 14): the dialog's own rules, set through CheckState (Mono's Checked setter raises no
+' ZIP options: the dialog's own rules, set through CheckState (Mono's Checked setter raises no
 ' CheckStateChanged). The form is never shown, so its Load, which reads the main
 ' window's ZalraLin1 ActiveX (it throws on Mono), never runs; the tests set the panel state Load would leave.
 Imports System.Reflection

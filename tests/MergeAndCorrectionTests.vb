@@ -1,8 +1,8 @@
-' File tools I (issue 7): delimiter, merge, diurnal, interpolation, filters, GPS correction.
+' File tools I: delimiter, merge, diurnal, interpolation, filters, GPS correction.
 Imports LorriVio
 Imports LorriVio.My
 
-Public Class FileTools7Tests
+Public Class MergeAndCorrectionTests
     Private Shared Function Out() As String
         Return IO.Path.GetTempFileName() & ".txt"
     End Function

@@ -1,9 +1,9 @@
-' File tools II (issue 8): data format cleanup, Geosoft XYZ, sign flip, driven through each form's own handlers.
+' File tools II: data format cleanup, Geosoft XYZ, sign flip, driven through each form's own handlers.
 Imports System.Reflection
 Imports LorriVio
 Imports ChartFX.WinForms
 
-Public Class FileTools2Tests
+Public Class CleanupConvertAndSignFlipTests
     Private Shared Function Raw(text As String) As String
         Dim path As String = IO.Path.GetTempFileName()
         IO.File.WriteAllText(path, text)
