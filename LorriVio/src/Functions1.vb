@@ -94,12 +94,12 @@ Module Functions1
                 ElseIf Math.Abs(iFirstLineColumnLength - iSecondLineColumnLength) < 2 Then
                     If (((linea Like "*[NESW]*"))) Or (((Linea2 Like "*[NESW]*"))) Then
                         Linea3 = LineInput(FILE)
-                        Dim ilanth As Integer
-                        ilanth = UBound(SplitLine(Trim(Linea3), gSEPARATOR))
-                        If ilanth = iSecondLineColumnLength Then
+                        Dim iThirdLineColumnLength As Integer
+                        iThirdLineColumnLength = UBound(SplitLine(Trim(Linea3), gSEPARATOR))
+                        If iThirdLineColumnLength = iSecondLineColumnLength Then
                             FirstDataLine = Linea2
                             GoTo EndProvision
-                        ElseIf Math.Abs(ilanth - iSecondLineColumnLength) < 2 Then
+                        ElseIf Math.Abs(iThirdLineColumnLength - iSecondLineColumnLength) < 2 Then
                             If (((Linea2 Like "*[NESW]*"))) Or (((Linea3 Like "*[NESW]*"))) Then
                                 FirstDataLine = Linea2
                                 GoTo EndProvision
@@ -690,7 +690,6 @@ Fail:
     Public Function LastDataLine(ByVal FIRST_LINE As String, ByVal FILE_NUM As Short, Optional ByVal FILE_POINTER As Long = 0, Optional ByVal FULL_TEST As Boolean = True) As String
         Dim STARTING_POINTER As Long, DUMMY_POINT As Integer
         Dim DUMMY_LINE, DUMMY_LINE2 As String, RESPONSE As Object = MsgBoxResult.No
-        Dim TOTAL_LENGTH As Long
 
         LastDataLine = "NADA"
         If FILE_POINTER <> 0 Then
@@ -699,11 +698,10 @@ Fail:
         Else
             STARTING_POINTER = LOF(FILE_NUM)
         End If
-        TOTAL_LENGTH = STARTING_POINTER
 
         ' Only a one-byte file reaches here, since FILE_POINTER 0 takes LOF. Its single line is
         ' returned and the file rewound.
-        If TOTAL_LENGTH = 1 Then
+        If STARTING_POINTER = 1 Then
             'this is an empty file
             Seek(FILE_NUM, 1)
             LastDataLine = LineInput(FILE_NUM)

@@ -140,7 +140,7 @@ Public Class WPFileOperation
     ''' be opened.
     ''' </summary>
     Public Shared Function readwpfile(ByVal file As String, ByRef ListOfPoint As List(Of Locationwp), ByRef GeneralSet As WPFileOperation.GeneralRule, Optional append As Boolean = False) As Integer
-        Dim iagain As Integer = 0
+        Dim iPointsAdded As Integer = 0
         Dim endoffile As Boolean = False
         Dim inputline As String
         Try
@@ -148,7 +148,7 @@ Public Class WPFileOperation
 
             If sr.EndOfStream Then
                 MsgBox("Invalid Waypoint file")
-                Return iagain
+                Return iPointsAdded
             End If
             '// read file reply
             inputline = sr.ReadLine()
@@ -156,7 +156,7 @@ Public Class WPFileOperation
             ' this.
             If inputline Is Nothing Or Not inputline.Contains("GEM WP") Then
                 MsgBox("Invalid Waypoint file")
-                Return iagain
+                Return iPointsAdded
             End If
             ' The list is cleared only after the header check passes, so a rejected file leaves
             ' the existing points in place.
@@ -212,9 +212,9 @@ Public Class WPFileOperation
                                 temp.alt = Double.Parse(cmd(5), New System.Globalization.CultureInfo("en-US"))
                                 temp.GenerateUTMFromGPS()
                                 ListOfPoint.Add(temp)
-                                iagain += 1
+                                iPointsAdded += 1
                             Catch ex As Exception
-                                MsgBox(Convert.ToString("Line invalid" & vbLf) & _
+                                MsgBox("Line invalid" & vbLf & _
                                        inputline & " for " & ex.Message)
                             End Try
                         End If
@@ -229,7 +229,7 @@ Public Class WPFileOperation
 
             MsgBox("Can't open file! " & ex.Message)
         End Try
-        Return iagain
+        Return iPointsAdded
     End Function
     Public Shared Sub addpolygonmarker(ByRef layerpolygons As GMapOverlay, ByVal tooltip As String, ByVal Index As Object,
                                        ByVal lng As Double, ByVal lat As Double, ByVal alt As Single,
@@ -310,8 +310,7 @@ Public Class WPFileOperation
             End If
             templist.Add(temp)
 
-            Dim temp_latlng = New PointLatLng(temp.lat, temp.lng)
-            wppolygon.Add(temp_latlng)
+            wppolygon.Add(New PointLatLng(temp.lat, temp.lng))
 
             ' The return value counts only non-"M" points, even when "M" points are drawn.
             If (temp.ToolsTip <> "M") Then
@@ -434,7 +433,7 @@ Public Class WPFileOperation
         Dim wppolygon As New List(Of PointLatLng)
         ' Stays True only while every drawn point has passed. One unpassed point turns the whole
         ' route red.
-        Dim prevwpwaspass As Boolean = True
+        Dim allwpspassed As Boolean = True
 
         If cmds Is Nothing OrElse cmds.Count = 0 Then
             Return iLastMissionWP
@@ -462,8 +461,7 @@ Public Class WPFileOperation
             End If
             templist.Add(temp)
 
-            Dim temp_latlng = New PointLatLng(temp.lat, temp.lng)
-            wppolygon.Add(temp_latlng)
+            wppolygon.Add(New PointLatLng(temp.lat, temp.lng))
 
             If (temp.ToolsTip <> "M") Then
                 iLastMissionWP += 1
@@ -475,7 +473,7 @@ Public Class WPFileOperation
                 colour = Drawing.Color.Green
             Else
                 colour = Drawing.Color.Red
-                prevwpwaspass = False
+                allwpspassed = False
             End If
 
 
@@ -494,7 +492,7 @@ Public Class WPFileOperation
         If bShowGrid Then
             ' The route is rebuilt from the same filtered points, and its colour is decided after
             ' the loop over all points.
-            RegenerateWPPolygon(layerpolygons, route, wppolygon, IIf(prevwpwaspass, Drawing.Color.Green, Drawing.Color.Red), bAppend)
+            RegenerateWPPolygon(layerpolygons, route, wppolygon, IIf(allwpspassed, Drawing.Color.Green, Drawing.Color.Red), bAppend)
         ElseIf route IsNot Nothing Then
             route.Clear()
             route.Points.Clear()
