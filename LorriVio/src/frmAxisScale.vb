@@ -18,9 +18,9 @@ Friend Class frmAxisScale
 	Private Sub frmAxisScale_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim hwnd As Integer
 		hwnd = Me.Handle.ToInt32
-		' -1 makes the window topmost so it stays above the plot, and &H40 shows it. The position
-		' and size given here are replaced by the lines that follow.
-		Call SetWindowPos(hwnd, -1, 10, 10, 50, 20, &H40)
+		' HWND_TOPMOST makes the window topmost so it stays above the plot, and SWP_SHOWWINDOW
+		' shows it. The position and size given here are replaced by the lines that follow.
+		Call SetWindowPos(hwnd, HWND_TOPMOST, 10, 10, 50, 20, SWP_SHOWWINDOW)
 		
 		' X is a third of the free screen width and Y is the free height divided by 2.5. For
 		' example, a 1920x1080 screen with a 320x120 form gives (533, 384). This uses the size

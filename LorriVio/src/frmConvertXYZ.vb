@@ -259,7 +259,6 @@ SAVEAS:
     End Sub
 
     Function LoadMainMenuFile() As Boolean
-        Dim LoadMainMenuFile1 As Boolean = False
         Dim LineCount As Integer
         Dim DataLine As String
         bConvertSucc = False
@@ -328,8 +327,7 @@ SAVEAS:
         End Try
         ' Returns True on every path except the two early exits, including when the file does not
         ' exist.
-        LoadMainMenuFile1 = True
-        Return LoadMainMenuFile1
+        Return True
     End Function
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         frmLorriVioW.mnuOpen_Click(sender, e)

@@ -13,8 +13,6 @@ Public Class frmDataFormatCleanup
 
 #Region "Main Menu Function"
     Public Function LoadMainMenuFile() As Boolean
-        Dim b As Boolean = False
-
         ' The Save button stays hidden until a new cleanup succeeds and saving it fails.
         bAdjustSucc = False
         ButtonSave.Visible = bAdjustSucc
@@ -65,8 +63,7 @@ Public Class frmDataFormatCleanup
         End Try
 
         ' This returns True unless reading the file failed, even when no file was found.
-        b = True
-        Return b
+        Return True
     End Function
 
     Private Sub FormDataFormatCleanup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -213,7 +213,7 @@ Partial Public Class frmLorriVioW
             'Ask and save changed text
             Response = MsgBox("Do you want to save your current work ?", MsgBoxStyle.YesNoCancel)
             If Response = MsgBoxResult.Cancel Then Exit Sub
-            If Response = DialogResult.Yes Then mnuSave_Click(mnuSave, New System.EventArgs())
+            If Response = MsgBoxResult.Yes Then mnuSave_Click(mnuSave, New System.EventArgs())
         End If
 
         '*********************Ready to make new Data Screen***************************************
@@ -390,7 +390,6 @@ Error_Renamed:
         CommonDialog1Open.ShowReadOnly = False
         CommonDialog1Open.Title = "Select ZIP file"
         CommonDialog1Open.Filter = "ZIP files  (*.zip)|*.zip|All files  (*.*)|*.*"
-        CommonDialog1Open.FileName = CommonDialog1Open.FileName
         If CommonDialog1Open.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
 
         ZalraLin1.Action = ObreRa.saxAction.saxUnZip_EXTRACT

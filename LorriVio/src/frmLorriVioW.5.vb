@@ -152,7 +152,7 @@ ZIP_Error:
             gHealthyCount += 1
             ' Binary path: used for hex display or binary capture. Everything below it is text
             ' mode only.
-            If ShowMode = 1 Or CapMode = 2 Then
+            If ShowMode = HEXMODE Or CapMode = 2 Then
                 'Binary capture
                 Dim binarydata(2048) As Byte
                 Dim ReadSize As Integer
@@ -179,7 +179,7 @@ ZIP_Error:
                 End Try
             Try
                     If TextON Then
-                        If ShowMode = 1 Then
+                        If ShowMode = HEXMODE Then
                             ' Turns "0A-1B" into "0A 1B ". The trailing space separates this chunk
                             ' from the next.
                             Data = BitConverter.ToString(binarydata, 0, holdPtr).Replace("-", " ") + " "
@@ -279,7 +279,7 @@ ZIP_Error:
                 ' In text mode this counts characters of Data, including any line endings added
                 ' above, not raw bytes.
                 RCVD = RCVD + Data.Length
-                If ShowMode = 0 Then
+                If ShowMode = TEXTMODE Then
                     ' Only for display: TrimEnd removes every trailing CR, not just one.
                     If Data.EndsWith(vbCr) Then Data = Data.TrimEnd(vbCr)
                 End If
@@ -526,10 +526,7 @@ ZIP_Error:
 		mnuCapHEX.Enabled = False
 		Capture_Renamed = 1
 		filenam = CommonDialog1Save.FileName
-        Dim s_param As String = filenam
-        Dim d_param As String = "\"
-        Dim d_count As Short = -1
-        b_arr = Functions1.SplitLine(s_param, d_param, d_count)
+        b_arr = Functions1.SplitLine(filenam, "\", -1)
         Me.Text = Version & b_arr(UBound(b_arr))
 		
         ' The stream stays open for the whole capture. Flushing is left to the counter in
@@ -603,7 +600,7 @@ ERRORS:
 		ToolStripStatusLabelTextWindow.Enabled = True
 		ToolStripStatusLabelCaptureMode.Text = "Capture mode: OFF"
 		HexModeToolStripMenuItem.Checked = False
-		ShowMode = 0
+		ShowMode = TEXTMODE
 		If (mnuLocked.Checked = True) Then
             RichTextBox1.ReadOnly = True
         Else

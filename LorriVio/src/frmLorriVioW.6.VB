@@ -112,11 +112,11 @@ Partial Public Class frmLorriVioW
             If Mode = "HEX" Then
                 ToolStripStatusLabelCaptureMode.Text = "Capture mode: Binary"
                 HexModeToolStripMenuItem.Checked = True
-                ShowMode = 1
+                ShowMode = HEXMODE
             ElseIf Mode = "TXT" Then
                 ToolStripStatusLabelCaptureMode.Text = "Capture mode: Text"
                 HexModeToolStripMenuItem.Checked = False
-                ShowMode = 0
+                ShowMode = TEXTMODE
             End If
         Catch ex As Exception
             Try

@@ -158,11 +158,11 @@ Partial Public Class frmLorriVioW
             HexModeToolStripMenuItem.Checked = False
             ToolStripStatusLabelCaptureMode.Text = "Capture Mode: Text"
             ' ShowMode 0 shows text as received and 1 shows hex bytes.
-            ShowMode = 0
+            ShowMode = TEXTMODE
         ElseIf (HexModeToolStripMenuItem.Checked = False) Then
             HexModeToolStripMenuItem.Checked = True
             ToolStripStatusLabelCaptureMode.Text = "Capture Mode: Binary"
-            ShowMode = 1
+            ShowMode = HEXMODE
         End If
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class frmLorriVioW
         Else
             CloseSerialPort()
             Timer1.Enabled = False
-            Microsoft.VisualBasic.Compatibility.VB6.Support.ShowForm(frmUTM, 1, Me)
+            Microsoft.VisualBasic.Compatibility.VB6.Support.ShowForm(frmUTM, Microsoft.VisualBasic.Compatibility.VB6.FormShowConstants.Modal, Me)
             If (SerialPort1.IsOpen = False) Then SerialPort1.Open()
             Timer1.Enabled = True
         End If
@@ -320,7 +320,7 @@ Partial Public Class frmLorriVioW
 
                     '.............. update serial data into textbox
                     If TextON Then
-                        If (ShowMode = 1) Then
+                        If (ShowMode = HEXMODE) Then
                             Dim encoding_data As Integer = 0
                             ' VB array bounds are inclusive, so this holds Length + 1 bytes. Only
                             ' the encoding_data bytes that GetBytes actually wrote are converted
@@ -615,7 +615,7 @@ Partial Public Class frmLorriVioW
 
             ' Updates from the serial thread are re-invoked on the UI thread.
             If StatusStripMain.InvokeRequired Then
-                StatusStripMain.Invoke(DeleteSetStatusBarStatusCallback, text, panel)
+                StatusStripMain.Invoke(DelegateSetStatusBarStatusCallback, text, panel)
             Else
                 StatusStripMain.Items.Item(panel).Text = text
             End If

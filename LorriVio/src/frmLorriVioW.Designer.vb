@@ -42,7 +42,7 @@ Partial Class frmLorriVioW
         LockMarkInsert = New Object()
         enc = New System.Text.UTF8Encoding()
         ChangeSizeRichTextBox = New ChangeSizeRichTextBoxDelegate(AddressOf ChangeTextSizeTextBox)
-        DeleteSetStatusBarStatusCallback = New SetStatusBarStatusCallback(AddressOf SetStatusBarValue)
+        DelegateSetStatusBarStatusCallback = New SetStatusBarStatusCallback(AddressOf SetStatusBarValue)
         IsInitializing = True
         'This call is required by the Windows Form Designer.
         InitializeComponent()

@@ -185,7 +185,7 @@ Partial Public Class frmLorriVioW
     ''' </summary>
     Const DBT_DEVTYP_PORT As Integer = 3
 
-    Private DeleteSetStatusBarStatusCallback As SetStatusBarStatusCallback
+    Private DelegateSetStatusBarStatusCallback As SetStatusBarStatusCallback
 
     ''' <summary>
     ''' Because this field is Shared, one lock object serves every instance of this form and any

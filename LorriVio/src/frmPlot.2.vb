@@ -6,7 +6,7 @@ Partial Friend Class frmPlot
     Private Sub SetPlotColors()
         PlotColorsArray(0) = Blue
         PlotColorsArray(1) = Red
-        PlotColorsArray(2) = 1
+        PlotColorsArray(2) = Black
         PlotColorsArray(3) = Green
         PlotColorsArray(4) = Purple
         PlotColorsArray(5) = Orange

@@ -437,7 +437,7 @@ Missing:
     End Sub
 
     Public Sub mnuList_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuList.Click
-        VB6.ShowForm(frmList, 1, Me)
+        VB6.ShowForm(frmList, Microsoft.VisualBasic.Compatibility.VB6.FormShowConstants.Modal, Me)
     End Sub
 
     Public Sub mnuMouseTipHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMouseTipHelp.Click

@@ -72,7 +72,7 @@ ErrorHandler:
 		lblZoomedPlot.Text = ""
 
 		' Zoom out restores the whole data range and resets the slider.
-		WriteToGrid((msFirstLine))
+		WriteToGrid(msFirstLine)
 		mdPlotStart = mdStartOfData
 		mdPlotEnd = mdEndOfData
 
@@ -367,7 +367,7 @@ ErrorHandler:
 		mdPlotStart = ZoomStartPoint * X_increment
 		mdPlotStart = mdPlotStart * (Len(msFirstLine) + 2)
 		mdPlotStart += NewPlotStart
-		tempString = LastDataLine((msFirstLine), (File2PlotNUM), mdPlotStart, True)
+		tempString = LastDataLine(msFirstLine, File2PlotNUM, mdPlotStart, True)
 		' "NADA" means no data line was found; the previous range is restored so the plot is left
 		' unchanged.
 		If tempString = "NADA" Then
@@ -395,7 +395,7 @@ ErrorHandler:
 		End If
 
 		mdPlotEnd = Seek(File2PlotNUM)
-		WriteToGrid((StartLine))
+		WriteToGrid(StartLine)
 		ScopeArray = MakeArray(File2PlotNUM, CurrentColumn, mdPlotStart, mdPlotEnd, True)
 
 		If gblAUTOSCALE Then

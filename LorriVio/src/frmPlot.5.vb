@@ -174,14 +174,14 @@ L0:
         On Error GoTo L0
         ' The clipboard is cleared first, so an older image is not taken as the new capture.
         My.Computer.Clipboard.Clear()
-        Dim iScanCode As Integer = MapVirtualKey(&HA4S, 0)
+        Dim iScanCode As Integer = MapVirtualKey(VK_LMENU, 0)
         ' This simulates Alt+Print Screen, which copies the active window. Flag 2 is key-up, so
         ' each key is pressed and then released.
-        keybd_event(&HA4S, iScanCode, 0, 0)
-        MapVirtualKey(44, 0)
-        keybd_event(44, 1, 0, 0)
-        keybd_event(44, 1, 2, 0)
-        keybd_event(&HA4S, iScanCode, 2, 0)
+        keybd_event(VK_LMENU, iScanCode, 0, 0)
+        MapVirtualKey(VK_SNAPSHOT, 0)
+        keybd_event(VK_SNAPSHOT, 1, 0, 0)
+        keybd_event(VK_SNAPSHOT, 1, KEYEVENTF_KEYUP, 0)
+        keybd_event(VK_LMENU, iScanCode, KEYEVENTF_KEYUP, 0)
         Dim iterC As Integer = 0
         ' The clipboard is polled about 11 times at 100 ms, so the capture is given up after
         ' roughly 1.1 s.
@@ -287,7 +287,7 @@ L0:
     Private Sub FileScroll()
         On Error GoTo L0
         Do
-            VB6.ShowForm(frmArrows, 0, Me)
+            VB6.ShowForm(frmArrows, VB6.FormShowConstants.Modeless, Me)
             ' The loop ends once neither direction flag is set. On error both flags are cleared
             ' and frmArrows is closed.
             If mbFileScrollFwd = True Then GoFWD()
@@ -327,11 +327,11 @@ L2:
 
     Private Sub GoFWD()
         Dim BACKstartData As String
-        Dim dummy As Object
+        Dim StepStart As Object
         Dim PointsArray() As Object
         Dim i As Object
         Do While mbFileScrollFwd
-            dummy = Microsoft.VisualBasic.DateAndTime.Timer
+            StepStart = Microsoft.VisualBasic.DateAndTime.Timer
             ' The window is slid left by one point.
             ReDim PointsArray(UBound(ScopeArray))
             For i = 0 To UBound(ScopeArray) - 1
@@ -366,7 +366,7 @@ L2:
                 Application.DoEvents()
                 ' Each step takes at least 0.01 s.
                 Do
-                Loop While Microsoft.VisualBasic.DateAndTime.Timer - dummy < 0.01 And Microsoft.VisualBasic.DateAndTime.Timer >= dummy
+                Loop While Microsoft.VisualBasic.DateAndTime.Timer - StepStart < 0.01 And Microsoft.VisualBasic.DateAndTime.Timer >= StepStart
             Else
                 mdPlotEnd = mdEndOfData
                 MsgBox("   Reached the end of the file    ")
@@ -412,7 +412,7 @@ L0:
     End Function
     Private Sub GoBack()
         Dim BACKstartData As String
-        Dim dummy As Object
+        Dim StepStart As Object
         Dim PointsArray() As Object
         Dim i As Object
         If mdPlotStart = mdStartOfData Then
@@ -421,7 +421,7 @@ L0:
             Exit Sub
         End If
         Do While mbFileScrollBack
-            dummy = Microsoft.VisualBasic.DateAndTime.Timer
+            StepStart = Microsoft.VisualBasic.DateAndTime.Timer
             ReDim PointsArray(UBound(ScopeArray))
             ' The window is slid right by one point. After this loop i is 0, so the new value goes
             ' in front.
@@ -444,7 +444,7 @@ L0:
                 DrawPlot(True)
                 WriteToGrid(BACKstartData)
                 Application.DoEvents()
-                Do While Microsoft.VisualBasic.DateAndTime.Timer - dummy < 0.01 And Microsoft.VisualBasic.DateAndTime.Timer >= dummy
+                Do While Microsoft.VisualBasic.DateAndTime.Timer - StepStart < 0.01 And Microsoft.VisualBasic.DateAndTime.Timer >= StepStart
                     Application.DoEvents()
                 Loop
             Else

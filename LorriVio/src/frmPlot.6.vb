@@ -49,7 +49,7 @@ Partial Friend Class frmPlot
         End If
     End Sub
 
-    Private Sub ForaredToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ForwadToolStripMenuItem.Click
+    Private Sub ForwadToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ForwadToolStripMenuItem.Click
         mbFileScrollFwd = True
         mbFileScrollBack = False
         If mbFileScrollFwd Or mbFileScrollBack Then
@@ -58,7 +58,7 @@ Partial Friend Class frmPlot
         End If
     End Sub
 
-    Private Sub StackToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackToolStripMenuItem.Click
+    Private Sub BackToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackToolStripMenuItem.Click
         mbFileScrollFwd = False
         mbFileScrollBack = True
         If mbFileScrollFwd Or mbFileScrollBack Then
