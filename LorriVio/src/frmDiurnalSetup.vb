@@ -177,17 +177,15 @@ loaderror:
     Private Sub GetEntry(ByVal DataLine As String)
 
         Dim Tokens As Object
-        Dim comparisonline As String
         Dim s As Short
 
-        comparisonline = DataLine
-        Tokens = SplitLine(comparisonline, gSEPARATOR, -1)
+        Tokens = SplitLine(DataLine, gSEPARATOR, -1)
 
         On Error Resume Next
 
         While s <= UBound(Tokens)
             ComboTime.Items.Insert(s, Tokens(s))
-            Combo1.Items.Insert((s), Tokens(s))
+            Combo1.Items.Insert(s, Tokens(s))
             s = s + 1
             ' Tokens 0 to 1000 are inserted, so at most 1001 entries. This also keeps
             ' SelectedIndex within Short range for the CShort calls.

@@ -47,7 +47,7 @@ Friend Class frmFileGeoConv
         Dim Para As Object
         If ComboDatum.Text = "Custom 1" Or ComboDatum.Text = "Custom 2" Then
             gCustomDatum = ComboDatum.Text
-            VB6.ShowForm(frmDefineDatum, 1, Me)
+            VB6.ShowForm(frmDefineDatum, VB6.FormShowConstants.Modal, Me)
             ' When the custom datum dialog is not confirmed, the selection reverts to index 0,
             ' which loads WGS84 through this handler.
             If gDatumChanged_OK = False Then
@@ -56,7 +56,7 @@ Friend Class frmFileGeoConv
             End If
         End If
 
-        Para = DatumParameters((ComboDatum.Text))
+        Para = DatumParameters(ComboDatum.Text)
         ' A zero semi-major axis, inverse flattening or semi-minor axis is refused. The selection
         ' falls back to index 0, which re-enters this handler and loads WGS84.
         If (Para(0) = 0) Or (Para(1) = 0) Or (Para(2) = 0) Then
@@ -78,14 +78,14 @@ Friend Class frmFileGeoConv
         Dim Para As Object
         If ComboDatumTO.Text = "Custom 1" Or ComboDatumTO.Text = "Custom 2" Then
             gCustomDatum = ComboDatumTO.Text
-            VB6.ShowForm(frmDefineDatum, 1, Me)
+            VB6.ShowForm(frmDefineDatum, VB6.FormShowConstants.Modal, Me)
             If gDatumChanged_OK = False Then
                 ComboDatumTO.SelectedIndex = 0
                 Exit Sub
             End If
 
         End If
-        Para = DatumParameters((ComboDatumTO.Text))
+        Para = DatumParameters(ComboDatumTO.Text)
         If (Para(0) = 0) Or (Para(1) = 0) Or (Para(2) = 0) Then
             ComboDatumTO.SelectedIndex = 0
             Exit Sub
@@ -326,7 +326,6 @@ Canceled:
         ' This keeps the folder part including the trailing backslash. Example: "C:\data\a.txt"
         ' gives "C:\data\".
         CommonDialogGeoOpen.InitialDirectory = VB.Left(CommonDialogGeoOpen.FileName, Len(CommonDialogGeoOpen.FileName) - Len(IO.Path.GetFileName(CommonDialogGeoOpen.FileName)))
-        CommonDialogGeoOpen.FileName = CommonDialogGeoOpen.FileName
 
         frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialogGeoOpen.InitialDirectory
 

@@ -82,23 +82,16 @@ Friend Class frmFilters
             frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1FOpen.InitialDirectory
             Exit Sub
 Err_Renaming:   'can not rename file
-            Dim Resp As Short
-            Resp = MsgBox("Error while renaming the file. Check path, name and file attributes. " & "  " & Chr(13) & "Your data may still be found in:" & Chr(13) & DMYfile)
+            MsgBox("Error while renaming the file. Check path, name and file attributes. " & "  " & Chr(13) & "Your data may still be found in:" & Chr(13) & DMYfile)
             FileSystem.FileClose()
         End If
     End Sub
 
     Private Sub GetEntry(ByVal DataLine As String)
         'get all the elements in reading
-        Dim myWord As String
-        Dim Delim As String
         Dim I As Short
-        Dim IndexD As Short
         Dim K As Object
-        myWord = DataLine 'get entry
-        Delim = gSEPARATOR 'set delimiter
-        IndexD = -1
-        K = SplitLine(myWord, Delim, IndexD)
+        K = SplitLine(DataLine, gSEPARATOR, -1)
         ' Each value is inserted at its column index, so ComboField.SelectedIndex is the column
         ' read by the filters.
         For I = 0 To UBound(K)
@@ -126,7 +119,7 @@ Err_Renaming:   'can not rename file
         ProgressBar1.Max = LOF(MyFile)
         ProgressBar1.Value = Seek(MyFile)
         Dim DummyData(4)
-        If FindFirst((ComboField.Text), 12, MyFile, DummyFile) = False Then
+        If FindFirst(ComboField.Text, 12, MyFile, DummyFile) = False Then
             MsgBox("Failed to find the selected Field in the file.")
             Exit Sub
         Else
@@ -165,17 +158,17 @@ Err_Renaming:   'can not rename file
                     Loop
                     Exit Do
                 End If
-                Dim SecDiff As Single
+                Dim FourthDiff As Single
                 ' Fourth difference of five successive numeric samples. It is 0 for any cubic
                 ' trend: 0, 1, 8, 27, 64 gives 0-4+48-108+64 = 0. A lone spike 0, 0, 1, 0, 0 gives
                 ' 6. It equals 16 times the 5-weight high-pass output.
-                SecDiff = DummyData(0) - 4 * DummyData(1) + 6 * DummyData(2) - 4 * DummyData(3) + DummyData(4)
+                FourthDiff = DummyData(0) - 4 * DummyData(1) + 6 * DummyData(2) - 4 * DummyData(3) + DummyData(4)
                 ' Return to just after the current line so the next numeric line becomes sample 0.
                 FileSystem.Seek(MyFile, MARK)
-                If SecDiff <= -0.01 Then
-                    PrintLine(DummyFile, MyLine & gSEPARATOR & Format(SecDiff, "000.00"))
+                If FourthDiff <= -0.01 Then
+                    PrintLine(DummyFile, MyLine & gSEPARATOR & Format(FourthDiff, "000.00"))
                 Else
-                    PrintLine(DummyFile, MyLine & gSEPARATOR & " " & Format(SecDiff, "000.00"))
+                    PrintLine(DummyFile, MyLine & gSEPARATOR & " " & Format(FourthDiff, "000.00"))
                 End If
                 Do While Not EOF(MyFile)
                     MyLine = LineInput(MyFile)
@@ -247,8 +240,7 @@ Err_Renaming:    'can not rename file
                 CommCancel.Text = "&Exit"
             End If
         Else
-            Dim Resp As Short
-            Resp = MsgBox("Error while renaming the file. Check path, name and file attributes. " & "  " & Chr(13) & "Your data may still be found in:" & Chr(13) & DMYfile)
+            MsgBox("Error while renaming the file. Check path, name and file attributes. " & "  " & Chr(13) & "Your data may still be found in:" & Chr(13) & DMYfile)
             FileSystem.FileClose()
         End If
     End Sub
@@ -297,7 +289,7 @@ Err_Renaming:    'can not rename file
         ' The window holds up to 5 samples. The centre index (WEIGHTS-1)/2 must be a whole number,
         ' so WEIGHTS must be 3 or 5.
         Dim DummyData(4)
-        If FindFirst((ComboField.Text), 12345, MyFile, DummyFile) = False Then
+        If FindFirst(ComboField.Text, 12345, MyFile, DummyFile) = False Then
             MsgBox("Failed to find the selected Field in the file.")
         Else
             '************** inflating values *******************
@@ -464,7 +456,6 @@ Middle:
         MyFile = CShort(FreeFile())
         FileOpen(CInt(MyFile), CommonDialog1FOpen.FileName, OpenMode.Input, OpenAccess.Read)
         CommonDialog1FOpen.InitialDirectory = Strings.Left(CommonDialog1FOpen.FileName, Len(CommonDialog1FOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1FOpen.FileName)))
-        CommonDialog1FOpen.FileName = CommonDialog1FOpen.FileName
         frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1FOpen.InitialDirectory
         MyLine = FirstDataLine(MyFile, 0, False)
         ' A result of "NADA" means no data: the file is closed and the button stays on Open File.

@@ -47,15 +47,15 @@ Public Class frmGPScorrect
                 txtMOBfile.Text = ""
                 Exit Sub
             End If
-            Dim justFirstFiveLines As Object, counter As Object = 0
+            Dim previewLine As Object, counter As Object = 0
             RichTextReference.Clear()
             ' Rewinds to the start so the preview shows the file from its first line, up to 51
             ' lines.
             Seek(fileNum, 1)
             Do While Not counter > 50 And Not EOF(fileNum)
-                justFirstFiveLines = LineInput(fileNum)
-                justFirstFiveLines = justFirstFiveLines & vbCrLf
-                RichTextReference.SelectedText = justFirstFiveLines
+                previewLine = LineInput(fileNum)
+                previewLine = previewLine & vbCrLf
+                RichTextReference.SelectedText = previewLine
                 counter = counter + 1
             Loop
             GetEntry(Dataline)
@@ -117,8 +117,8 @@ OpenBad:
         ' D is in kilometres, so unit "K" returns it unchanged and the default "M" gives miles.
         ' ToUpper makes lowercase units match too.
         Dim R As Double = 6371 'km 
-        Dim dLat As Double = deg2rad((lat2 - lat1))
-        Dim dLon As Double = deg2rad((lon2 - lon1))
+        Dim dLat As Double = deg2rad(lat2 - lat1)
+        Dim dLon As Double = deg2rad(lon2 - lon1)
         Dim A As Double = Math.Sin(dLat / 2) * Math.Sin(dLat / 2) + Math.Cos(deg2rad(lat1)) * Math.Cos(deg2rad(lat2)) * Math.Sin(dLon / 2) * Math.Sin(dLon / 2)
         Dim C As Double = 2 * Math.Atan2(Math.Sqrt(A), Math.Sqrt(1 - A))
         Dim D As Double = R * C

@@ -52,7 +52,6 @@ Friend Class frmGeoConv
     End Sub
 
     Private Sub btnToUTM_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnToUTM.Click
-        Dim in1, in2 As Object
         Try
             DeleteAll()
             If VB.IsNumeric(txtLongitude.Text) = False Then
@@ -80,9 +79,7 @@ Friend Class frmGeoConv
             ' Longitude 180 gives 61, which is passed to LatLonToUTMXY as is and folded back to 1
             ' only for display below.
             zone = Int((Lon + 180) / 6) + 1
-            in1 = DegToRad(Lat)
-            in2 = DegToRad(Lon)
-            LatLonToUTMXY(in1, in2, zone, sm_a, sm_b)
+            LatLonToUTMXY(DegToRad(Lat), DegToRad(Lon), zone, sm_a, sm_b)
             'Output
             txtX.Text = CStr(xy(0))
             txtY.Text = CStr(xy(1))
@@ -115,7 +112,7 @@ Friend Class frmGeoConv
                 Exit Sub
             End If
         End If
-        datum_parameters = DatumParameters((comboFROM.Text))
+        datum_parameters = DatumParameters(comboFROM.Text)
         ' A zero semi-major axis, inverse flattening or semi-minor axis marks unusable parameters.
         ' Setting SelectedIndex to 0 raises this handler again, which loads the first entry's
         ' parameters in their place.
@@ -181,7 +178,7 @@ Friend Class frmGeoConv
     End Sub
 	
     Private Sub MoreConversions()
-        Dim LatLonAlt_to, in1, in2 As Object
+        Dim LatLonAlt_to As Object
         ' The source position is read back from the text boxes, so both buttons must fill latitude
         ' and longitude before calling this. A non-numeric altitude gives 0 rather than
         ' failing.
@@ -192,10 +189,8 @@ Friend Class frmGeoConv
         ' The zone is recomputed from the shifted longitude, so it can differ from the source zone
         ' near a zone edge.
         zone = Int((LatLonAlt_to(1) + 180) / 6) + 1
-        in1 = DegToRad(LatLonAlt_to(0))
-        in2 = DegToRad(LatLonAlt_to(1))
 
-        LatLonToUTMXY(in1, in2, zone, sm_aTO, sm_bTO)
+        LatLonToUTMXY(DegToRad(LatLonAlt_to(0)), DegToRad(LatLonAlt_to(1)), zone, sm_aTO, sm_bTO)
         TxtEAST1.Text = CStr(xy(0))
         TxtNORTH1.Text = CStr(xy(1))
         If zone > 60 Then

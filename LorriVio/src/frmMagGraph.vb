@@ -162,7 +162,6 @@ Public Class frmMagGraph
             If iSetTimesBefore = 0 Then
                 NewValue = fSetValue
             Else
-                NewValue = fOrigValue
                 NewValue = (fOrigValue * iSetTimesBefore + fSetValue * fRatio) / (iSetTimesBefore + 1)
             End If
             iSetTimesBefore += 1

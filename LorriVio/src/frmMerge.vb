@@ -50,7 +50,7 @@ Friend Class frmMerge
 	''' Only the summary wording reads this flag.
 	''' </summary>
 	Private Sub CheckInterpolate_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckInterpolate.CheckStateChanged
-		InterpolationActive = (CheckInterpolate.CheckState <> 0)
+		InterpolationActive = (CheckInterpolate.CheckState <> System.Windows.Forms.CheckState.Unchecked)
 	End Sub
 	
 	
@@ -88,7 +88,7 @@ Friend Class frmMerge
 	
 	
 	Private Sub CommGopen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CommGopen.Click
-		Dim linefeedpos As Short
+		Dim backslashPos As Short
 		Dim reply As Short
 		FileClose(GPSfileNum)
 		txtGPSfile.Text = ""
@@ -107,20 +107,19 @@ Friend Class frmMerge
 		reply = CommonDialog1MOpen.ShowDialog
 		If reply = Windows.Forms.DialogResult.Cancel Then Exit Sub
 		
-		linefeedpos = CommonDialog1MOpen.FileName.LastIndexOf("\")
+		backslashPos = CommonDialog1MOpen.FileName.LastIndexOf("\")
 		
 		' Only file names are compared, without folders. Two files with the same name in different
 		' folders are also rejected.
-		If CommonDialog1MOpen.FileName.Substring(linefeedpos + 1) = (txtMAGfile.Text) And txtMAGfile.Text <> "" Then
+		If CommonDialog1MOpen.FileName.Substring(backslashPos + 1) = (txtMAGfile.Text) And txtMAGfile.Text <> "" Then
 			MsgBox("Please select different files for GPS and magetometer.  ")
 			Exit Sub
 		End If
 		'OPEN FILE
 		GPSfileNum = FreeFile
 		
-		FileOpen(GPSfileNum, (CommonDialog1MOpen.FileName), OpenMode.Input, OpenAccess.Read)
+		FileOpen(GPSfileNum, CommonDialog1MOpen.FileName, OpenMode.Input, OpenAccess.Read)
 		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MOpen.FileName)))
-		CommonDialog1MOpen.FileName = (CommonDialog1MOpen.FileName)
 		frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1MOpen.InitialDirectory
 		
 		
@@ -141,7 +140,7 @@ Friend Class frmMerge
 		newfrmMergeSetup.Activate()
         EnableMouseTipHelp((frmLorriVioW.mnuMouseTipHelp.Checked), "Merge", True)
 		
-		txtGPSfile.Text = CommonDialog1MOpen.FileName.Substring(linefeedpos + 1)
+		txtGPSfile.Text = CommonDialog1MOpen.FileName.Substring(backslashPos + 1)
 		' The TextBox Name property is reused to hold the full path, while Text shows only the
 		' file name. commMerge2_Click reopens the file from Name.
 		txtGPSfile.Name = CommonDialog1MOpen.FileName
@@ -183,9 +182,9 @@ errhand:
 		' run.
 		FileClose()
 		MAGfileNum = FreeFile
-        FileOpen(MAGfileNum, (txtMAGfile.Name), OpenMode.Input, OpenAccess.Read)
+        FileOpen(MAGfileNum, txtMAGfile.Name, OpenMode.Input, OpenAccess.Read)
         GPSfileNum = FreeFile
-        FileOpen(GPSfileNum, (txtGPSfile.Name), OpenMode.Input, OpenAccess.Read)
+        FileOpen(GPSfileNum, txtGPSfile.Name, OpenMode.Input, OpenAccess.Read)
         If MAG_GPStimeOverlap() = False Then GoTo cleanup
         DummyFile = FreeFile
 		
@@ -370,7 +369,7 @@ cleanup:
 	
 	
 	Private Sub CommMopen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CommMopen.Click
-		Dim linefeedpos As Short
+		Dim backslashPos As Short
 		Dim reply As Short
         FileClose(MAGfileNum)
         txtMAGfile.Text = ""
@@ -388,10 +387,10 @@ cleanup:
 		reply = CommonDialog1MOpen.ShowDialog
 		If reply = Windows.Forms.DialogResult.Cancel Then Exit Sub
 		
-		linefeedpos = CommonDialog1MOpen.FileName.LastIndexOf("\")
+		backslashPos = CommonDialog1MOpen.FileName.LastIndexOf("\")
 		
         If Not txtGPSfile.Text = "" Then
-            If CommonDialog1MOpen.FileName.Substring(linefeedpos + 1) = txtGPSfile.Text Then
+            If CommonDialog1MOpen.FileName.Substring(backslashPos + 1) = txtGPSfile.Text Then
                 MsgBox("Please select different files for GPS and magetometer.  ")
                 Exit Sub
             End If
@@ -401,9 +400,8 @@ cleanup:
 		'OPEN FILE
 		MAGfileNum = FreeFile
 		
-		FileOpen(MAGfileNum, (CommonDialog1MOpen.FileName), OpenMode.Input, OpenAccess.Read)
+		FileOpen(MAGfileNum, CommonDialog1MOpen.FileName, OpenMode.Input, OpenAccess.Read)
 		CommonDialog1MOpen.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MOpen.FileName, Len(CommonDialog1MOpen.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MOpen.FileName)))
-		CommonDialog1MOpen.FileName = (CommonDialog1MOpen.FileName)
 		frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1MOpen.InitialDirectory
 		
 		
@@ -424,7 +422,7 @@ cleanup:
 		newfrmMergeSetup.Activate()
         EnableMouseTipHelp((frmLorriVioW.mnuMouseTipHelp.Checked), "Merge", True)
 		
-		txtMAGfile.Text = CommonDialog1MOpen.FileName.Substring(linefeedpos + 1)
+		txtMAGfile.Text = CommonDialog1MOpen.FileName.Substring(backslashPos + 1)
 		' The full path is kept in Name, and commMerge2_Click opens the file from there.
 		txtMAGfile.Name = CommonDialog1MOpen.FileName
         ProgressBar1.Max = 2 + LOF(MAGfileNum)
@@ -547,7 +545,7 @@ SaveAgain:
 		' The default "New name" must be replaced. Any name that still contains it reopens the
 		' dialog.
 		If InStr(CommonDialog1MSave.FileName, "New name") = 0 Then
-			Rename(DMYfile, (CommonDialog1MSave.FileName))
+			Rename(DMYfile, CommonDialog1MSave.FileName)
 			DONE = False
 		Else
 			MsgBox("Please save as a unique name")
@@ -562,8 +560,8 @@ ErrorHandler:
             If Err.Number = 58 Then
                 reply = MsgBox((CommonDialog1MSave.FileName) & vbCrLf & "already exists. Do you want to overwite it?.", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo)
                 If reply = MsgBoxResult.Yes Then
-                    Kill((CommonDialog1MSave.FileName))
-                    Rename(DMYfile, (CommonDialog1MSave.FileName))
+                    Kill(CommonDialog1MSave.FileName)
+                    Rename(DMYfile, CommonDialog1MSave.FileName)
                     DONE = False
                     CommonDialog1MSave.InitialDirectory = Microsoft.VisualBasic.Left(CommonDialog1MSave.FileName, Len(CommonDialog1MSave.FileName) - Len(System.IO.Path.GetFileName(CommonDialog1MSave.FileName)))
                 End If

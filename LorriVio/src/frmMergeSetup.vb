@@ -126,7 +126,7 @@ ErrHandler:
     Private Sub GetEntry(ByVal DataLine As String)
         Dim sLine As Object, i As Short
 
-        sLine = SplitLine((DataLine), gSEPARATOR, -1)
+        sLine = SplitLine(DataLine, gSEPARATOR, -1)
         On Error Resume Next
         Do While i <= UBound(sLine)
             'Writes to first position the first entry, and so on

@@ -132,7 +132,6 @@ L2:
         frmLorriVioW.CommonDialog1Open.CheckPathExists = True
         frmLorriVioW.CommonDialog1Open.ShowReadOnly = False
         frmLorriVioW.CommonDialog1Open.Title = "Open Base Schedule text file"
-        frmLorriVioW.CommonDialog1Open.FileName = frmLorriVioW.CommonDialog1Open.FileName
         If frmLorriVioW.CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Err.Raise(32755)
         FileNAME = frmLorriVioW.CommonDialog1Open.FileName
         FileNUM = FreeFile()
@@ -272,7 +271,6 @@ L4:
     End Sub
 
     Sub mnuReadme_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuReadme.Click
-        Dim sFile As String = "ProgBase.txt"
-        GetHelp(sFile)
+        GetHelp("ProgBase.txt")
     End Sub
 End Class

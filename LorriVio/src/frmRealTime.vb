@@ -370,9 +370,7 @@ Public Class frmRealTime
 
     Public Property updatePic() As Boolean
         Get
-            Dim flag As Boolean
-            flag = bUpdatePic
-            Return flag
+            Return bUpdatePic
         End Get
         Set(ByVal value As Boolean)
             bUpdatePic = value

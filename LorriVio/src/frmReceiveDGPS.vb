@@ -54,7 +54,7 @@ Friend Class frmReceiveDGPS
 			NEXTstep = NEXTstep + 1
 			PortPolling()
 			' An empty file is closed before Kill, so it can be deleted.
-			If LOF((FileNUM)) = 0 Then
+			If LOF(FileNUM) = 0 Then
 				FileClose()
 				Kill(FileNAME)
 				Text1.Text = Text1.Text & vbCrLf & vbCrLf & FileNAME & vbCrLf & "contained 0 bytes and it has been deleted."
@@ -87,20 +87,19 @@ PortError:
 			io.CommonDialog1Open.Title = "Save DGPS binary As"
 			io.CommonDialog1Open.FileName = ""
 			If io.CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Function
-			io.CommonDialog1Open.FileName = io.CommonDialog1Open.FileName
 			
 			FileNUM = FreeFile()
 			FileNAME = io.CommonDialog1Open.FileName
 			' Binary mode does not truncate. A non-empty file is deleted and reopened on Yes, and
 			' answering No shows the dialog again.
-			FileOpen((FileNUM), io.CommonDialog1Open.FileName, OpenMode.Binary)
+			FileOpen(FileNUM, io.CommonDialog1Open.FileName, OpenMode.Binary)
 			If LOF(FileNUM) Then
 				Response = MsgBox("File already exists. Is it Ok to overwrite ?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
 				FileClose(FileNUM)
 				If Response = CStr(MsgBoxResult.Yes) Then
 					Kill(io.CommonDialog1Open.FileName)
 					FileNUM = FreeFile()
-					FileOpen((FileNUM), io.CommonDialog1Open.FileName, OpenMode.Binary)
+					FileOpen(FileNUM, io.CommonDialog1Open.FileName, OpenMode.Binary)
 				End If
 			End If
 		Loop Until Response <> CStr(MsgBoxResult.No)
@@ -179,7 +178,7 @@ NoFile:
 		Dim outbyt As Byte()
 		Dim inpbyt As Byte()
 		Dim TimeoutCount, I As Short
-		Dim D1 As Object
+		Dim CheckSum As Object
 		Dim OK As Boolean
 		
 		ReDim outbyt(0)
@@ -187,7 +186,7 @@ NoFile:
 		ReDim inpbyt(0)
 		inpbyt(0) = 0
 		TimeoutCount = 0
-		D1 = 0
+		CheckSum = 0
 		MSCommDGPS1.DiscardOutBuffer()
 		MSCommDGPS1.DiscardInBuffer()
 		
@@ -207,11 +206,11 @@ NoFile:
 				If MSCommDGPS1.BytesToRead = 1024 Then
 					MSCommDGPS1.Read(FileBYTE, 0, 1024)
 					RECVD = RECVD + 1024
-					FilePut((FileNUM), FileBYTE)
-					D1 = D1 + Checksum32BIT(FileBYTE, "decimal")
+					FilePut(FileNUM, FileBYTE)
+					CheckSum = CheckSum + Checksum32BIT(FileBYTE, "decimal")
 					' Keeps the running sum in signed 32-bit range so CInt below cannot overflow;
 					' for example 2147483648 becomes -2147483648.
-					If D1 > 2147483647# Then D1 = D1 - 4294967296#
+					If CheckSum > 2147483647# Then CheckSum = CheckSum - 4294967296#
 					OK = True
 					' Each stored block is acknowledged with a 1 byte. After a serial error no
 					' acknowledgement is sent, so the block times out and the 0 byte path below
@@ -248,21 +247,21 @@ NoFile:
 			If I > 0 Then MSCommDGPS1.Read(FileBYTE, 0, I)
 			ReDim Preserve FileBYTE(I - 1)
 			RECVD = RECVD + UBound(FileBYTE) + 1
-			FilePut((FileNUM), FileBYTE)
-			D1 = D1 + Checksum32BIT(FileBYTE, "decimal")
-			If D1 > 2147483647# Then D1 = D1 - 4294967296#
+			FilePut(FileNUM, FileBYTE)
+			CheckSum = CheckSum + Checksum32BIT(FileBYTE, "decimal")
+			If CheckSum > 2147483647# Then CheckSum = CheckSum - 4294967296#
 			
 			
-			D1 = CInt(D1)
+			CheckSum = CInt(CheckSum)
 			' Hex of a negative Integer gives its two's-complement form, for example -1 gives
 			' FFFFFFFF. The loop left-pads shorter results to 8 digits.
-			D1 = Hex(D1)
-			Do Until Len(D1) = 8
-				D1 = "0" & D1
+			CheckSum = Hex(CheckSum)
+			Do Until Len(CheckSum) = 8
+				CheckSum = "0" & CheckSum
 			Loop 
 			If RECVD <> 0 Then
 				Text1.Text = "Bytes Received    " & RECVD & vbCrLf
-				Text1.Text = Text1.Text & "Checksum            " & D1
+				Text1.Text = Text1.Text & "Checksum            " & CheckSum
 				Text1.Text = Text1.Text & vbCrLf & vbCrLf & "Transfer complete." & vbCrLf
 				If LostData = False Then
 					Text1.Text = Text1.Text & "Compare number of transmitted/received bytes and checksums."

@@ -84,7 +84,7 @@ Friend Class frmSUopen
             ElseIf NEXTstep = 2 Then
                 'Here we Open and check the source file
                 If OpenFile() = False Then Exit Sub
-                If Check1.CheckState <> 0 Then
+                If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                     Text1.Text = "Send the command ? and make sure you are seeing the main" & vbCrLf
                     Text1.Text = Text1.Text & " menu (with the date and software version at the top)."
                     Text1.Text = Text1.Text & vbCrLf
@@ -102,7 +102,7 @@ Friend Class frmSUopen
 
             ElseIf NEXTstep = 3 Then
                 ' On a GSM-90, the port is switched to 115200 8N1 before the "U" handshake.
-                If Check1.CheckState <> 0 Then GSM90()
+                If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then GSM90()
                 Text1.Text = "Validating source file. Please wait."
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 Text1.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -149,7 +149,7 @@ Friend Class frmSUopen
                 End While
                 If MSCommUpgrade1.BytesToRead = 0 Then
                     Text1.Text = Text1.Text & vbCrLf & vbCrLf & "No response from the magnetometer." & vbCrLf & "Please check the connections and RS232 port to and from the mag."
-                    If Check1.CheckState <> 0 Then
+                    If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                         Text1.Text = Text1.Text & vbCrLf & "Power unit OFF to reset."
                     Else
                         Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -162,7 +162,7 @@ Friend Class frmSUopen
                 RECVD = MSCommUpgrade1.ReadExisting()
                 If RECVD <> "u" Then
                     Text1.Text = Text1.Text & vbCrLf & vbCrLf & "Improper response from the magnetometer." & vbCrLf & "Please check the connections and RS232 port to and from the mag."
-                    If Check1.CheckState <> 0 Then
+                    If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                         Text1.Text = Text1.Text & vbCrLf & "Power unit OFF to reset."
                     Else
                         Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -187,7 +187,7 @@ Friend Class frmSUopen
                         ' closed form.
                         If CLOSED_Renamed = True Then Exit Sub
                         Text1.Text = "Data transfer has been interrupted." & vbCrLf
-                        If Check1.CheckState <> 0 Then
+                        If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                             Text1.Text = Text1.Text & vbCrLf & "Power unit OFF to reset."
                         Else
                             Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -202,7 +202,7 @@ Friend Class frmSUopen
                 If ABORT = True Then
                     If CLOSED_Renamed = True Then Exit Sub
                     Text1.Text = "Data transfer has been interrupted."
-                    If Check1.CheckState <> 0 Then
+                    If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                         Text1.Text = Text1.Text & vbCrLf & "Power unit OFF to reset."
                     Else
                         Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -237,7 +237,7 @@ Repeat1B:       If VB.Timer - TimeOut > 1 Or VB.Timer < TimeOut Then
                     End While
                     If MSCommUpgrade1.BytesToRead = 0 Then
                         Text1.Text = "No response from the magnetometer." & vbCrLf & "Please check the connections and RS232 port to and from the mag."
-                        If Check1.CheckState <> 0 Then
+                        If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                             Text1.Text = Text1.Text & vbCrLf & "Power unit OFF to reset."
                         Else
                             Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -257,7 +257,7 @@ Repeat1B:       If VB.Timer - TimeOut > 1 Or VB.Timer < TimeOut Then
 
                 If FileTotalCSum <> TotalCSum Then
                     Text1.Text = "Error during transfer." & vbCrLf & FileTotalCSum & " and  " & TotalCSum & "Total checksums are not the same." & vbCrLf
-                    If Check1.CheckState <> 0 Then
+                    If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                         Text1.Text = Text1.Text & vbCrLf & "Power unit OFF to reset. Repeat upgrade procedure."
                     Else
                         Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -285,7 +285,7 @@ Repeat1B:       If VB.Timer - TimeOut > 1 Or VB.Timer < TimeOut Then
                     If CLOSED_Renamed = True Then Exit Sub
                 End While
                 Text1.Text = "Total Checksum: " & FileTotalCSum & " = " & TotalCSum & vbCrLf & vbCrLf & "Data transfer completed." & vbCrLf & vbCrLf
-                If Check1.CheckState = 0 Then
+                If Check1.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                     Text1.Text = Text1.Text & "Press 1C to reboot."
                 Else
                     Text1.Text = Text1.Text & "Turn GSM-90 OFF and back ON to reboot."
@@ -474,7 +474,7 @@ Open1Err:    'Canceled Open
         End If
 
         ' Every failure path ends here with reset instructions and returns False.
-        If Check1.CheckState <> 0 Then
+        If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
             Text1.Text = Text1.Text & vbCrLf & vbCrLf & "Power unit OFF to reset."
         Else
             Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -484,7 +484,7 @@ Open1Err:    'Canceled Open
 
 ALERT1: 'An Error Ocured. ie: Connection cable not yet conncted
         Text1.Text = "ERROR " & CStr(Err.Number) & ".  Software upgrade interrupted. "
-        If Check1.CheckState <> 0 Then
+        If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
             Text1.Text = Text1.Text & vbCrLf & vbCrLf & "Power unit OFF to reset."
         Else
             Text1.Text = Text1.Text & vbCrLf & vbCrLf
@@ -651,7 +651,7 @@ ALERT1: 'An Error Ocured. ie: Connection cable not yet conncted
         ' the instrument is contacted.
         If CalculatedSoftwareCSum <> CalculatedSoftwareCSum1 Then
             MsgBox("Corrupted source file." & vbCrLf & "Software upgrade cannot continue." & vbCrLf & "Contact Contoso Instruments for assistance.", MsgBoxStyle.Critical)
-            If Check1.CheckState <> 0 Then
+            If Check1.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
                 Text1.Text = vbCrLf & "Power unit OFF to reset."
             Else
                 Text1.Text = vbCrLf & "Press 1C on the unit's keypad to return to main menu."

@@ -76,7 +76,7 @@ Public Class frmSend
                     frmLorriVioW.SerialPort1.Write(strEndLine)
                 End If
             Else
-                frmLorriVioW.SerialPort1.Write(TextBoxContent.Text.ToString & strEndLine)
+                frmLorriVioW.SerialPort1.Write(TextBoxContent.Text & strEndLine)
             End If
         Catch ex As Exception
 

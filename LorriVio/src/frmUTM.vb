@@ -278,7 +278,7 @@ MSCommConfiguration_MSCtrlError_Renamed:
         OpenFile = False
         ' Error 32755 is treated as a cancelled dialog. Any other error closes every open file and
         ' leaves only Exit.
-        On Error GoTo Command_Renamed
+        On Error GoTo OpenErr
         With frmLorriVioW
             .CommonDialog1Open.Filter = "Source File (Serial Number.src)|*.src|All Files (*.*)|*.*"
             .CommonDialog1Open.CheckFileExists = True
@@ -299,7 +299,7 @@ MSCommConfiguration_MSCtrlError_Renamed:
         OpenFile = True
         frmLorriVioW.CommonDialog1Open.InitialDirectory = VB.Left(frmLorriVioW.CommonDialog1Open.FileName, Len(frmLorriVioW.CommonDialog1Open.FileName) - Len(Path.GetFileName(frmLorriVioW.CommonDialog1Open.FileName)))
         Exit Function
-Command_Renamed:
+OpenErr:
         If Err.Number = 32755 Then
             If NEXTstep = 2 Then NEXTstep = 1
         Else
@@ -526,17 +526,17 @@ Software_Renamed:
     End Sub
 
     Private Function CompareSoftwareCsum() As Boolean
-        Dim SerialNumber As String
+        Dim StoredCSum As String
         CompareSoftwareCsum = False
-        SerialNumber = ""
+        StoredCSum = ""
         ' Builds eight uppercase hex digits from bytes 524284 to 524287. For example, 0A FF 00 3C
         ' gives "0AFF003C", and single-digit bytes are zero-padded.
         For I = 0 To 3 Step 1
             cksumByte = Hex(FileBYTE(524284 + I))
             If Len(cksumByte) < 2 Then cksumByte = "0" & cksumByte
-            SerialNumber = SerialNumber & cksumByte
+            StoredCSum = StoredCSum & cksumByte
         Next
-        If CalculatedSoftwareCSum <> SerialNumber Then
+        If CalculatedSoftwareCSum <> StoredCSum Then
             VB.MsgBox("Corrupted source file." & vbCrLf & "Software upgrade cannot continue." & vbCrLf & "Contact Fieldline Instruments for assistance.", CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle))
             If Check1.CheckState Then
                 Text1.Text = vbCrLf & "Power unit OFF to reset."

@@ -79,12 +79,12 @@ Handler:
                 ' Eight blocks of 1000 bytes cover FileBYTE exactly. BYTECount is the plain sum of
                 ' all bytes, at most 8000 × 255 = 2,040,000.
                 For CICLE = 0 To 7
-                    For BYTE0 = 0 To 999
-                        buffer(BYTE0) = FileBYTE(CICLE * 1000 + BYTE0)
-                        BYTECount = BYTECount + FileBYTE(CICLE * 1000 + BYTE0)
+                    For BYTE0 = 0 To STEPBUFFER - 1
+                        buffer(BYTE0) = FileBYTE(CICLE * STEPBUFFER + BYTE0)
+                        BYTECount = BYTECount + FileBYTE(CICLE * STEPBUFFER + BYTE0)
                     Next
 
-                    frmLorriVioW.SerialPort1.Write(buffer, 0, 1000)
+                    frmLorriVioW.SerialPort1.Write(buffer, 0, STEPBUFFER)
                     Text1.Text = "Transferring data. Please do not interrupt the process." & vbCrLf & Microsoft.VisualBasic.Compatibility.VB6.Format(CStr(CICLE + 1), "000") & " kB.   Time elapsed " & Microsoft.VisualBasic.Compatibility.VB6.Format(CStr(DateAndTime.Timer - FirstTimer), "00") & " seconds."
                     System.Windows.Forms.Application.DoEvents()
                 Next CICLE
@@ -164,7 +164,6 @@ ExitForm:
         frmLorriVioW.CommonDialog1Open.CheckPathExists = True
         frmLorriVioW.CommonDialog1Open.ShowReadOnly = False
         frmLorriVioW.CommonDialog1Open.Title = "Open Way Points text file"
-        frmLorriVioW.CommonDialog1Open.FileName = frmLorriVioW.CommonDialog1Open.FileName 'Will store current path
 
         If frmLorriVioW.CommonDialog1Open.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         FileNAME = frmLorriVioW.CommonDialog1Open.FileName
@@ -208,7 +207,7 @@ CancelPressed:
 	''' </summary>
 	Sub TxtFile2BinaryArray()
 		
-		Dim utmEasting() As Integer
+		Dim utmCoord() As Integer
 		
 		Dim CURRENTline As String
 		Dim STRsplit As Object
@@ -221,7 +220,7 @@ CancelPressed:
 		
 		CheckSum = 0
 		FILECount = 0
-        ReDim utmEasting(1)
+        ReDim utmCoord(1)
         stringBUFFER = ""
 		' Rewinds so a repeated validation reads the file from its first line.
 		Seek(FileNUM, 1) 'Starts reading the Way points file from the very beggining
@@ -239,23 +238,23 @@ CancelPressed:
 					' Meter input is scaled to centimeters and rounded on assignment to Integer,
 					' so 512345.678 m becomes 51234568. Values above about 21,474,836 m overflow
 					' and land in InvalidFile.
-					utmEasting(0) = Val(STRsplit(0)) * 100
-					utmEasting(1) = Val(STRsplit(1)) * 100
+					utmCoord(0) = Val(STRsplit(0)) * 100
+					utmCoord(1) = Val(STRsplit(1)) * 100
 				Else
-					utmEasting(0) = Val(STRsplit(0))
-					utmEasting(1) = Val(STRsplit(1))
+					utmCoord(0) = Val(STRsplit(0))
+					utmCoord(1) = Val(STRsplit(1))
 				End If
 
 				If optUTM.Checked = True Then
-					ValidatedData = ValidateUTM(utmEasting(0), utmEasting(1), FILECount)
+					ValidatedData = ValidateUTM(utmCoord(0), utmCoord(1), FILECount)
 					If ValidatedData = False Then GoTo InvalidFile
-					TextArray(FILECount, 0) = Hex(utmEasting(0))
+					TextArray(FILECount, 0) = Hex(utmCoord(0))
 					' This loop ends because ValidateUTM limits values to 0..999999999, whose hex
 					' form never exceeds 8 digits.
 					Do Until Len(TextArray(FILECount, 0)) = 8
 						TextArray(FILECount, 0) = "0" & TextArray(FILECount, 0)
 					Loop
-					TextArray(FILECount, 1) = Hex(utmEasting(1))
+					TextArray(FILECount, 1) = Hex(utmCoord(1))
 					Do Until Len(TextArray(FILECount, 1)) = 8
 						TextArray(FILECount, 1) = "0" & TextArray(FILECount, 1)
 					Loop
