@@ -341,8 +341,8 @@ Partial Public Class FrmGoogleEarthKML
     Public Function GetPointMarkGeneralByName(ByVal strName As String, ByRef strAltitudeMode As String, ByRef fMax As Double, ByRef fMin As Double, ByRef fMapToHeight As Double) As Boolean
         Dim fTmpMAX As Double
         Dim fTmpMin As Double
-        Dim fTmpIMU1MAX As Double
-        Dim fTmpIMU1Min As Double
+        Dim fTmpIMUMAX As Double
+        Dim fTmpIMUMin As Double
 
         GetPointMarkGeneralByName = False
         Select Case strName
@@ -405,9 +405,9 @@ Partial Public Class FrmGoogleEarthKML
                 If CheckBoxIMU1.Checked Then
                     ' The IMU cases share one pair of temporary variables. Each call to
                     ' GerGeneralScaleIMU overwrites them before they are read.
-                    If (CheckBoxAutoScaleIMU1.Checked And GerGeneralScaleIMU(fTmpIMU1MAX, fTmpIMU1Min)) Then
-                        fMax = fTmpIMU1MAX
-                        fMin = fTmpIMU1Min
+                    If (CheckBoxAutoScaleIMU1.Checked And GerGeneralScaleIMU(fTmpIMUMAX, fTmpIMUMin)) Then
+                        fMax = fTmpIMUMAX
+                        fMin = fTmpIMUMin
                     Else
                         fMax = GoogleEarthKMLStyleIMU1.Max
                         fMin = GoogleEarthKMLStyleIMU1.Min
@@ -418,9 +418,9 @@ Partial Public Class FrmGoogleEarthKML
             Case "IMU2"
                 strAltitudeMode = GoogleEarthKMLStyleIMU2.AltitudeMode
                 If CheckBoxIMU2.Checked Then
-                    If (CheckBoxAutoScaleIMU2.Checked And GerGeneralScaleIMU(fTmpIMU1MAX, fTmpIMU1Min)) Then
-                        fMax = fTmpIMU1MAX
-                        fMin = fTmpIMU1Min
+                    If (CheckBoxAutoScaleIMU2.Checked And GerGeneralScaleIMU(fTmpIMUMAX, fTmpIMUMin)) Then
+                        fMax = fTmpIMUMAX
+                        fMin = fTmpIMUMin
                     Else
                         fMax = GoogleEarthKMLStyleIMU2.Max
                         fMin = GoogleEarthKMLStyleIMU2.Min
@@ -431,9 +431,9 @@ Partial Public Class FrmGoogleEarthKML
             Case "IMU3"
                 strAltitudeMode = GoogleEarthKMLStyleIMU3.AltitudeMode
                 If CheckBoxIMU3.Checked Then
-                    If (CheckBoxAutoScaleIMU3.Checked And GerGeneralScaleIMU(fTmpIMU1MAX, fTmpIMU1Min)) Then
-                        fMax = fTmpIMU1MAX
-                        fMin = fTmpIMU1Min
+                    If (CheckBoxAutoScaleIMU3.Checked And GerGeneralScaleIMU(fTmpIMUMAX, fTmpIMUMin)) Then
+                        fMax = fTmpIMUMAX
+                        fMin = fTmpIMUMin
                     Else
                         fMax = GoogleEarthKMLStyleIMU3.Max
                         fMin = GoogleEarthKMLStyleIMU3.Min
@@ -526,7 +526,7 @@ Partial Public Class FrmGoogleEarthKML
             If Not bGPSLoaded Then Exit Sub
             ' Double-clicking a point toggles its label. An e.Point of -1 means no point was hit.
             ' Nothing happens until the GPS chart has loaded.
-            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = ChartFX.WinForms.HitType.DataPoint And e.Point <> -1 Then
                 CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
         Catch ex As Exception
@@ -538,7 +538,7 @@ Partial Public Class FrmGoogleEarthKML
         Try
             If Not bMagLoaded Then Exit Sub
             ' Toggles the label of the magnetometer point that was clicked.
-            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = ChartFX.WinForms.HitType.DataPoint And e.Point <> -1 Then
                 CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
         Catch ex As Exception
@@ -551,7 +551,7 @@ Partial Public Class FrmGoogleEarthKML
             If Not bAltLoaded Then Exit Sub
             ' Toggles the label of the altitude point that was clicked, and only after the
             ' altitude data has loaded.
-            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = ChartFX.WinForms.HitType.DataPoint And e.Point <> -1 Then
                 CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, ChartFX.WinForms.Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
         Catch ex As Exception

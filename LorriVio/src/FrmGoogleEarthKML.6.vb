@@ -572,7 +572,7 @@ Partial Public Class FrmGoogleEarthKML
 
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxMarkNameIMU2.SelectedIndexChanged
+    Private Sub ComboBoxMarkNameIMU2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxMarkNameIMU2.SelectedIndexChanged
 
     End Sub
 

@@ -74,7 +74,7 @@ Public Class FrmImu3D
 		picGraph.Series(2).Color = Color_M3.ForeColor
 
 		'Default the graphic to be steady
-		For I = 0 To 600
+		For I = 0 To LEN_CHART2
 			picGraph.Data(0, I) = 0
 			picGraph.Data(1, I) = 0
 			picGraph.Data(2, I) = 0
@@ -158,23 +158,23 @@ Public Class FrmImu3D
 	End Sub
 
 	Private Sub IMUScale(mm1, mm2, mm3)
-		Dim mastetLater, mastetLong As String
-		Dim masterHgt As String
+		Dim sYaw, sPitch As String
+		Dim sRoll As String
 
 		' These values are read back from the label text, so the plot gets the 4-decimal rounded
 		' value. For example, 12.5 gives "00000012.5000", which LabelValue turns back into 12.5.
-		mastetLater = Format(LabelValue(mm1.Text), "000#####.0000")
-		mastetLong = Format(LabelValue(mm2.Text), "000#####.0000")
-		masterHgt = Format(LabelValue(mm3.Text), "000#####.0000")
+		sYaw = Format(LabelValue(mm1.Text), "000#####.0000")
+		sPitch = Format(LabelValue(mm2.Text), "000#####.0000")
+		sRoll = Format(LabelValue(mm3.Text), "000#####.0000")
 
 		Dim fYaw As Double
 		Dim fPitch As Double
 		Dim fRoll As Double
 
 		' Obtain the IMU attitude with aero coordinates
-		fYaw = LabelValue(mastetLater)   'Yaw
-		fPitch = LabelValue(mastetLong)                          'Pitch
-		fRoll = LabelValue(masterHgt)                           'Roll
+		fYaw = LabelValue(sYaw)   'Yaw
+		fPitch = LabelValue(sPitch)                          'Pitch
+		fRoll = LabelValue(sRoll)                           'Roll
 
 
 		PlotIMUValues(fYaw, fPitch, fRoll)

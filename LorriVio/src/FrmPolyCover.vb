@@ -668,9 +668,9 @@ Public Class FrmPolyCover
     End Function
 
     Public Function LoadDataToDataValue() As Boolean
-        Dim withEvents1Value As Double
-        Dim withEvents2Value As Double
-        Dim withEvents3Value As Double
+        Dim data1Value As Double
+        Dim data2Value As Double
+        Dim data3Value As Double
         Dim iCount As Integer = 2
         Dim iNormalCount As Integer = 0
         LoadDataToDataValue = False
@@ -715,24 +715,24 @@ Public Class FrmPolyCover
                 DataItem = gList(iNormalCount)
                 Try
                     If ValueData1.SelectedIndex <> -1 Then
-                        withEvents1Value = DataItem.DataValue1
-                        ChartData.Data(0, iNormalCount) = withEvents1Value
+                        data1Value = DataItem.DataValue1
+                        ChartData.Data(0, iNormalCount) = data1Value
                     End If
                 Catch ex As Exception
                 End Try
 
                 Try
                     If ValueData2.SelectedIndex <> -1 Then
-                        withEvents2Value = DataItem.DataValue2
-                        ChartData.Data(1, iNormalCount) = withEvents2Value
+                        data2Value = DataItem.DataValue2
+                        ChartData.Data(1, iNormalCount) = data2Value
                     End If
                 Catch ex As Exception
                 End Try
 
                 Try
                     If ValueData3.SelectedIndex <> -1 Then
-                        withEvents3Value = DataItem.DataValue3
-                        ChartData.Data(2, iNormalCount) = withEvents3Value
+                        data3Value = DataItem.DataValue3
+                        ChartData.Data(2, iNormalCount) = data3Value
                     End If
                 Catch ex As Exception
                 End Try
@@ -860,10 +860,10 @@ Public Class FrmPolyCover
     End Function
 
     ''' <summary>
-    ''' Wired to CellContentClick despite its name. Only clicks in the Selected column act, and the
-    ''' row index is also the gList and chart point index.
+    ''' Only clicks in the Selected column act, and the row index is also the gList and chart point
+    ''' index.
     ''' </summary>
-    Private Sub DataGridViewFilter_CellValueChanged(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewFilter.CellContentClick
+    Private Sub DataGridViewFilter_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewFilter.CellContentClick
         Try
             If DataGridViewFilter.Columns(e.ColumnIndex).DataPropertyName = "Selected" Then
                 If CBool(DataGridViewFilter.Rows(e.RowIndex).Cells(e.ColumnIndex).EditedFormattedValue) Then

@@ -129,10 +129,10 @@ Partial Public Class FrmSignFlip
         Dim AdjustValue2 As New System.Text.StringBuilder
         Dim RowIndex As Integer
         Dim CL As DataGridViewSignFlipList
-        Dim IsAllDifferent As Boolean
+        Dim bSaveAs As Boolean
 
         GenerateSignAdjustFile = False
-        IsAllDifferent = False
+        bSaveAs = False
         Try
             ' With no adjusted records the method returns False without writing or showing
             ' anything.
@@ -146,17 +146,17 @@ Partial Public Class FrmSignFlip
                 ' asked for below.
                 If MsgBox("Do you want to overwrite existed file ", MsgBoxStyle.YesNo, "File existed!") = MsgBoxResult.Yes Then
                     File.Delete(SaveFileName)
-                    IsAllDifferent = False
+                    bSaveAs = False
                 Else
-                    IsAllDifferent = True
+                    bSaveAs = True
                 End If
             Else
-                IsAllDifferent = True
+                bSaveAs = True
             End If
 
             ' The dialog is shown when no name was given or the existing file is kept. The chosen
             ' name is passed back through the ByRef parameter.
-            If IsAllDifferent And (SaveFileName = "" OrElse File.Exists(SaveFileName)) Then
+            If bSaveAs And (SaveFileName = "" OrElse File.Exists(SaveFileName)) Then
                 SaveFileDialogFilterFile.CreatePrompt = True
                 SaveFileDialogFilterFile.CheckPathExists = True
                 SaveFileDialogFilterFile.OverwritePrompt = True
@@ -203,7 +203,6 @@ Partial Public Class FrmSignFlip
         End Try
         ToolStripStatusLabelProgress.Text = "Progress: Done."
         StatusStripProgress.Refresh()
-        GenerateSignAdjustFile = GenerateSignAdjustFile
     End Function
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
@@ -379,7 +378,6 @@ Partial Public Class FrmSignFlip
                 StreamDataRecord.Close()
             End Try
             RestoreCursor(Me.Cursor)
-            LoadDataToTextBox = LoadDataToTextBox
         End If
     End Function
 

@@ -65,7 +65,7 @@ Partial Public Class FrmSignFlip
 
             ' Shape 0 is the unmarked state that DataMoveOn and DataSelected compare against and
             ' restore.
-            Me.ChartGPS.Series(0).MarkerShape = CType(0, MarkerShape)
+            Me.ChartGPS.Series(0).MarkerShape = MarkerShape.None
 
             ' Y Vertical Axis
             Me.ChartGPS.AxisY.LabelAngle = 0
@@ -569,7 +569,7 @@ Partial Public Class FrmSignFlip
             If Me.bGPSLoaded = False Then Exit Sub
 
             ' check if click in chart point
-            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = ChartFX.WinForms.HitType.Point And e.Point <> -1 Then
                 ' show label
                 CType(sender, Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
@@ -586,7 +586,7 @@ Partial Public Class FrmSignFlip
         Try
             If Me.bDataLoaded = False Then Exit Sub
 
-            If e.HitType = CType(4, ChartFX.WinForms.HitType) And e.Point <> -1 Then
+            If e.HitType = ChartFX.WinForms.HitType.Point And e.Point <> -1 Then
                 ' show label
                 CType(sender, Chart).Points(e.Series, e.Point).PointLabels.Visible = Not CType(sender, Chart).Points(e.Series, e.Point).PointLabels.Visible
             End If
@@ -633,35 +633,35 @@ Partial Public Class FrmSignFlip
             If bGPSLoaded Then
                 ' Only default-shape markers become hover markers. A checked point keeps its
                 ' selected shape when the mouse passes over it.
-                If Me.ChartGPS.Points(0, iIdx).MarkerShape = CType(0, MarkerShape) Then
+                If Me.ChartGPS.Points(0, iIdx).MarkerShape = MarkerShape.None Then
                     ' GPS markers keep size 2 in every state, while the yaw and data markers drop
                     ' back to 1.
                     Me.ChartGPS.Points(0, iIdx).MarkerSize = 2
-                    Me.ChartGPS.Points(0, iIdx).MarkerShape = CType(8, MarkerShape)
+                    Me.ChartGPS.Points(0, iIdx).MarkerShape = MarkerShape.Diamond
                 End If
             End If
             ' point in yaw
             If bYawLoaded Then
                 If Me.ValueYaw.SelectedIndex <> -1 Then
-                    If Me.ChartYaw.Points(0, iIdx).MarkerShape = CType(0, MarkerShape) Then
+                    If Me.ChartYaw.Points(0, iIdx).MarkerShape = MarkerShape.None Then
                         Me.ChartYaw.Points(0, iIdx).MarkerSize = 2
-                        Me.ChartYaw.Points(0, iIdx).MarkerShape = CType(8, MarkerShape)
+                        Me.ChartYaw.Points(0, iIdx).MarkerShape = MarkerShape.Diamond
                     End If
                 End If
             End If
             ' point in data1 and data2
             If bDataLoaded Then
                 If Me.ValueIP1.SelectedIndex <> -1 Then
-                    If Me.ChartData.Points(1, iIdx).MarkerShape = CType(0, MarkerShape) Then
+                    If Me.ChartData.Points(1, iIdx).MarkerShape = MarkerShape.None Then
                         Me.ChartData.Points(1, iIdx).MarkerSize = 2
-                        Me.ChartData.Points(1, iIdx).MarkerShape = CType(8, MarkerShape)
+                        Me.ChartData.Points(1, iIdx).MarkerShape = MarkerShape.Diamond
                     End If
                 End If
 
                 If Me.ValueIP2.SelectedIndex <> -1 Then
-                    If Me.ChartData.Points(2, iIdx).MarkerShape = CType(0, MarkerShape) Then
+                    If Me.ChartData.Points(2, iIdx).MarkerShape = MarkerShape.None Then
                         Me.ChartData.Points(2, iIdx).MarkerSize = 2
-                        Me.ChartData.Points(2, iIdx).MarkerShape = CType(8, MarkerShape)
+                        Me.ChartData.Points(2, iIdx).MarkerShape = MarkerShape.Diamond
                     End If
                 End If
             End If
@@ -676,33 +676,33 @@ Partial Public Class FrmSignFlip
             If bGPSLoaded Then
                 ' Only hover-shaped markers revert here, so moving off a checked point leaves its
                 ' selection marker in place.
-                If Me.ChartGPS.Points(0, iIdx).MarkerShape = CType(8, MarkerShape) Then
+                If Me.ChartGPS.Points(0, iIdx).MarkerShape = MarkerShape.Diamond Then
                     Me.ChartGPS.Points(0, iIdx).MarkerSize = 2
-                    Me.ChartGPS.Points(0, iIdx).MarkerShape = CType(0, MarkerShape)
+                    Me.ChartGPS.Points(0, iIdx).MarkerShape = MarkerShape.None
                 End If
             End If
             ' select yaw
             If bYawLoaded Then
                 If Me.ValueYaw.SelectedIndex <> -1 Then
-                    If Me.ChartYaw.Points(0, iIdx).MarkerShape = CType(8, MarkerShape) Then
+                    If Me.ChartYaw.Points(0, iIdx).MarkerShape = MarkerShape.Diamond Then
                         Me.ChartYaw.Points(0, iIdx).MarkerSize = 1
-                        Me.ChartYaw.Points(0, iIdx).MarkerShape = CType(0, MarkerShape)
+                        Me.ChartYaw.Points(0, iIdx).MarkerShape = MarkerShape.None
                     End If
                 End If
             End If
             ' select data1 and data2
             If bDataLoaded Then
                 If Me.ValueIP1.SelectedIndex <> -1 Then
-                    If Me.ChartData.Points(1, iIdx).MarkerShape = CType(8, MarkerShape) Then
+                    If Me.ChartData.Points(1, iIdx).MarkerShape = MarkerShape.Diamond Then
                         Me.ChartData.Points(1, iIdx).MarkerSize = 1
-                        Me.ChartData.Points(1, iIdx).MarkerShape = CType(0, MarkerShape)
+                        Me.ChartData.Points(1, iIdx).MarkerShape = MarkerShape.None
                     End If
                 End If
 
                 If Me.ValueIP2.SelectedIndex <> -1 Then
-                    If Me.ChartData.Points(2, iIdx).MarkerShape = CType(8, MarkerShape) Then
+                    If Me.ChartData.Points(2, iIdx).MarkerShape = MarkerShape.Diamond Then
                         Me.ChartData.Points(2, iIdx).MarkerSize = 1
-                        Me.ChartData.Points(2, iIdx).MarkerShape = CType(0, MarkerShape)
+                        Me.ChartData.Points(2, iIdx).MarkerShape = MarkerShape.None
                     End If
                 End If
             End If
@@ -727,14 +727,14 @@ Partial Public Class FrmSignFlip
             ' select gps
             If bGPSLoaded Then
                 Me.ChartGPS.Points(0, iIdx).MarkerSize = 2
-                Me.ChartGPS.Points(0, iIdx).MarkerShape = CType(5, MarkerShape)
+                Me.ChartGPS.Points(0, iIdx).MarkerShape = MarkerShape.Marble
                 Me.ChartGPS.Points(0, iIdx).Border.Visible = False
             End If
             ' select yaw
             If bYawLoaded Then
                 If Me.ValueYaw.SelectedIndex <> -1 Then
                     Me.ChartYaw.Points(0, iIdx).MarkerSize = 2
-                    Me.ChartYaw.Points(0, iIdx).MarkerShape = CType(5, MarkerShape)
+                    Me.ChartYaw.Points(0, iIdx).MarkerShape = MarkerShape.Marble
                     Me.ChartYaw.Points(0, iIdx).Border.Visible = False
                 End If
             End If
@@ -743,13 +743,13 @@ Partial Public Class FrmSignFlip
 
                 If Me.ValueIP1.SelectedIndex <> -1 Then
                     Me.ChartData.Points(1, iIdx).MarkerSize = 2
-                    Me.ChartData.Points(1, iIdx).MarkerShape = CType(5, MarkerShape)
+                    Me.ChartData.Points(1, iIdx).MarkerShape = MarkerShape.Marble
                     Me.ChartData.Points(1, iIdx).Border.Visible = False
                 End If
 
                 If Me.ValueIP2.SelectedIndex <> -1 Then
                     Me.ChartData.Points(2, iIdx).MarkerSize = 2
-                    Me.ChartData.Points(2, iIdx).MarkerShape = CType(5, MarkerShape)
+                    Me.ChartData.Points(2, iIdx).MarkerShape = MarkerShape.Marble
                     Me.ChartData.Points(2, iIdx).Border.Visible = False
                 End If
             End If
@@ -768,14 +768,14 @@ Partial Public Class FrmSignFlip
                 ' Unchecking forces the default shape whatever the current one is, which also
                 ' clears a hover marker on this point.
                 Me.ChartGPS.Points(0, iIdx).MarkerSize = 2
-                Me.ChartGPS.Points(0, iIdx).MarkerShape = CType(0, MarkerShape)
+                Me.ChartGPS.Points(0, iIdx).MarkerShape = MarkerShape.None
                 Me.ChartGPS.Points(0, iIdx).Border.Visible = False
             End If
             ' unselect yaw
             If bYawLoaded Then
                 If Me.ValueYaw.SelectedIndex <> -1 Then
                     Me.ChartYaw.Points(0, iIdx).MarkerSize = 1
-                    Me.ChartYaw.Points(0, iIdx).MarkerShape = CType(0, MarkerShape)
+                    Me.ChartYaw.Points(0, iIdx).MarkerShape = MarkerShape.None
                     Me.ChartYaw.Points(0, iIdx).Border.Visible = False
                 End If
             End If
@@ -783,13 +783,13 @@ Partial Public Class FrmSignFlip
             If bDataLoaded Then
                 If Me.ValueIP1.SelectedIndex <> -1 Then
                     Me.ChartData.Points(1, iIdx).MarkerSize = 1
-                    Me.ChartData.Points(1, iIdx).MarkerShape = CType(0, MarkerShape)
+                    Me.ChartData.Points(1, iIdx).MarkerShape = MarkerShape.None
                     Me.ChartData.Points(1, iIdx).Border.Visible = False
                 End If
 
                 If Me.ValueIP2.SelectedIndex <> -1 Then
                     Me.ChartData.Points(2, iIdx).MarkerSize = 1
-                    Me.ChartData.Points(2, iIdx).MarkerShape = CType(0, MarkerShape)
+                    Me.ChartData.Points(2, iIdx).MarkerShape = MarkerShape.None
                     Me.ChartData.Points(2, iIdx).Border.Visible = False
                 End If
             End If
@@ -804,7 +804,7 @@ Partial Public Class FrmSignFlip
             ' result.
             e = (CType(sender, Chart)).HitTest(e.AbsoluteLocation.X, e.AbsoluteLocation.Y, True)
             Select Case e.HitType
-                Case CType(4, HitType)
+                Case HitType.Point
                     ' Unhighlights the previous hover point before highlighting the new one, so
                     ' only one hover marker shows at a time.
                     If Me.iGPSLastPoint <> -1 Then

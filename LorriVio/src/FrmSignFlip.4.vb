@@ -342,7 +342,6 @@ Partial Public Class FrmSignFlip
             End If
 
             EndGenerateProgressBar()
-            FlipDataToTextBox = FlipDataToTextBox
         Catch ex As Exception
 
         End Try
@@ -457,7 +456,6 @@ Partial Public Class FrmSignFlip
             Exit Function
         End Try
 
-        doFlipSignAdjust = doFlipSignAdjust
         Exit Function
 
 
@@ -604,19 +602,19 @@ Partial Public Class FrmSignFlip
             If bGridLoaded = True Then
                 Common.WaitCursor(Me.Cursor)
 
-                Dim m_DataGridViewPickPoint2GraphTemp As ArrayList = Nothing
-                m_DataGridViewPickPoint2GraphTemp = DirectCast(DataGridViewFilter.DataSource, ArrayList)
+                Dim filterList As ArrayList = Nothing
+                filterList = DirectCast(DataGridViewFilter.DataSource, ArrayList)
                 Dim i As Integer = 0
                 Dim tempRow As DataGridViewSignFlipList
 
                 ' i advances only when nothing is removed, because RemoveAt shifts the next entry
                 ' into position i. DataSelected gets the entry's stored Index rather than i, since
                 ' i no longer matches once entries are removed.
-                While i < m_DataGridViewPickPoint2GraphTemp.Count
-                    tempRow = DirectCast(m_DataGridViewPickPoint2GraphTemp.Item(i), DataGridViewSignFlipList)
+                While i < filterList.Count
+                    tempRow = DirectCast(filterList.Item(i), DataGridViewSignFlipList)
                     If tempRow.Selected = True Then
                         DataSelected(tempRow.Index, False)
-                        m_DataGridViewPickPoint2GraphTemp.RemoveAt(i)
+                        filterList.RemoveAt(i)
                     Else
                         i = i + 1
                     End If
@@ -625,12 +623,12 @@ Partial Public Class FrmSignFlip
                     ' This list is the grid's own DataSource and an ArrayList raises no change
                     ' notifications, so the grid is unbound and rebound to show the removals. An
                     ' empty list leaves the grid bound as it was.
-                    If m_DataGridViewPickPoint2GraphTemp.Count > 0 Then
+                    If filterList.Count > 0 Then
                         DataGridViewFilter.AutoGenerateColumns = False
                         DataGridViewFilter.DataSource = Nothing
                         DataGridViewFilter.Rows.Clear()
                         Me.addColumnToDataGridView()
-                        DataGridViewFilter.DataSource = m_DataGridViewPickPoint2GraphTemp
+                        DataGridViewFilter.DataSource = filterList
                         DataGridViewFilter.Update()
                     End If
                 Catch ex As Exception

@@ -56,7 +56,6 @@ Partial Public Class GridUI
                                       Convert.ToDouble(NUM_overshoot2.Value), CType([Enum].Parse(GetType(Grid.StartPosition), CMB_startfrom.Text), Grid.StartPosition), _
                                       CHK_internals.Checked)
 
-            'Added for #146
             If points.Count <= 0 Then
                 MessageBox.Show("Can not generate valid way points from polygon.", "Warnning", MessageBoxButtons.OK)
                 Return

@@ -250,7 +250,7 @@ Partial Public Class GridUI
         End If
     End Sub
 
-    Private Sub SaveDefaultPosForMag(currentloc As PointLatLng)
+    Private Sub SaveDefaultPosForMap(currentloc As PointLatLng)
         Try
 
             ' Stored as "lat,lng" and read back by GetDefaultPosForMap.
@@ -334,7 +334,7 @@ Partial Public Class GridUI
         ' Text that is not a number falls back to a radius of 5, and the route is redrawn with the
         ' new radius.
         If Not Single.TryParse(ToolStripTextBoxWPRadius.Text, sDefaultRadius) Then
-            sDefaultRadius = 5
+            sDefaultRadius = DEFAULT_WP_RADIUS
         Else
             sDefaultRadius = Convert.ToSingle(ToolStripTextBoxWPRadius.Text)
 
@@ -391,15 +391,13 @@ Partial Public Class GridUI
         If inputvalue Is String.Empty Then
             Return
         End If
-        Dim ex_int As Exception = Nothing
         Try
             ' The typed number is the 1-based waypoint to insert after, which is also the 0-based
             ' index of the row that follows it. For example, "3" inserts at index 3, just after
             ' wp#3.
             Commands.Rows.Insert(Integer.Parse(inputvalue), 1)
         Catch ex As Exception
-            ex_int = ex
-            MessageBox.Show("Invalid insert position for " + ex_int.Message)
+            MessageBox.Show("Invalid insert position for " + ex.Message)
             Return
         End Try
         currentrow = Integer.Parse(inputvalue)

@@ -71,7 +71,7 @@ Partial Public Class GridUI
 
     Private Sub GridUI_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Keeps the map centre so it can be restored later.
-        SaveDefaultPosForMag(map.Position)
+        SaveDefaultPosForMap(map.Position)
 
     End Sub
 End Class

@@ -21,7 +21,7 @@ Partial Public Class RealTimeNavi
         End If
     End Function
 
-    Private Sub SaveDefaultPosForMag(ByVal currentloc As PointLatLng)
+    Private Sub SaveDefaultPosForMap(ByVal currentloc As PointLatLng)
         Try
             ' Written in the "lat,lng" form that GetDefaultPosForMap splits on the comma.
             Dim strCurrentLoc = currentloc.Lat.ToString(System.Globalization.CultureInfo.InvariantCulture) + "," + currentloc.Lng.ToString(System.Globalization.CultureInfo.InvariantCulture)
@@ -399,7 +399,6 @@ Partial Public Class RealTimeNavi
         Dim rules As WPFileOperation.GeneralRule
         Try
             WPFileOperation.GeneralRule.WPRadius = CDbl(ToolStripTextBoxWPRadius.Text)
-            WPFileOperation.GeneralRule.DefaultAlt = WPFileOperation.GeneralRule.DefaultAlt
             WPFileOperation.GeneralRule.WPCheckAlt = ToolStripComboBoxWPCheckAlt.SelectedIndex
             WPFileOperation.GeneralRule.AltType = CType(ToolStripComboBoxAltType.SelectedIndex, WPFileOperation.eAltType)
 

@@ -264,7 +264,7 @@ Partial Public Class RealTimeNavi
 
     Private Sub RealTimeNavi_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' save the default position
-        SaveDefaultPosForMag(gMapControl.Position)
+        SaveDefaultPosForMap(gMapControl.Position)
 
         CloseFileRead()
     End Sub

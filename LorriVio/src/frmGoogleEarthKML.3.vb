@@ -143,7 +143,7 @@ Partial Public Class FrmGoogleEarthKML
     '</kml>
 
     Public Function GenerateKML(ByRef SaveFileName As String) As Boolean
-        Dim fMag1Max As Double, fMag1Min As Double
+        Dim fSharedMax As Double, fSharedMin As Double
         Dim sb As New StringBuilder
 
         GenerateKML = False
@@ -310,22 +310,22 @@ Partial Public Class FrmGoogleEarthKML
             End If
 
             '--Common Scale
-            Dim bSharedScale As Boolean = GerGeneralScale(fMag1Max, fMag1Min)
+            Dim bSharedScale As Boolean = GerGeneralScale(fSharedMax, fSharedMin)
 
             '-- Magentometer 1
-            Dim MaxUsed As Double, MIinUsed As Double
-            ' Auto-scale uses fMag1Max and fMag1Min only when bSharedScale is True; otherwise the
-            ' channel's own Max and Min apply.
+            Dim MaxUsed As Double, MinUsed As Double
+            ' Auto-scale uses fSharedMax and fSharedMin only when bSharedScale is True; otherwise
+            ' the channel's own Max and Min apply.
             If CheckBoxMag1.Checked = True Then
                 ToolStripStatusLabelProgress.Text = "Progress: Please wait for generating path " & ComboBoxMarkNameMag1.Text
                 StatusStripProgress.Refresh()
 
                 If CheckBoxAutoScaleMag1.Checked = True And bSharedScale Then
-                    MaxUsed = fMag1Max
-                    MIinUsed = fMag1Min
+                    MaxUsed = fSharedMax
+                    MinUsed = fSharedMin
                 Else
                     MaxUsed = GoogleEarthKMLStyleMag1.Max
-                    MIinUsed = GoogleEarthKMLStyleMag1.Min
+                    MinUsed = GoogleEarthKMLStyleMag1.Min
                 End If
 
                 sb.AppendLine(generatePathPlaceMark(ComboBoxMarkNameMag1.Text,
@@ -333,7 +333,7 @@ Partial Public Class FrmGoogleEarthKML
                                                 Latitude.SelectedIndex,
                                                 ValueMag1.SelectedIndex,
                                                 MaxUsed,
-                                                MIinUsed,
+                                                MinUsed,
                                                 GoogleEarthKMLStyleMag1.MapHeight,
                                                 GoogleEarthKMLStyleMag1.AltitudeMode,
                                                 GoogleEarthKMLStyleMag1.ExtendToGround()))
@@ -347,11 +347,11 @@ Partial Public Class FrmGoogleEarthKML
                 ' Mag2 follows the Mag1 auto-scale box, so when it is checked all three
                 ' magnetometer paths use the one shared range.
                 If CheckBoxAutoScaleMag1.Checked = True And bSharedScale Then
-                    MaxUsed = fMag1Max
-                    MIinUsed = fMag1Min
+                    MaxUsed = fSharedMax
+                    MinUsed = fSharedMin
                 Else
                     MaxUsed = GoogleEarthKMLStyleMag2.Max
-                    MIinUsed = GoogleEarthKMLStyleMag2.Min
+                    MinUsed = GoogleEarthKMLStyleMag2.Min
                 End If
 
                 sb.AppendLine(generatePathPlaceMark(ComboBoxMarkNameMag2.Text,
@@ -359,7 +359,7 @@ Partial Public Class FrmGoogleEarthKML
                                                 Latitude.SelectedIndex,
                                                 ValueMag2.SelectedIndex,
                                                 MaxUsed,
-                                                MIinUsed,
+                                                MinUsed,
                                                 GoogleEarthKMLStyleMag2.MapHeight,
                                                 GoogleEarthKMLStyleMag2.AltitudeMode,
                                                 GoogleEarthKMLStyleMag2.ExtendToGround()))
@@ -372,11 +372,11 @@ Partial Public Class FrmGoogleEarthKML
 
                 ' Mag3 is likewise governed by the Mag1 auto-scale box.
                 If CheckBoxAutoScaleMag1.Checked = True And bSharedScale Then
-                    MaxUsed = fMag1Max
-                    MIinUsed = fMag1Min
+                    MaxUsed = fSharedMax
+                    MinUsed = fSharedMin
                 Else
                     MaxUsed = GoogleEarthKMLStyleMag3.Max
-                    MIinUsed = GoogleEarthKMLStyleMag3.Min
+                    MinUsed = GoogleEarthKMLStyleMag3.Min
                 End If
 
                 sb.AppendLine(generatePathPlaceMark(ComboBoxMarkNameMag3.Text,
@@ -384,14 +384,14 @@ Partial Public Class FrmGoogleEarthKML
                                                 Latitude.SelectedIndex,
                                                 ValueMag3.SelectedIndex,
                                                 MaxUsed,
-                                                MIinUsed,
+                                                MinUsed,
                                                 GoogleEarthKMLStyleMag3.MapHeight,
                                                 GoogleEarthKMLStyleMag3.AltitudeMode,
                                                 GoogleEarthKMLStyleMag3.ExtendToGround()))
             End If
 
             '-- Generate Common Scale IMU
-            GerGeneralScaleIMU(fMag1Max, fMag1Min)
+            GerGeneralScaleIMU(fSharedMax, fSharedMin)
 
             '-- IMU 1
             If CheckBoxIMU1.Checked = True Then
@@ -401,11 +401,11 @@ Partial Public Class FrmGoogleEarthKML
                 ' The IMU1 auto-scale box governs IMU2 and IMU3 as well. All three still depend on
                 ' bSharedScale as set by the magnetometer call above.
                 If CheckBoxAutoScaleIMU1.Checked = True And bSharedScale Then
-                    MaxUsed = fMag1Max
-                    MIinUsed = fMag1Min
+                    MaxUsed = fSharedMax
+                    MinUsed = fSharedMin
                 Else
                     MaxUsed = GoogleEarthKMLStyleIMU1.Max
-                    MIinUsed = GoogleEarthKMLStyleIMU1.Min
+                    MinUsed = GoogleEarthKMLStyleIMU1.Min
                 End If
 
                 sb.AppendLine(generatePathPlaceMark(ComboBoxMarkNameIMU1.Text,
@@ -413,7 +413,7 @@ Partial Public Class FrmGoogleEarthKML
                                                 Latitude.SelectedIndex,
                                                 ValueIMU1.SelectedIndex,
                                                 MaxUsed,
-                                                MIinUsed,
+                                                MinUsed,
                                                 GoogleEarthKMLStyleIMU1.MapHeight,
                                                 GoogleEarthKMLStyleIMU1.AltitudeMode,
                                                 GoogleEarthKMLStyleIMU1.ExtendToGround()))
@@ -426,11 +426,11 @@ Partial Public Class FrmGoogleEarthKML
                 StatusStripProgress.Refresh()
 
                 If CheckBoxAutoScaleIMU1.Checked = True And bSharedScale Then
-                    MaxUsed = fMag1Max
-                    MIinUsed = fMag1Min
+                    MaxUsed = fSharedMax
+                    MinUsed = fSharedMin
                 Else
                     MaxUsed = GoogleEarthKMLStyleIMU2.Max
-                    MIinUsed = GoogleEarthKMLStyleIMU2.Min
+                    MinUsed = GoogleEarthKMLStyleIMU2.Min
                 End If
 
                 sb.AppendLine(generatePathPlaceMark(ComboBoxMarkNameIMU2.Text,
@@ -438,7 +438,7 @@ Partial Public Class FrmGoogleEarthKML
                                                 Latitude.SelectedIndex,
                                                 ValueIMU2.SelectedIndex,
                                                 MaxUsed,
-                                                MIinUsed,
+                                                MinUsed,
                                                 GoogleEarthKMLStyleIMU2.MapHeight,
                                                 GoogleEarthKMLStyleIMU2.AltitudeMode,
                                                 GoogleEarthKMLStyleIMU2.ExtendToGround()))
@@ -451,11 +451,11 @@ Partial Public Class FrmGoogleEarthKML
                 StatusStripProgress.Refresh()
 
                 If CheckBoxAutoScaleIMU1.Checked = True And bSharedScale Then
-                    MaxUsed = fMag1Max
-                    MIinUsed = fMag1Min
+                    MaxUsed = fSharedMax
+                    MinUsed = fSharedMin
                 Else
                     MaxUsed = GoogleEarthKMLStyleIMU3.Max
-                    MIinUsed = GoogleEarthKMLStyleIMU3.Min
+                    MinUsed = GoogleEarthKMLStyleIMU3.Min
                 End If
 
                 sb.AppendLine(generatePathPlaceMark(ComboBoxMarkNameIMU3.Text,
@@ -463,7 +463,7 @@ Partial Public Class FrmGoogleEarthKML
                                                 Latitude.SelectedIndex,
                                                 ValueIMU3.SelectedIndex,
                                                 MaxUsed,
-                                                MIinUsed,
+                                                MinUsed,
                                                 GoogleEarthKMLStyleIMU3.MapHeight,
                                                 GoogleEarthKMLStyleIMU3.AltitudeMode,
                                                 GoogleEarthKMLStyleIMU3.ExtendToGround()))
@@ -757,7 +757,6 @@ Partial Public Class FrmGoogleEarthKML
         GetCoordinateValue = ""
 
         If File.Exists(strFileName) = False Then
-            GetCoordinateValue = GetCoordinateValue
             Exit Function
         End If
 
@@ -875,8 +874,6 @@ Partial Public Class FrmGoogleEarthKML
             EndGenerateProgressBar()
 
         End Using
-
-        GetCoordinateValue = GetCoordinateValue
 
 
         Exit Function
@@ -1042,7 +1039,6 @@ Partial Public Class FrmGoogleEarthKML
 
         If Not File.Exists(File2GraphNAME) OrElse bFileLoaded = False Then
 
-            LoadDataToTextBox = LoadDataToTextBox
             RestoreCursor(Me.Cursor)
             Exit Function
 
