@@ -217,7 +217,7 @@ E_R:    'if error occurs while filtering
         CommonDialog1FSave.Title = "Save"
         CommonDialog1FSave.FileName = "New name"
         Do
-            CommonDialog1FSave.ShowDialog()
+            If CommonDialog1FSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         Loop While InStr(CommonDialog1FSave.FileName, "New name") <> 0
         Rename(DMYfile, CommonDialog1FSave.FileName)
         DONE = False
