@@ -319,20 +319,13 @@ Partial Public Class GridUI
 
         If Not area.IsEmpty Then
             ' The prefetch covers only the current zoom, the one the prompt shows.
-            Dim total As Integer = CInt(map.Zoom)
             Dim res = MessageBox.Show("Ready ripp at Zoom = " & CStr(map.Zoom) & " ?", "GMap.NET", MessageBoxButtons.YesNo)
 
-            For i As Integer = total To total
-                If res = Windows.Forms.DialogResult.Yes Then
-                    Dim pf As New GMap.NET.TilePrefetcher()
-                    pf.ShowCompleteMessage = False
-                    pf.Start(area, i, map.MapProvider, 100, 0)
-                ElseIf res = Windows.Forms.DialogResult.No Then
-
-                ElseIf res = Windows.Forms.DialogResult.Cancel Then
-                    Exit For
-                End If
-            Next
+            If res = Windows.Forms.DialogResult.Yes Then
+                Dim pf As New GMap.NET.TilePrefetcher()
+                pf.ShowCompleteMessage = False
+                pf.Start(area, CInt(map.Zoom), map.MapProvider, 100, 0)
+            End If
         Else
             MessageBox.Show("No selected area for map", "GMap.NET", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
