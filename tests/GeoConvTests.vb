@@ -136,9 +136,12 @@ Public Class GeoConvTests
         f.OptAppend.Checked = True
         f.CommOK.PerformClick()
         f.comConvert.PerformClick()
-        Using d As New ModalDriver(DialogResult.No, dst)
+        Using d As New ModalDriver(DialogResult.Yes, dst)
             f.Close()
         End Using
+        ' Yes to opening it hands the saved file, not the source, to the main window.
+        Assert.Equal(dst, LorriVio.My.MyProject.Forms.frmLorriVioW.BYPASS)
+        LorriVio.My.MyProject.Forms.frmLorriVioW.BYPASS = ""
         Dim got = IO.File.ReadAllLines(dst)
         Assert.Equal(4, got.Length)
         Assert.Equal("/survey", got(0))

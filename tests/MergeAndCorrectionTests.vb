@@ -165,11 +165,24 @@ Public Class MergeAndCorrectionTests
     <Fact>
     Public Sub InterpolateFillsTheChosenColumnsBetweenEveryNthLine()
         Functions1.gSEPARATOR = ","c
-        Dim src = FileToolsTests.LogFile("/hdr", "0,10.0,100", "1,99.0,999", "2,14.0,120", "3,99.0,999", "4,18.0,140", "5,99.0,999", "6,22.0,160")
+        Dim rows = {"0,10.0,100", "1,99.0,999", "2,14.0,120", "3,99.0,999", "4,18.0,140", "5,99.0,999", "6,22.0,160"}
+        Assert.Equal({"10.0 100 0,10.0,100 ", "12.0 110 1,99.0,999 ", "14.0 120 2,14.0,120 ", "16.0 130 3,99.0,999 ",
+                      "18.0 140 4,18.0,140 ", "20.0 150 5,99.0,999 ", "22.0 160 6,22.0,160 "}, Interpolate(rows))
+        ' A last block too short to close keeps its reference row and notes the rest.
+        Assert.Equal({"22.0 160 6,22.0,160 ", "/Can not find next valid data to do interpolation, 1 items ignored"},
+                     Interpolate(rows.Concat({"7,99.0,999"}).ToArray()).Skip(6))
+        ' An error (here a trailing blank line read as the end row) is reported.
+        Dim shown As List(Of String) = Nothing
+        Interpolate(rows.Take(6).Concat({""}).ToArray(), shown)
+        Assert.Contains(shown, Function(m) m IsNot Nothing AndAlso m.StartsWith("Interpolation stopped"))
+    End Sub
+
+    ' Runs frmInterpolate on "/hdr" and rows, X in column 1 and Y in column 2 every 2nd line; gives the saved lines.
+    Private Shared Function Interpolate(ByVal rows As String(), Optional ByRef shown As List(Of String) = Nothing) As String()
         Dim dst = Out()
         Dim f As New frmInterpolate()
         f.Show()
-        Using d As New ModalDriver(DialogResult.OK, src)
+        Using d As New ModalDriver(DialogResult.OK, FileToolsTests.LogFile({"/hdr"}.Concat(rows).ToArray()))
             f.FileOpen.PerformClick()
         End Using
         f.ComboBox5.SelectedItem = "2"
@@ -179,13 +192,15 @@ Public Class MergeAndCorrectionTests
         f.CheckBox4.Checked = False
         Using d As New ModalDriver(DialogResult.OK, dst)
             f.Button1.PerformClick()
+            shown = d.Shown
         End Using
-        Assert.Equal({"10.0 100 0,10.0,100 ", "12.0 110 1,99.0,999 ", "14.0 120 2,14.0,120 ", "16.0 130 3,99.0,999 ",
-                      "18.0 140 4,18.0,140 ", "20.0 150 5,99.0,999 ", "22.0 160 6,22.0,160 "}, IO.File.ReadAllLines(dst).Where(Function(l) l <> ""))
-    End Sub
+        f.Close()
+        Return IO.File.ReadAllLines(dst).Where(Function(l) l <> "").ToArray()
+    End Function
 
-    ' Runs frmFilters on a flat field with one 4 nT spike; weight index 0 is 3 weights.
-    Private Shared Function Filter(ByVal opt As Func(Of frmFilters, RadioButton), ByVal noise As Boolean, Optional ByRef progress As Single() = Nothing) As String()
+    ' Runs frmFilters on a flat field with one 4 nT spike; weight index 0 is 3 weights. Closed unsaved, the form offers
+    ' the save, and Yes to opening the file hands the saved file to the main window.
+    Private Shared Function Filter(ByVal opt As Func(Of frmFilters, RadioButton), ByVal noise As Boolean, Optional ByRef progress As Single() = Nothing, Optional ByVal closeUnsaved As Boolean = False) As String()
         Functions1.gSEPARATOR = ","c
         Dim src = FileToolsTests.LogFile("/hdr", "0,48000.0", "1,48000.0", "2,48000.0", "3,48004.0", "4,48000.0", "5,48000.0", "6,48000.0")
         Dim dst = Out()
@@ -199,9 +214,17 @@ Public Class MergeAndCorrectionTests
         If f.ComboWeight.Enabled Then f.ComboWeight.SelectedIndex = 0
         f.CheckNOISE.Checked = noise
         f.Comm1.PerformClick()
-        Using d As New ModalDriver(DialogResult.OK, dst)
-            f.Comm1.PerformClick()
-        End Using
+        If closeUnsaved Then
+            Using d As New ModalDriver(DialogResult.Yes, dst)
+                f.Close()
+            End Using
+            Assert.Equal(dst, MyProject.Forms.frmLorriVioW.BYPASS)
+            MyProject.Forms.frmLorriVioW.BYPASS = ""
+        Else
+            Using d As New ModalDriver(DialogResult.OK, dst)
+                f.Comm1.PerformClick()
+            End Using
+        End If
         progress = {f.ProgressBar1.Value, f.ProgressBar1.Max}
         f.Close()
         Return IO.File.ReadAllLines(dst)
@@ -222,7 +245,7 @@ Public Class MergeAndCorrectionTests
     Public Sub HighPassAndFourthDifferenceFilters()
         ' [-1,2,-1]/4 around each reading.
         Assert.Equal({"/hdr", "0,48000.0, 000.00", "1,48000.0, 000.00", "2,48000.0,-001.00", "3,48004.0, 002.00",
-                      "4,48000.0,-001.00", "5,48000.0, 000.00", "6,48000.0, 000.00"}, Filter(Function(f) f.OptionHighPass, False))
+                      "4,48000.0,-001.00", "5,48000.0, 000.00", "6,48000.0, 000.00"}, Filter(Function(f) f.OptionHighPass, False, closeUnsaved:=True))
         ' d0-4d1+6d2-4d3+d4 from each reading on; the last four readings have no difference.
         Assert.Equal({"/hdr", "0,48000.0,-016.00", "1,48000.0, 024.00", "2,48000.0,-016.00", "3,48004.0",
                       "4,48000.0", "5,48000.0", "6,48000.0"}, Filter(Function(f) f.OptionForthDiff, False))
@@ -247,6 +270,19 @@ Public Class MergeAndCorrectionTests
         ' Heading (3,4) moves 2 back by (3,4); 3 has not moved and keeps it; heading (0,10) moves 4 back by (0,5).
         Assert.Equal({"/hdr", "1  1000.00 2000.00", "2  1003.00 2004.00  1000.00  2000.00", "3  1003.00 2004.00  1000.00  2000.00",
                       "4  1003.00 2014.00  1003.00  2009.00"}, IO.File.ReadAllLines(dst).SkipWhile(Function(l) l = ""))
+        ' A short line stops the run with a message.
+        f = New frmGPScorrect()
+        f.Show()
+        Using d As New ModalDriver(DialogResult.OK, FileToolsTests.LogFile("/hdr", "1  1000.00 2000.00", "2  1003.00 2004.00", "3  1003.00 2004.00", "4  1003.00"))
+            f.FileOpen.PerformClick()
+        End Using
+        f.ComboUTMX.SelectedIndex = 1
+        f.ComboUTMY.SelectedIndex = 2
+        Using d As New ModalDriver(DialogResult.OK)
+            f.Button1.PerformClick()
+            Assert.Contains(d.Shown, Function(m) m IsNot Nothing AndAlso m.StartsWith("Correction stopped"))
+        End Using
+        f.Close()
     End Sub
 
     <Fact>

@@ -403,7 +403,7 @@ err_CommMOpen_Click:
                 MsgBox(DMYfile & vbCrLf & "has not been yet renamed." & vbCrLf & "Do you still want to exit?. ", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             Else
                 If MsgBox("Do you want to open the file?.", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    frmLorriVioW.BYPASS = CommonDialogGeoOpen.FileName
+                    frmLorriVioW.BYPASS = CommonDialogGeoSave.FileName
                 End If
                 frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialogGeoOpen.InitialDirectory
             End If

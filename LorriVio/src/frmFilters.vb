@@ -14,12 +14,15 @@ Friend Class frmFilters
     Dim WEIGHTS As Short
 
     Private Sub ComboField_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboField.TextChanged
+        ' Only an empty selection shows the prompt; a chosen column keeps its text.
+        If ComboField.SelectedIndex <> -1 Then Exit Sub
         ComboField.Text = "Select Field column"
         ComboField.SelectionStart = 0
         ComboField.SelectionLength = Len(ComboField.Text)
     End Sub
 
     Private Sub ComboWeight_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboWeight.TextChanged
+        If ComboWeight.SelectedIndex <> -1 Then Exit Sub
         ComboWeight.Text = "Number of weights"
         ComboWeight.SelectionStart = 0
         ComboWeight.SelectionLength = Len(ComboWeight.Text)
@@ -74,9 +77,9 @@ Friend Class frmFilters
                 End If
             Else
                 If MsgBox("Do you want to open the file?.", vbYesNo) = vbYes Then
-                    ' Hands the opened source path to frmLorriVioW through BYPASS, which is
+                    ' Hands the saved file's path to frmLorriVioW through BYPASS, which is
                     ' cleared above on every close.
-                    frmLorriVioW.BYPASS = CommonDialog1FOpen.FileName
+                    frmLorriVioW.BYPASS = CommonDialog1FSave.FileName
                 End If
             End If
             frmLorriVioW.CommonDialog1Open.InitialDirectory = CommonDialog1FOpen.InitialDirectory

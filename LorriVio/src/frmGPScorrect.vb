@@ -224,17 +224,18 @@ OpenBad:
 
                 Loop
             Catch ex As Exception
-
+                MsgBox("Correction stopped: " & ex.Message & vbCrLf & "The output holds only the lines before the error.")
             Finally
                 Try
                     FileClose(fileNum)
+                    ' fileNum2 is never set, and FileClose(0) closes every open file, the temp file too.
                     FileClose(fileNum2)
                     SaveFileDialog1.Filter = "Text Files (*.txt)|*.txt|All files (*.*)|*.*"
                     SaveFileDialog1.FilterIndex = 1
                     SaveFileDialog1.Title = "Save"
                     SaveFileDialog1.FileName = "New name"
-                    ' Any exception above ends processing silently, but this block still offers to
-                    ' save whatever the temp file holds.
+                    ' Any exception above ends processing with a message, and this block still
+                    ' offers to save whatever the temp file holds.
                     If tempfile <> vbNullString Or tempfile <> "" Then
                         Do
                             Dim result As DialogResult = SaveFileDialog1.ShowDialog
@@ -251,7 +252,7 @@ OpenBad:
                         Me.Close()
                     End If
                 Catch ex As Exception
-
+                    MsgBox("Error while renaming the file. Check path, name and file attributes." & vbCr & "Your data may still be found in:" & vbCr & tempfile)
                 End Try
             End Try
         End If

@@ -172,13 +172,20 @@ L0:
         Do While Not EOF(fileNum)
             j = 0
             newline = ""
-            Do While Not newline.StartsWith("/ ")
+            Do While Not newline.StartsWith("/ ") And Not EOF(fileNum)
                 newline = LineInput(fileNum)
                 If newline <> "" Then
                     TmpString(j) = newline
                     j = j + 1
                 End If
             Loop
+            ' Lines after the last marker have no end position, so they are copied unchanged.
+            If Not newline.StartsWith("/ ") Then
+                For k As Integer = 0 To j - 1
+                    PrintLine(FileNum2, TmpString(k))
+                Next
+                Exit Do
+            End If
             ' TmpString(j - 1) is the closing marker and the j - 1 lines before it are data. At
             ' most 51 lines, marker included, fit in TmpString.
             line = TmpString(j - 1)
@@ -258,13 +265,20 @@ ExitSaveAs:
         Do While Not EOF(fileNum)
             j = 0
             newline = ""
-            Do While newline.Length <> 19
+            Do While newline.Length <> 19 And Not EOF(fileNum)
                 newline = LineInput(fileNum)
                 If newline <> "" Then
                     TmpString(j) = newline
                     j = j + 1
                 End If
             Loop
+            ' Lines after the last marker have no end position, so they are copied unchanged.
+            If newline.Length <> 19 Then
+                For k As Integer = 0 To j - 1
+                    PrintLine(FileNum2, TmpString(k))
+                Next
+                Exit Do
+            End If
             line = TmpString(j - 1)
             x1 = 100 * Val(line.Substring(1, 5))
             y1 = 100 * Val(line.Substring(9, 7))
@@ -535,8 +549,15 @@ ExitSaveAs:
                         Loop
                         Dataline(i) = linedata
                     Else
-                        ' This Exit Do leaves the outer block loop, so the lines gathered for this
-                        ' incomplete block are not written; only this note is.
+                        ' The reference row carried from the block before is written with its own
+                        ' values. This Exit Do leaves the outer block loop, so the lines gathered
+                        ' after it for this incomplete block are not written; only this note is.
+                        Dim own As String() = Dataline(0).Split(gSEPARATOR)
+                        If loc(0) <> -1 Then Print(FileNum2, Format(Val(own(loc(0))), firstposFormat).ToString + " ")
+                        If loc(1) <> -1 Then Print(FileNum2, Format(Val(own(loc(1))), secondposFormat).ToString + " ")
+                        If loc(2) <> -1 Then Print(FileNum2, Format(Val(own(loc(2))), datazFormat).ToString + " ")
+                        If loc(3) <> -1 Then Print(FileNum2, Format(Val(own(loc(3))), datawFormat).ToString + " ")
+                        PrintLine(FileNum2, Dataline(0))
                         linedata = "/Can not find next valid data to do interpolation, " + (i - 1).ToString + " items ignored"
                         PrintLine(FileNum2, linedata)
                         Exit Do
@@ -608,7 +629,7 @@ ExitSaveAs:
                 Dataline(0) = Dataline(samples)
             Loop
         Catch ex As Exception
-
+            MsgBox("Interpolation stopped: " & ex.Message & vbCrLf & "The output holds only the lines before the error.")
         Finally
             Try
                 FileClose(FileNum2)
@@ -624,7 +645,7 @@ ExitSaveAs:
                         If CommonDialog1Save.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
                             If InStr(CommonDialog1Save.FileName, "New name") = 0 Then
                                 ' Rename raises an error if the target already exists; the Catch
-                                ' below absorbs it and the form stays open.
+                                ' below reports it and the form stays open.
                                 Rename(FileName2, CommonDialog1Save.FileName)
                                 Exit Do
                             Else
@@ -635,7 +656,7 @@ ExitSaveAs:
                     Me.Close()
                 End If
             Catch ex As Exception
-
+                MsgBox("Error while renaming the file. Check path, name and file attributes." & vbCr & "Your data may still be found in:" & vbCr & FileName2)
             End Try
         End Try
     End Sub
