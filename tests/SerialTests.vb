@@ -84,7 +84,7 @@ Public Class SerialTests
     End Function
 
     ' An upgrade image for a serial number, dated 5 VI 2005 (newer than the instrument's 14 III 2002) unless another
-    ' date is given, whose bytes 524284..524287 hold the sum of those before them plus extra.
+    ' date is given, whose bytes 524284..524287 hold the sum of all the other bytes plus extra.
     Private Shared Function Image(ByVal size As Integer, ByVal serial As String, ByVal extra As Integer, Optional ByVal dated As String = "5 VI 2005") As Byte()
         Dim b(size - 1) As Byte
         Dim r As New Random(size)
@@ -94,7 +94,8 @@ Public Class SerialTests
         b(516096) = 0 : b(524280) = 1 : b(524281) = &H20
         b(516384) = dated.Length
         Text.Encoding.ASCII.GetBytes(dated).CopyTo(b, 516385)
-        Dim s = BitConverter.GetBytes(Sum(b.Take(524284)) + CUInt(extra))
+        Array.Clear(b, 524284, 4)
+        Dim s = BitConverter.GetBytes(Sum(b) + CUInt(extra))
         Array.Reverse(s)
         s.CopyTo(b, 524284)
         Return b
@@ -215,6 +216,10 @@ Public Class SerialTests
             w.UTMTableUpgradeToolStripMenuItem.PerformClick()
             Assert.Contains("Serial number miss-match", z.Text)
         End Using
+        Using z As New Wizard("Command1", DialogResult.OK, Save(Image(781288, "4061234", 1), ".src"))
+            w.UTMTableUpgradeToolStripMenuItem.PerformClick()
+            Assert.Contains(z.Modal.Shown, Function(m) m.StartsWith("Corrupted source file."))
+        End Using
         Assert.Empty(Got("utm.src"))
         Assert.True(w.SerialPort1.IsOpen)
     End Sub
@@ -230,6 +235,8 @@ Public Class SerialTests
             Assert.Equal(8000, b.Length)
             Assert.StartsWith("Checksum " & Hex(Sum(b)) & " verified.", z.Text)
         End Using
+        ' The wizard leaves the port at 115200 8N1; the terminal's rate and settings come back.
+        Assert.Equal({CInt(Val(w.ComboRate.Text)), 1}, {w.SerialPort1.BaudRate, w.SerialPort1.ReceivedBytesThreshold})
     End Sub
 
     <Fact>
@@ -280,6 +287,25 @@ Public Class SerialTests
         f.ButtonStartWhole.PerformClick()
         Assert.True(Until(Function() Got("received.bin").Length - before >= whole.Length))
         Assert.Equal(whole, Got("received.bin").Skip(before))
+        ' A file that can't be opened is reported, and neither file mode starts.
+        Assert.True(Until(Function() f.ButtonStartWhole.Text = "Start"))
+        Using lock As New IO.FileStream(f.TextBoxWholeFileName.Text, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None), d As New ModalDriver(DialogResult.OK)
+            f.ButtonStartWhole.PerformClick()
+            f.TextBoxFile.Text = f.TextBoxWholeFileName.Text
+            f.TabControlSend.SelectedTab = f.TabPageSendFileByLine
+            f.ButtonSendFile.PerformClick()
+            Assert.Equal(2, d.Shown.Where(Function(m) m IsNot Nothing AndAlso m.StartsWith("Cannot read file from disk.")).Count())
+        End Using
+        Assert.Equal({"Start", "Start"}, {f.ButtonStartWhole.Text, f.ButtonSendFile.Text})
+        ' Hex tokens may stand apart by more than one space.
+        before = Got("received.bin").Length
+        f.TextBoxContent.Text = "0x41  0x42 "
+        f.TabControlSend.SelectedTab = f.TabPageSendString
+        f.ButtonStartStop.PerformClick()
+        Assert.True(Until(Function() Got("received.bin").Length - before >= 3))
+        f.ButtonStartStop.PerformClick()
+        Assert.Equal(New Byte() {&H41, &H42, 13}, Got("received.bin").Skip(before).Take(3))
+        f.TabControlSend.SelectedTab = f.TabPageSendFileWhole
         f.ButtonExitWhole.PerformClick()
     End Sub
 

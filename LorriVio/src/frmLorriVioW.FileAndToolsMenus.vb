@@ -460,15 +460,14 @@ UnZipError:
 
         Timer1.Enabled = False
 
-        If frmWayPoints.ShowDialog() <> System.Windows.Forms.DialogResult.Cancel Then
-            ComboRate_SelectedIndexChanged(ComboRate, New System.EventArgs())
-            SerialPort1.BaudRate = CInt(Val(ComboRate.Text))
-            SerialPort1.Parity = CInt(Text1.Text.Split(",")(0))
-            SerialPort1.DataBits = CInt(Text1.Text.Split(",")(1))
-            SerialPort1.StopBits = CInt(Text1.Text.Split(",")(2))
-            SerialPort1.ReceivedBytesThreshold = 1
-            Timer1.Enabled = True
-        End If
+        ' The wizard closes with Cancel however it ends, and it leaves the port at 115200 8N1, so
+        ' the terminal's settings (parity letter, data bits, stop bits in Text1) always come back.
+        frmWayPoints.ShowDialog()
+        ComboRate_SelectedIndexChanged(ComboRate, New System.EventArgs())
+        SerialPort1.BaudRate = CInt(Val(ComboRate.Text))
+        Text1_TextChanged(Text1, New System.EventArgs())
+        SerialPort1.ReceivedBytesThreshold = 1
+        Timer1.Enabled = True
     End Sub
 
     Public Sub mnuPort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPort.Click

@@ -56,10 +56,10 @@ Public Class frmSend
                 frmLorriVioW.SerialPort1.RtsEnable = False
             End If
             ' Hex mode starts when "0x" appears anywhere in the text. The whole text is then split
-            ' on single spaces, and each token is parsed as base 16, so "0x41 0x42" sends bytes
-            ' 41h and 42h followed by the end-of-line.
+            ' on spaces, runs of spaces counting as one, and each token is parsed as base 16, so
+            ' "0x41 0x42" sends bytes 41h and 42h followed by the end-of-line.
             If TextBoxContent.Text.Contains("0x") Or TextBoxContent.Text.Contains("0X") Then
-                hexValues = TextBoxContent.Text.Split(" "c)
+                hexValues = TextBoxContent.Text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                 If hexValues.Length > 0 Then
                     Dim i As Integer = 0
                     Array.Resize(bytes, hexValues.Length)
@@ -212,6 +212,8 @@ Public Class frmSend
                     sr = New StreamReader(TextBoxFile.Text)
 
                 Catch ex As Exception
+                    MsgBox("Cannot read file from disk. Original error: " & ex.Message)
+                    Exit Sub
                 End Try
                 strEndLine = EndLineSelect(ComboBoxEndLine1.Text)
                 Me.Timer2.Interval = 1000 * NumericUpDownPeriodInSec1.Value
@@ -342,6 +344,8 @@ Public Class frmSend
 
 
                 Catch ex As Exception
+                    MsgBox("Cannot read file from disk. Original error: " & ex.Message)
+                    Exit Sub
                 End Try
                 CType(sender, Button).Text = "Stop"
                 Me.TimerWhole.Enabled = True

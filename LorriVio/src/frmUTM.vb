@@ -96,9 +96,16 @@ Friend Class frmUTM
                         FileGet(FileNUM, FileBYTE, 1)
                         'CHECK SUM NEW FILE
                         FileTotalCSum = Checksum32BIT(FileBYTE, "HEXstring")
+                        ' As in frmSUopen: the four stored bytes are taken out of the file total,
+                        ' and CompareSoftwareCsum matches the rest against them.
+                        CalculatedSoftwareCSum = Hex(CInt("&H" & FileTotalCSum) - FileBYTE(524287) - FileBYTE(524286) - FileBYTE(524285) - FileBYTE(524284))
+                        While Len(CalculatedSoftwareCSum) <> 8
+                            CalculatedSoftwareCSum = "0" & CalculatedSoftwareCSum
+                        End While
                         Me.Cursor = System.Windows.Forms.Cursors.Arrow
                         Text1.Cursor = System.Windows.Forms.Cursors.Arrow
                         Command1.Enabled = True
+                        If CompareSoftwareCsum() = False Then Exit Sub
                         If CheckDateAndSN() = False Then Command1.Text = "&Exit" : Exit Sub
                         'INITIALIZE MSCOMM
                         MSCommUpgrade1.DiscardInBuffer()
