@@ -101,6 +101,14 @@ Public Class CleanupConvertAndSignFlipTests
         Using d As New ModalDriver(DialogResult.OK, dst)
             f.CommOK.PerformClick()
         End Using
+        ' An empty marker matches no row: the data rows are still converted.
+        Dim unmarked = IO.Path.GetTempFileName()
+        f.TextBoxLineMarker.Text = ""
+        f.TextBoxConvertedFile.Text = unmarked
+        Using d As New ModalDriver(DialogResult.OK)
+            f.CommOK.PerformClick()
+        End Using
+        Assert.Equal({" 2.0 1.0 30.5", " 2.1 1.1 30.6", " 2.2 1.2 30.7", "", "", " 2.5 1.5  ", " 2.3 1.3 30.8", " 2.4 1.4 30.9"}, IO.File.ReadAllLines(unmarked))
         f.ExitToolStripMenuItem.PerformClick()
         Assert.True(f.IsDisposed)
         Assert.Equal({"Line 10", " 2.0 1.0 30.5", " 2.1 1.1 30.6", " 2.2 1.2 30.7", "Line 20", "", " 2.5 1.5  ",

@@ -158,6 +158,9 @@ Public Class GoogleEarthPolyTests
             Assert.Contains("<styleUrl>#Mag2</styleUrl>", k)
             Assert.Contains("-75.003,45.003,500.00" & vbLf & vbLf & "</coordinates>", k)
         Next
+        ' A row with a non-numeric field is passed over, and the path goes on to the end line.
+        Dim bad = FileToolsTests.LogFile(KmlLog.Take(3).Concat({"120000.5,45.0005,x,105,0,0,0,0"}).Concat(KmlLog.Skip(3)).ToArray())
+        Assert.Equal("-75,45,0.00|-75.001,45.001,10.00|-75.002,45.002,20.00|-75.003,45.003,30.00", f.GetCoordinateValue(bad, 2, 1, 3, 130, 100, 30).Trim().Replace(vbCrLf, "|"))
         f.Close()
     End Sub
 
@@ -259,6 +262,11 @@ Public Class GoogleEarthPolyTests
         Assert.Equal({45.002, 45.0022}, {f.ChartGPS.Data.Y(0, 0), f.ChartGPS.Data.Y(0, 1)})
         f.TextBoxFilterFile.Text = dst
         f.ButtonSaveToFile.PerformClick()
+        ' With every point inside, the cut keeps them all and the grid stays in use.
+        f.ButtonApplyToGraph.PerformClick()
+        f.DataGridViewFilter.Rows(0).Cells("Selected").Value = True
+        f.ToolStripButtonRemoveSelect.PerformClick()
+        Assert.Equal({PolyLog(5)}, Kept(f))
         f.Close()
         Assert.Equal({PolyLog(0), PolyLog(1), PolyLog(3), PolyLog(5)}, IO.File.ReadAllText(dst).TrimEnd().Split(Chr(10)).Select(Function(l) l.TrimEnd(Chr(13))))
     End Sub

@@ -823,13 +823,14 @@ Partial Public Class FrmGoogleEarthKML
                         Dim Filedata() As String = strReadLine.Split(gSEPARATOR)
 
                         '--Actually data is string number but we save to the double , therefore it will make Fraction to be cutoff
+                        ' A short line, or one with a non-numeric field, is skipped like the grid
+                        ' load skips it, so the path goes on past it.
                         If Filedata.Length > iLongIdx And
                             Filedata.Length > iLatIdx And
-                            Filedata.Length > iValIdx Then
+                            Filedata.Length > iValIdx AndAlso IsNumeric(Filedata(iLongIdx)) AndAlso
+                            IsNumeric(Filedata(iLatIdx)) AndAlso IsNumeric(Filedata(iValIdx)) Then
 
-                            ' With Option Strict Off the text converts to Double implicitly. A
-                            ' non-numeric field throws, which lands in the Catch below, ends the
-                            ' loop and keeps only the points gathered before that line.
+                            ' With Option Strict Off the text converts to Double implicitly.
                             fNormalValue = Filedata(iValIdx)
                             ' Maps the reading linearly onto 0..iScaleHeight metres. With fMin
                             ' 40000, fMax 60000 and iScaleHeight 500, a reading of 45000 gives 500

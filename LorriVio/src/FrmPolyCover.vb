@@ -686,20 +686,21 @@ Public Class FrmPolyCover
 
             ChartData.View3D.Enabled = False
             Try
-                ' Series are tied to columns by position: 0 is Data1, 1 is Data2 and 2 is Data3.
+                ' Series are tied to columns by position: 0 is Data1, 1 is Data2 and 2 is Data3,
+                ' so the count reaches the last chosen one.
                 ChartData.Data.Series = 0
                 If ValueData1.SelectedIndex <> -1 Then
-                    ChartData.Data.Series = ChartData.Data.Series + 1
+                    ChartData.Data.Series = 1
                     ChartData.Series(0).Text = LabelGraphData1.Text
                 End If
 
                 If ValueData2.SelectedIndex <> -1 Then
-                    ChartData.Data.Series = ChartData.Data.Series + 1
+                    ChartData.Data.Series = 2
                     ChartData.Series(1).Text = LabelGraphData2.Text
                 End If
 
                 If ValueData3.SelectedIndex <> -1 Then
-                    ChartData.Data.Series = ChartData.Data.Series + 1
+                    ChartData.Data.Series = 3
                     ChartData.Series(2).Text = LabelGraphData3.Text
                 End If
                 ChartData.Data.Points = gList.Count
@@ -1555,7 +1556,8 @@ Public Class FrmPolyCover
             FilterDataToTextBox = False
 
             ToolStripStatusLabelProgress.Text = "Progress: Start filter coordinates by polygon selected."
-            InitGenerateProgressBar(0, gList.Count - 1)
+            ' After the last point kept, iCounter equals the count.
+            InitGenerateProgressBar(0, gList.Count)
             StartGenerateProgressBar()
             'Add data to Grid view
             Dim DataGPSitem As DataGridViewPolyFilterList

@@ -58,9 +58,10 @@ SAVEAS:
         Dim strTemp As String = ""
         Dim strX, strY, strZ As String
         Try
-            ' Marker rows are matched case-insensitively and copied whole with "/" removed. Other
-            ' rows that contain "/" come back as an empty string and are written as blank lines.
-            If strData.ToLower.Contains(TextBoxLineMarker.Text.ToLower) Then
+            ' Marker rows are matched case-insensitively and copied whole with "/" removed; an
+            ' empty marker matches none. Other rows that contain "/" come back as an empty string
+            ' and are written as blank lines.
+            If TextBoxLineMarker.Text <> "" AndAlso strData.ToLower.Contains(TextBoxLineMarker.Text.ToLower) Then
                 strTemp = strData.Replace("/", "")
             ElseIf Not strData.Contains("/") Then
                 Dim ArrData As Object = SplitLine(strData, strSplitter, -1)
@@ -154,7 +155,7 @@ SAVEAS:
                 strTemp = SR.ReadLine
                 lngCount = strTemp.Length
                 While Not strTemp Is Nothing And lngCount < FileBasePoint
-                    If strTemp.ToLower.Contains(TextBoxLineMarker.Text.ToLower) Then
+                    If TextBoxLineMarker.Text <> "" AndAlso strTemp.ToLower.Contains(TextBoxLineMarker.Text.ToLower) Then
                         swResult.WriteLine(strTemp.Replace("/", ""))
                     End If
                     strTemp = SR.ReadLine
