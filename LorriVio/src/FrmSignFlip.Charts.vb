@@ -156,7 +156,7 @@ Partial Public Class FrmSignFlip
                 If Me.ValueYaw.SelectedIndex <> -1 Then
                     Me.ChartYaw.Data.Series = Me.ChartYaw.Data.Series + 1
 
-                    Me.ChartYaw.Series(1).Text = Me.LabelGraphData2.Text
+                    Me.ChartYaw.Series(0).Text = Me.LabelGraphData2.Text
                 End If
 
                 ' set the number of data points
