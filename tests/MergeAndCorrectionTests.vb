@@ -177,9 +177,11 @@ Public Class MergeAndCorrectionTests
         Assert.Contains(shown, Function(m) m IsNot Nothing AndAlso m.StartsWith("Interpolation stopped"))
     End Sub
 
-    ' Runs frmInterpolate on "/hdr" and rows, X in column 1 and Y in column 2 every 2nd line; gives the saved lines.
+    ' Runs frmInterpolate on "/hdr" and rows, X in column 1 and Y in column 2 every 2nd line; gives the lines saved over
+    ' an existing file, the dialog's overwrite question answered Yes.
     Private Shared Function Interpolate(ByVal rows As String(), Optional ByRef shown As List(Of String) = Nothing) As String()
         Dim dst = Out()
+        IO.File.WriteAllText(dst, "old")
         Dim f As New frmInterpolate()
         f.Show()
         Using d As New ModalDriver(DialogResult.OK, FileToolsTests.LogFile({"/hdr"}.Concat(rows).ToArray()))
@@ -190,7 +192,7 @@ Public Class MergeAndCorrectionTests
         f.ComboBox2.SelectedIndex = 2
         f.CheckBox3.Checked = False
         f.CheckBox4.Checked = False
-        Using d As New ModalDriver(DialogResult.OK, dst)
+        Using d As New ModalDriver(DialogResult.Yes, dst)
             f.Button1.PerformClick()
             shown = d.Shown
         End Using
@@ -256,6 +258,7 @@ Public Class MergeAndCorrectionTests
         Functions1.gSEPARATOR = " "c
         Dim src = FileToolsTests.LogFile("/hdr", "1  1000.00 2000.00", "2  1003.00 2004.00", "3  1003.00 2004.00", "4  1003.00 2014.00")
         Dim dst = Out()
+        IO.File.WriteAllText(dst, "old")
         Dim f As New frmGPScorrect()
         f.Show()
         Using d As New ModalDriver(DialogResult.OK, src)
@@ -264,7 +267,7 @@ Public Class MergeAndCorrectionTests
         f.ComboUTMX.SelectedIndex = 1
         f.ComboUTMY.SelectedIndex = 2
         f.dist.Text = "5"
-        Using d As New ModalDriver(DialogResult.OK, dst)
+        Using d As New ModalDriver(DialogResult.Yes, dst)
             f.Button1.PerformClick()
         End Using
         ' Heading (3,4) moves 2 back by (3,4); 3 has not moved and keeps it; heading (0,10) moves 4 back by (0,5).

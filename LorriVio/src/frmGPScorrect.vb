@@ -243,6 +243,7 @@ OpenBad:
                             ' The loop repeats until the chosen name no longer contains the
                             ' default text. Cancel leaves the temp file in place.
                             If InStr(SaveFileDialog1.FileName, "New name") = 0 Then
+                                IO.File.Delete(SaveFileDialog1.FileName)
                                 Rename(tempfile, SaveFileDialog1.FileName)
                                 Exit Do
                             Else

@@ -154,6 +154,9 @@ L0:
         fileNum = FreeFile()
         fileName = CommonDialog1Open.FileName
         FileSystem.FileOpen(fileNum, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Read)
+        ' A block longer than TmpString, a short marker line or any other error jumps to ExitLoop,
+        ' which reports it, closes the files and offers to save.
+        On Error GoTo ExitLoop
 
         j = 0
         Do While Not EOF(fileNum)
@@ -207,7 +210,8 @@ L0:
             ' The closing marker becomes the opening one of the next block.
             y = y1
         Loop
-
+ExitLoop:
+        If Err.Number <> 0 Then MsgBox("Interpolation stopped: " & Err.Description & vbCrLf & "The output holds only the lines before the error.")
         FileClose(fileNum)
         FileClose(FileNum2)
 
@@ -221,6 +225,7 @@ L0:
             ' A name still containing "New name" is refused, so the default text is never used as
             ' the file name.
             If InStr(CommonDialog1Save.FileName, "New name") = 0 Then
+                IO.File.Delete(CommonDialog1Save.FileName)
                 Rename(FileName2, CommonDialog1Save.FileName)
                 Exit Do
             Else
@@ -249,6 +254,9 @@ ExitSaveAs:
         fileNum = FreeFile()
         fileName = CommonDialog1Open.FileName
         FileSystem.FileOpen(fileNum, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Read)
+        ' A block longer than TmpString, a short marker line or any other error jumps to ExitLoop,
+        ' which reports it, closes the files and offers to save.
+        On Error GoTo ExitLoop
 
         j = 0
         Do While Not EOF(fileNum)
@@ -294,7 +302,8 @@ ExitSaveAs:
             x = x1
             y = y1
         Loop
-
+ExitLoop:
+        If Err.Number <> 0 Then MsgBox("Interpolation stopped: " & Err.Description & vbCrLf & "The output holds only the lines before the error.")
         FileClose(fileNum)
         FileClose(FileNum2)
 
@@ -306,6 +315,7 @@ ExitSaveAs:
         Do
             If CommonDialog1Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo ExitSaveAs
             If InStr(CommonDialog1Save.FileName, "New name") = 0 Then
+                IO.File.Delete(CommonDialog1Save.FileName)
                 Rename(FileName2, CommonDialog1Save.FileName)
                 Exit Do
             Else
@@ -335,6 +345,9 @@ ExitSaveAs:
         fileNum = FreeFile()
         fileName = CommonDialog1Open.FileName
         FileSystem.FileOpen(fileNum, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Read)
+        ' A block longer than TmpString, a short marker line or any other error jumps to ExitLoop,
+        ' which reports it, closes the files and offers to save.
+        On Error GoTo ExitLoop
 
         j = 0
         Do While Not EOF(fileNum)
@@ -348,9 +361,6 @@ ExitSaveAs:
         line = TmpString(0)
         x = 100 * Val(line.Split(gSEPARATOR)(0))
         y = 100 * Val(line.Split(gSEPARATOR)(1))
-        ' A block longer than TmpString, or any other error, jumps to ExitLoop, which still closes
-        ' the files and offers to save.
-        On Error GoTo ExitLoop
         Do While Not EOF(fileNum)
             j = 0
             line = ""
@@ -377,6 +387,7 @@ ExitSaveAs:
             y = y1
         Loop
 ExitLoop:
+        If Err.Number <> 0 Then MsgBox("Interpolation stopped: " & Err.Description & vbCrLf & "The output holds only the lines before the error.")
         FileClose(fileNum)
         FileClose(FileNum2)
 
@@ -388,6 +399,7 @@ ExitLoop:
         Do
             If CommonDialog1Save.ShowDialog = Windows.Forms.DialogResult.Cancel Then GoTo ExitSaveAs
             If InStr(CommonDialog1Save.FileName, "New name") = 0 Then
+                IO.File.Delete(CommonDialog1Save.FileName)
                 Rename(FileName2, CommonDialog1Save.FileName)
                 Exit Do
             Else
@@ -644,8 +656,9 @@ ExitSaveAs:
                         ' Only a rename leaves this loop; Cancel shows the dialog again.
                         If CommonDialog1Save.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
                             If InStr(CommonDialog1Save.FileName, "New name") = 0 Then
-                                ' Rename raises an error if the target already exists; the Catch
-                                ' below reports it and the form stays open.
+                                ' The dialog has asked before an existing file is replaced. A
+                                ' failed rename is reported below and the form stays open.
+                                IO.File.Delete(CommonDialog1Save.FileName)
                                 Rename(FileName2, CommonDialog1Save.FileName)
                                 Exit Do
                             Else
